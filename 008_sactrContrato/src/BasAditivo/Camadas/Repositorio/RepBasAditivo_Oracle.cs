@@ -1,0 +1,21 @@
+using BancoDados;
+using BasAditivo.Camadas.Repositorio;
+
+namespace BasAditivo.Camadas.Repositorio
+{
+    /// <summary>
+    /// Oracle repository: reuses all SQL from the SqlServer class, only setting the database type.
+    /// </summary>
+    public class RepBasAditivo_Oracle : RepBasAditivo_SqlServer
+    {
+        public RepBasAditivo_Oracle(string Servidor, string Banco, string UsuarioBanco, string SenhaBanco, int IdConexao) :
+            base(Servidor, Banco, UsuarioBanco, SenhaBanco, IdConexao, Dados.enmTipoBanco.Oracle)
+        {
+        }
+        
+        public RepBasAditivo_Oracle(string Servidor, string Banco, string UsuarioBanco, string SenhaBanco) :
+            base(Servidor, Banco, UsuarioBanco, SenhaBanco, Dados.enmTipoBanco.Oracle)
+        {
+        }
+    }
+}

@@ -1943,6 +1943,7 @@ Public Class Dados
     SqlServer = 0
     MySql = 1
     Oracle = 2
+    Outro = 3
   End Enum
 
 #End Region

@@ -1,0 +1,26 @@
+#!/usr/bin/env bash
+# Builds everything and runs all the tests: starts the local MariaDB (database/start-db.sh), builds build.proj,
+# then runs each test assembly with xunit.console under Mono, under Xvfb when there is no display.
+set -euo pipefail
+cd "$(dirname "$0")"
+bash database/start-db.sh
+dotnet build build.proj -nologo -v:q -clp:ErrorsOnly
+export MONO_IOMAP=all WINDIR='C:\Windows' ADAPTA_LOG="${ADAPTA_LOG:-$PWD/.db/log}"
+if [ -z "${DISPLAY:-}" ]; then
+  Xvfb :97 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &
+  export DISPLAY=:97
+  trap 'kill %1 2>/dev/null || true' EXIT
+  sleep 1
+fi
+xunit="$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)/xunit.console.exe"
+passou=0; falhou=0; status=0
+for dll in bin/*.Tests/*.Tests.dll; do
+  saida=$(mono "$xunit" "$dll" -noshadow -parallel none 2>&1) || status=1
+  echo "$saida" | grep -v '^\s*at \|^\s*Stack Trace:\|^\s*Discover\|^\s*Start\|^\s*Finish' || true
+  linha=$(echo "$saida" | grep -E 'Total: [0-9]+' | tail -1)
+  t=$(echo "$linha" | sed -E 's/.*Total: ([0-9]+).*/\1/'); e=$(echo "$linha" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
+  f=$(echo "$linha" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); s=$(echo "$linha" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
+  passou=$((passou + ${t:-0} - ${f:-0} - ${s:-0})); falhou=$((falhou + ${f:-0} + ${e:-0}))
+done
+echo "$passou passed, $falhou failed"
+[ "$falhou" -eq 0 ] && [ "$status" -eq 0 ]

@@ -1,0 +1,17 @@
+Imports System.Windows.Forms
+Imports Configuracao
+
+''' <summary>
+''' The program's start: company, user and company group come from the shipped settings (Configuracao.ini, read by
+''' Configuracao.Config); the main menu opens each screen through the entry its part already has.
+''' </summary>
+Public Module Programa
+
+    <STAThread>
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        Config.sbLimparConfig(Config.Empresa, Config.Usuario)
+        Application.Run(New frmMenu)
+    End Sub
+
+End Module

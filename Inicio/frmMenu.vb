@@ -1,0 +1,44 @@
+Imports System.Windows.Forms
+Imports Configuracao
+
+''' <summary>The main menu: one entry per screen, grouped by part.</summary>
+Public Class frmMenu
+    Inherits Form
+
+    ''' <summary>Every entry: menu, caption and the call that opens the screen.</summary>
+    Public Shared ReadOnly Property Entradas As List(Of Tuple(Of String, String, Action))
+        Get
+            Dim intEmpresa As Integer = Config.Empresa
+            Dim strUsuario As String = Config.Usuario
+            Return New List(Of Tuple(Of String, String, Action)) From {
+            }
+        End Get
+    End Property
+
+    Public Sub New()
+        Text = "ERP - Empresa " & Config.Empresa & " - Operador: " & Config.Usuario
+        Size = New Drawing.Size(640, 400)
+        Dim objMenu As New MenuStrip
+        For Each objEntrada In Entradas
+            Dim objEntradaAtual = objEntrada
+            Dim objGrupo As ToolStripMenuItem = objMenu.Items.OfType(Of ToolStripMenuItem).FirstOrDefault(Function(m) m.Text = objEntradaAtual.Item1)
+            If objGrupo Is Nothing Then
+                objGrupo = New ToolStripMenuItem(objEntradaAtual.Item1)
+                objMenu.Items.Add(objGrupo)
+            End If
+            objGrupo.DropDownItems.Add(objEntradaAtual.Item2, Nothing, Sub() sbAbrir(objEntradaAtual.Item3))
+        Next
+        objMenu.Items.Add(New ToolStripMenuItem("Sair", Nothing, Sub() Close()))
+        Controls.Add(objMenu)
+        MainMenuStrip = objMenu
+    End Sub
+
+    Private Sub sbAbrir(ByVal p_objAbrir As Action)
+        Try
+            p_objAbrir()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+End Class

@@ -20,6 +20,8 @@ Friend Class facFaturamentoTalrevel
                 Select Case p_enmTipoBanco
                     Case BancoDados.Dados.enmTipoBanco.SqlServer
                         fnConstruir = New repFaturamentoTalrevel_SqlServer(p_strServidor, p_strBanco, p_strUsuario, p_strSenha, p_intIdConexao)
+                    Case BancoDados.Dados.enmTipoBanco.MySql
+                        fnConstruir = New repFaturamentoTalrevel_MySql(p_strServidor, p_strBanco, p_strUsuario, p_strSenha, p_intIdConexao)
                     Case BancoDados.Dados.enmTipoBanco.Oracle
                     Case BancoDados.Dados.enmTipoBanco.Outro
                 End Select
@@ -27,6 +29,8 @@ Friend Class facFaturamentoTalrevel
                 Select Case p_enmTipoBanco
                     Case BancoDados.Dados.enmTipoBanco.SqlServer
                         fnConstruir = New repFaturamentoTalrevel_SqlServer(p_strServidor, p_strBanco, p_strUsuario, p_strSenha)
+                    Case BancoDados.Dados.enmTipoBanco.MySql
+                        fnConstruir = New repFaturamentoTalrevel_MySql(p_strServidor, p_strBanco, p_strUsuario, p_strSenha)
                     Case BancoDados.Dados.enmTipoBanco.Oracle
                 End Select
             End If

@@ -35,6 +35,7 @@ Friend Class repFaturamentoTalrevel_SqlServer
         End Try
     End Sub
     Public Overridable Function fnConsultaGrid(p_intEmpresa As Integer, p_intSeq As Integer, p_intcodcliente As Integer, p_strDataIni As String, p_strDataFim As String, p_intIdContrato As Integer, p_intNumNf As Integer, p_intTPMovOrigem As Integer, p_intTPMovDestino As Integer) As List(Of basFaturamentoTalrevelGrid) Implements IFaturamentoTalrevel.fnConsultaGrid
+        Dim lstParametros As New List(Of BancoDados.clsParametrosDados)
         Try
 
             Comando = "Select" & vbCrLf
@@ -58,6 +59,14 @@ Friend Class repFaturamentoTalrevel_SqlServer
             If p_intcodcliente <> Nothing Then
                 Comando = Comando & " And T1.CODFC = " & p_intcodcliente & vbCrLf
             End If
+            If p_intIdContrato <> Nothing Then
+                Comando = Comando & " And T2.IDCONTRATO = @IDCONTRATO" & vbCrLf
+                lstParametros.Add(New BancoDados.clsParametrosDados("@IDCONTRATO", p_intIdContrato))
+            End If
+            If p_intNumNf <> Nothing Then
+                Comando = Comando & " And T1.NUMNF = @NUMNF" & vbCrLf
+                lstParametros.Add(New BancoDados.clsParametrosDados("@NUMNF", p_intNumNf))
+            End If
             ' Both date strings must be non-Nothing, since Trim is called on them. A blank end is
             ' replaced by '00000000' or '99999999' so only the other side bounds the range. Both
             ' blank adds no date filter.
@@ -76,7 +85,7 @@ Friend Class repFaturamentoTalrevel_SqlServer
             Comando = Comando & " order by T2.DTEMISFAT desc"
 
 
-            Retorno = fnMontaRetornoGrid(objDados.fnExecutaComando(Comando))
+            Retorno = fnMontaRetornoGrid(objDados.fnExecutaComando(Comando, lstParametros))
         Catch ex As BancoDados.ExcecaoBancoDados
             ' A query with no rows comes back as an empty list. Any other database error is
             ' rethrown as a plain Exception carrying "code - message".

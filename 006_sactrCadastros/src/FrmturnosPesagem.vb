@@ -490,9 +490,9 @@ Public Class frmTurnosPesagem
                 For Each x As basADATBCTR_TURNOS_PESAGEM In RetornoConsulta
 
                     ' Column order must match the designer: code, description, start, end, then
-                    ' the hidden inclusion date and time. Each formatted value is cut to its first
-                    ' five characters, so a value shorter than five characters throws.
-                    dvgConsulta.Rows.Add(x.Codigo, x.Descricao, Globais.fnFormatarHora(x.Hrini).Substring(0, 5), Globais.fnFormatarHora(x.Hrfin).Substring(0, 5), Globais.fnFormatarData(x.Dtinc).Substring(0, 5), Globais.fnFormatarHora(x.Hrinc).Substring(0, 5))
+                    ' the hidden inclusion date and time. The two times shown are cut to their first
+                    ' five characters (HH:mm); the hidden inclusion stamp is kept whole.
+                    dvgConsulta.Rows.Add(x.Codigo, x.Descricao, Globais.fnFormatarHora(x.Hrini).Substring(0, 5), Globais.fnFormatarHora(x.Hrfin).Substring(0, 5), Globais.fnFormatarData(x.Dtinc), Globais.fnFormatarHora(x.Hrinc))
 
                 Next
 

@@ -264,10 +264,10 @@ Public Class frmCadastroTipoContrato
                 dados.Grpempresa = CInt(Config.IN_EmpresaOrigem)
             End If
 
-            ' This warning does not leave the method. A change still proceeds, while an insert is
-            ' held back by the description check in the else branch.
+            ' An empty description stops both the change and the insert.
             If Me.txtDescricao.Text = "" Then
                 MostraMsg.sbMsgOk("Preencha o campo!", "AVISO")
+                Exit Sub
             End If
             If Me.txtCodigo.Text <> "" Then
 
@@ -288,8 +288,8 @@ Public Class frmCadastroTipoContrato
 
                     MostraMsg.sbMsgOk("Registro alterado  com sucesso!", Config.Usuario)
                     RetornoConsulta = ConsultaCon.fnconsultacomwhere(dados)
-                    sbMontagrid()
                     sbLimparCampos()
+                    sbMontagrid()
                 End If
             Else
                 If (Me.txtDescricao.Text <> "") Then
@@ -307,8 +307,8 @@ Public Class frmCadastroTipoContrato
                         Me.cadContrato.sbPersistir(dados)
                         MostraMsg.sbMsgOk("Registro incluído com sucesso!", Config.Usuario)
                         RetornoConsulta = ConsultaCon.fnconsultacomwhere(dados)
-                        sbMontagrid()
                         sbLimparCampos()
+                        sbMontagrid()
                     End If
                 End If
 

@@ -303,14 +303,14 @@ Public Class frmGrpEmpresa
             Else
                 For Each IdxRegistro As basGRUPOCONTRATO In RetornoConsulta
                     ' Cells are added in the order code, description, creation date, creation
-                    ' time, update date, update time. The update path reads creation values back
-                    ' by position.
+                    ' time, update time, update date (the designer's column order). The update
+                    ' path reads creation values back by position.
                     Me.dgvconsulta.Rows.Add(New Object() {IdxRegistro.Idgrupocontrato,
                                                       IdxRegistro.Descricao,
                                                       Globais.fnFormatarData(IdxRegistro.Datainc),
                                                       Globais.fnFormatarHora(IdxRegistro.Horainc),
-                                                      Globais.fnFormatarData(IdxRegistro.Dataatu),
-                                                      Globais.fnFormatarHora(IdxRegistro.Horaatu)})
+                                                      Globais.fnFormatarHora(IdxRegistro.Horaatu),
+                                                      Globais.fnFormatarData(IdxRegistro.Dataatu)})
                 Next
             End If
         Catch ex As Exception

@@ -252,12 +252,14 @@ Public Class negsatbcad_cl_rel
         End Try
     End Sub
     ''' <summary>
-    ''' Takes only the key. The repository decides which status value is written.
+    ''' Takes only the key. The repository decides which status value is written. A client
+    ''' with no row has nothing to mark: the "23" (no rows) failure is not an error here.
     ''' </summary>
     Public Sub sbAlterarStatusCalces(p_intEmpresa As Integer, p_intCodCliente As Integer)
         Try
             objRepositorio.sbAlterarStatusCalces(p_intEmpresa, p_intCodCliente)
         Catch ex As Exception
+            If ex.Message.StartsWith("23/") Then Return
             Throw ex
         End Try
     End Sub

@@ -322,7 +322,7 @@ Friend Class repADATBCTR_TURNOS_PESAGEM_SqlServer
     ''' <summary>
     ''' Asks the stored procedure saspglo_hdr for the next shift number.
     ''' </summary>
-    Public Function fnHDR() As String Implements IADATBCTR_TURNOS_PESAGEM.fnHDR
+    Public Overridable Function fnHDR() As String Implements IADATBCTR_TURNOS_PESAGEM.fnHDR
 
         Dim str_prox_id As Integer
 
@@ -333,7 +333,7 @@ Friend Class repADATBCTR_TURNOS_PESAGEM_SqlServer
             Comando = "saspglo_hdr"
             Comando += " 0, "
             Comando += " 0, "
-            Comando += "' IDTURNO'"
+            Comando += "'IDTURNO'"
 
             ' Reads column Prox_val from the first row of the first table.
             str_prox_id = objDados.fnExecutaComando(Comando).Tables(0).Rows(0).Item("Prox_val").ToString.Trim

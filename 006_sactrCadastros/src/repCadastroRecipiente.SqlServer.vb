@@ -443,7 +443,7 @@ Friend Class repCadastroRecipiente_SqlServer
         Return True
     End Function
 
-    Public Function fnConsultaExtendido(Empresa As Integer, Codigo As String, Desc As String) As List(Of basCadastroRecipienteExtendido) Implements ICadastroRecipiente.fnConsultaExtendido
+    Public Overridable Function fnConsultaExtendido(Empresa As Integer, Codigo As String, Desc As String) As List(Of basCadastroRecipienteExtendido) Implements ICadastroRecipiente.fnConsultaExtendido
         Try
             ' fnMontaRetornoExtendido reads the aliased values by these alias names. It reads the
             ' remaining container fields by their own column names from the * part, so renaming a

@@ -86,4 +86,37 @@ Friend Class repCadastroRecipiente_MySql
 
     End Function
 
+    ''' <summary>
+    ''' O MariaDB não aceita o * solto depois de outras colunas; aqui ele vem qualificado (MAT.*, REC.*).
+    ''' </summary>
+    Public Overrides Function fnConsultaExtendido(Empresa As Integer, Codigo As String, Desc As String) As List(Of basCadastroRecipienteExtendido)
+        Try
+            Dim objParametros As New List(Of BancoDados.clsParametrosDados) From {New BancoDados.clsParametrosDados("@empresa", Empresa)}
+            Comando = "SELECT REC.CODIGO as recCOD, MAT.CodItem as matCOD, REC.DESCRICAO as recDESC, MAT.Dispon matDISP,"
+            Comando &= " MAT.QtdItAtu as matQTD, MAT.PrcItem as matVAL, MAT.PercIsen as matPercIsen, MAT.*, REC.*"
+            Comando &= " FROM TBMAT as MAT INNER JOIN ADATBCTR_PROREC as REC"
+            Comando &= " ON MAT.CodItem = REC.CODIGO AND MAT.CodItem = REC.CODIGO_BARRA"
+            Comando &= " WHERE MAT.Empresa = @empresa"
+            If Codigo <> "" Then
+                Comando &= " AND REC.CODIGO = @codigo"
+                objParametros.Add(New BancoDados.clsParametrosDados("@codigo", Codigo))
+            End If
+            If Desc <> "" Then
+                Comando &= " AND REC.DESCRICAO like @desc"
+                objParametros.Add(New BancoDados.clsParametrosDados("@desc", "%" & Desc & "%"))
+            End If
+            Comando &= " ORDER BY MAT.CodItem "
+
+            Return fnMontaRetornoExtendido(objDados.fnExecutaComando(Comando, objParametros))
+        Catch ex As BancoDados.ExcecaoBancoDados
+            If ex.Codigo = BancoDados.ExcecaoBancoDados.enmCodigoExecao.ConsultaVazia Then
+                Return New List(Of basCadastroRecipienteExtendido)
+            Else
+                Throw New Exception(CInt(ex.Codigo) & " - " & ex.Mensagem)
+            End If
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+
 End Class

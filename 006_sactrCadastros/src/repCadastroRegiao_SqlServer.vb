@@ -275,7 +275,7 @@ Friend Class repCadastroRegiao_SqlServer
             Comando = Comando & " From"
             Comando = Comando & " ADATBCTR_LOCALID"
             Comando = Comando & " WHERE GRPEMPRESA = " & p_obj.Grpempresa
-            Comando = Comando & "AND EMPRESA = " & p_obj.Empresa
+            Comando = Comando & " AND EMPRESA = " & p_obj.Empresa
             Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando))
         Catch ex As BancoDados.ExcecaoBancoDados
             If ex.Codigo = BancoDados.ExcecaoBancoDados.enmCodigoExecao.ConsultaVazia Then
@@ -327,7 +327,7 @@ Friend Class repCadastroRegiao_SqlServer
     ''' Reads the next value of the IDLOCALIDADE counter from procedure saspglo_hdr and returns it
     ''' as text. The value comes from column Prox_val of the first row.
     ''' </summary>
-    Public Function fnHdr() As String Implements ICadastroRegiao.fnHdr
+    Public Overridable Function fnHdr() As String Implements ICadastroRegiao.fnHdr
         Dim Retorno As Integer
         Try
             Comando = "saspglo_hdr"

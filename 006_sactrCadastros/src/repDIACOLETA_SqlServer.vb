@@ -233,7 +233,7 @@ Friend Class repDIACOLETA_SqlServer
     ''' Runs saspglo_hdr for 'IDDIACOLETA' and returns the first row's Prox_val as text. A
     ''' Prox_val that is not numeric makes CInt throw.
     ''' </summary>
-    Public Function fnHDR() As String Implements IDIACOLETA.fnHDR
+    Public Overridable Function fnHDR() As String Implements IDIACOLETA.fnHDR
 
         Dim mintProx_Val As Integer
         Try

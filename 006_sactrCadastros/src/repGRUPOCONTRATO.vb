@@ -156,7 +156,7 @@ Friend Class repGRUPOCONTRATO_SqlServer
         Return Retorno
     End Function
 
-    Public Function fnHDR() As String Implements IGRUPOCONTRATO.fnHDR
+    Public Overridable Function fnHDR() As String Implements IGRUPOCONTRATO.fnHDR
         Dim p_intRetorno As Integer
 
         Try
@@ -483,6 +483,18 @@ Friend Class repGRUPOCONTRATO_MySql
 
         Return Retorno
     End Function
+    ''' <summary>
+    ''' MariaDB só executa o procedimento saspglo_hdr com CALL (a base envia a forma T-SQL).
+    ''' </summary>
+    Public Overrides Function fnHDR() As String
+        Try
+            Comando = "CALL saspglo_hdr(0, 0, @chave)"
+            Return objDados.fnExecutaComando(Comando, New List(Of BancoDados.clsParametrosDados) From {New BancoDados.clsParametrosDados("@chave", "IDGRUPOCONTRATO")}).Tables(0).Rows(0).Item("Prox_val").ToString.Trim
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+
 End Class
 
 ''' <summary>

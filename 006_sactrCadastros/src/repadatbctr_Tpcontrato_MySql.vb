@@ -115,4 +115,16 @@ Friend Class repadatbctr_Tpcontrato_MySql
 
 #End Region
 
+    ''' <summary>
+    ''' MariaDB só executa o procedimento saspglo_hdr com CALL (a base envia a forma T-SQL).
+    ''' </summary>
+    Public Overrides Function fnHDR() As String
+        Try
+            Comando = "CALL saspglo_hdr(0, 0, @chave)"
+            Return objDados.fnExecutaComando(Comando, New List(Of BancoDados.clsParametrosDados) From {New BancoDados.clsParametrosDados("@chave", "IDTPCONTRATO")}).Tables(0).Rows(0).Item("Prox_val").ToString.Trim
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+
 End Class

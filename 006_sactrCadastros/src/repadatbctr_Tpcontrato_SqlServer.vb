@@ -221,7 +221,7 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
     ''' <summary>
     ''' Retorna o próximo número disponível para utilização para o campo codigo
     ''' </summary>
-    Public Function fnHDR() As String Implements Iadatbctr_Tpcontrato.fnHDR
+    Public Overridable Function fnHDR() As String Implements Iadatbctr_Tpcontrato.fnHDR
         Try
             ' Calls the stored procedure saspglo_hdr with the arguments 0, 0 and 'IDTPCONTRATO'.
             Comando = "saspglo_hdr"

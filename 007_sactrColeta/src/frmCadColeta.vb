@@ -151,10 +151,6 @@ Public Class frmCadColeta
     Private Sub frmCadColeta_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
         Try
 
-            If (e.KeyCode = Keys.A AndAlso e.Modifiers = Keys.Control) Then
-                sbCadContrato()
-            End If
-
 
         Catch ex As Exception
             sa_glo_Componentes.MostraMsg.sbMsgErro(ex, Configuracao.Config.Usuario)

@@ -706,8 +706,8 @@ Public Class frmItemsdaColeta
                     objItemColeta = objListaItems.Find(Function(p) p.Coditem = txtCodigo.Text)
                     objItemColeta.Status = cboStatus.SelectedIndex
                     ' A blank autoclave box is stored as 0.
-                    objItemColeta.Valautoclave = CDbl(IIf(txtAutoClave.Text = "", 0, txtAutoClave.Text.Replace(",", ".")))
-                    objItemColeta.Valincineracao = CDbl(txtIncinerada.Text.Replace(",", "."))
+                    objItemColeta.Valautoclave = CDbl(IIf(txtAutoClave.Text = "", 0, txtAutoClave.Text))
+                    objItemColeta.Valincineracao = CDbl(txtIncinerada.Text)
                     objItemColeta.Valtotal = CDbl(txtValorTotal.Text)
                     objItemColeta.Qtdminima = CDbl(txtQtdMinima.Text)
                     objItemColeta.Qtdmat = CDbl(txtQtdColetada.Text)

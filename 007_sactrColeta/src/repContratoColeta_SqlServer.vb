@@ -446,8 +446,8 @@ Friend Class repContratoColeta_SqlServer
 
     End Function
 
-    Function fnhdr() As String Implements IContratoColeta.fnhdr
-        Dim strRetorno As Integer
+    Overridable Function fnhdr() As String Implements IContratoColeta.fnhdr
+        Dim strRetorno As String
 
         Try
 

@@ -113,7 +113,7 @@ Public Class ImpressaoServer
 
                     Dim ordem As basOrdemServico = New basOrdemServico(Xml.Linq.XDocument.Parse(p_strXmlEntrada))
 
-                    Me.objNegocio.sbGerarPDFOrdemServico(ordem, "C:\Users\Administrator\Desktop\a.pdf")
+                    Call New negRelatorioOrdemServico().sbImprimir(ordem, lngVisualizar)
 
                     xmlSaida.<RETORNO>.<SITUACAO>.Value = "00"
                     xmlSaida.<RETORNO>.<MENSAGEM>.Value = "Impressão Ok."
@@ -288,8 +288,8 @@ Public Class ImpressaoServer
 
                     Dim Lista As New List(Of basTermodeDevolucao)()
 
-                    For i As Integer = 0 To termosDevolucao.Elements("DADOS").Count - 1
-                        Lista.Add(New basTermodeDevolucao(New Xml.Linq.XDocument(termosDevolucao.Elements("DADOS")(i).Elements)))
+                    For i As Integer = 0 To termosDevolucao.Elements("DADOS").Elements("TermodeDevolucao").Count - 1
+                        Lista.Add(New basTermodeDevolucao(New Xml.Linq.XDocument(termosDevolucao.Elements("DADOS").Elements("TermodeDevolucao")(i))))
                     Next
 
                     Me.objNegocio.sbGerarPDFTermodeDevolucao(Lista, p_strCaminho)

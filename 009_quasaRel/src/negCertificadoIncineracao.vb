@@ -72,8 +72,8 @@ Public Class negCertificadoIncineracao
             With objImpressao.Configuracao
                 .Preview = False
                 .ExibeDialogo = True
-                .Orientacao = basConfiguracao.enmOrientacao.Retrato
-                ' 297 x 210 is A4 in portrait, matching Retrato above.
+                .Orientacao = basConfiguracao.enmOrientacao.Paisagem
+                ' 297 x 210 is A4, laid on its side by Paisagem above.
                 .Tamanho.Altura = 297
                 .Tamanho.Largura = 210
                 .BordaEsquerda = CONST_BordaEsquerda

@@ -455,7 +455,7 @@ Public Class negRelatorioCacambasRetiradas
                 lstDadosPagina.Last.sbAdicionaValorAColuna("TXPONTOCOLETA", p_objCacambasRetiradas.Dados(intI).txPontoColeta)
                 lstDadosPagina.Last.sbAdicionaValorAColuna("TXNROTA", p_objCacambasRetiradas.Dados(intI).txNrota)
                 ' The stored route date goes through fnConverterData and is printed as dd/MM/yyyy.
-                lstDadosPagina.Last.sbAdicionaValorAColuna("TXDTROTA", Globais.fnConverterData(p_objCacambasRetiradas.Dados(intI).txDtRota).ToString("dd/MM/yyyy"))
+                lstDadosPagina.Last.sbAdicionaValorAColuna("TXDTROTA", CDate(Globais.fnConverterData(p_objCacambasRetiradas.Dados(intI).txDtRota)).ToString("dd/MM/yyyy"))
                 intLinha += 1
             Next
 

@@ -79,8 +79,8 @@ Public Class negRelatorioCertificadoGarbebexCompleto
             ' preview alike.
             objImpressao.Configuracao.Preview = p_blnVisualizar
             objImpressao.Configuracao.ExibeDialogo = True
-            objImpressao.Configuracao.Orientacao = basConfiguracao.enmOrientacao.Vertical
-            ' 297 by 210 in portrait is the A4 size when read in millimetres.
+            objImpressao.Configuracao.Orientacao = basConfiguracao.enmOrientacao.Paisagem
+            ' 297 by 210 is the A4 size when read in millimetres, laid on its side by Paisagem.
             objImpressao.Configuracao.Tamanho.Altura = 297
             objImpressao.Configuracao.Tamanho.Largura = 210
             objImpressao.Configuracao.BordaEsquerda = CONST_BordaEsquerda
@@ -330,9 +330,7 @@ Public Class negRelatorioCertificadoGarbebexCompleto
 
         Try
             Dim objPagina As New basDadoPagina
-            ' Every page gets this same single text. The barcode added in fnMontaDados is the only
-            ' thing that differs between pages.
-            objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, -6, -6, "Teste", FontStyle.Regular, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
+            ' The barcode added in fnMontaDados is the only thing that differs between pages.
             Return objPagina
         Catch excErro As Exception
             Throw excErro

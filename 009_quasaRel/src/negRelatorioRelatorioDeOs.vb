@@ -131,7 +131,7 @@ Public Class negRelatorioRelatorioDeOs
             With objRtn.Configuracao
                 .Preview = p_blnVisualizar
                 .ExibeDialogo = True
-                .Orientacao = basConfiguracao.enmOrientacao.Retrato
+                .Orientacao = basConfiguracao.enmOrientacao.Paisagem
                 .Tamanho.Altura = 297
                 .Tamanho.Largura = 210
                 .BordaEsquerda = CONST_BordaEsquerda

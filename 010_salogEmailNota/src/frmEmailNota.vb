@@ -402,6 +402,7 @@ Public Class frmEmailNota
                             objbl.Dados.First.ValorDocumentoRecibo = fnFormataValor(CDbl(objbl.Dados.First.ValorDocumentoRecibo.Replace("R$", "")), 2)
 
                             Sigle = "C:\Elroro\Boleto\"
+                            Directory.CreateDirectory(Sigle)
                             ' The file name is the receipt number (slashes become "_", dots
                             ' dropped) followed by the payer name (trimmed; ".", "-", "/" and "\"
                             ' removed). For "123/1" and "Cliente S.A." this gives
@@ -452,14 +453,16 @@ Public Class frmEmailNota
                             MailConfig.Tipo = "SMTP"
                             Dim strCorpoEmail As String = objMensagemEmail.Corpoemail & vbCrLf & vbCrLf & vbCrLf & objMensagemEmail.Assinatura
                             blnEnviado = objEmail.fnEnviarEmail(MailConfig, Listanf.First.Email1, item.Cliente, objMensagemEmail.Assunto, strCorpoEmail, objEmailArq)
+                            If blnEnviado Then
                             item.Hora = fnConverterHora(Now)
                             ' The date comes from dtHoraInicio, so every record in one batch gets
                             ' the batch start date, while the hour is taken per record.
                             item.Data = fnConverterData(dtHoraInicio)
-                            ' The record is updated after each send attempt. blnEnviado keeps only
-                            ' the last record's result.
+                            ' The record is updated only when its send succeeded. blnEnviado keeps
+                            ' only the last record's result.
                             item.Enviado = "Enviado"
                             Me.negConsultaEmailNota.sbAlterar(item, Config.Empresa)
+                            End If
                         Next
                     Else
 

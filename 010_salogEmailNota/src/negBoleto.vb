@@ -9,7 +9,7 @@ Public Class negBoleto
                                              ByVal p_strIdTitulo As String) As basBoletoSimples
 
         Try
-            Dim objRepositorio As New repBoleto
+            Dim objRepositorio As repBoleto = facBoleto.fnConstruir()
             Dim objBoleto As New basBoletoSimples
             objBoleto = objRepositorio.fnGererBoleto(p_intEmpresa, p_strIdTitulo)
 
@@ -35,7 +35,7 @@ Public Class negBoleto
                     objBoleto.Dados.First.CodigoBanco2 = objBoleto.Dados.First.CodigoBanco
 
                 ElseIf objBoleto.Dados.First.CodigoBanco.Trim.Contains("001") Then
-                    objBoleto.Cabecalho.Banco = basCabecalhoBoletoSimples.enm_Bancos.BancoBrasil
+                    objBoleto.Cabecalho.Banco = basCabecalhoBoletoSimples.enm_Bancos.BancoDoBrasil
                     objBoleto.Dados.First.LocalPagamento = "PAGAR PREFERENCIALMENTE NO BANCO DO BRASIL"
 
                     objBoleto.Dados.First.CodigoBanco = objBoleto.Dados.First.CodigoBanco.Trim & "-9"

@@ -16,60 +16,9 @@ Public Class repBoleto
             ' cannot choose it.
             Dim objDados As New Dados()
             Dim dtsLista As New DataSet
-            Dim strComando As String
             Dim retorno As New quasaRel.basBoletoSimples
 
-            strComando = "SELECT " & vbNewLine
-            strComando &= " T2.CNPJCPF AS 'CNPJ_EMPRESA'," & vbNewLine
-            strComando &= " T2.RAZSOCIAL AS 'RAZSOCIAL_EMPRESA'," & vbNewLine
-            ' CONVERT is needed because + with a number would try arithmetic instead of
-            ' concatenation. The "'" & "'" pair puts an empty literal '' after 'CEP:'. Any
-            ' NULL part makes the whole address NULL.
-            strComando &= " RTRIM(LTRIM(T2.ENDERECO)) + ', ' + CONVERT(VARCHAR,T2.NUMERO) + ' - ' + RTRIM(LTRIM(T2.BAIRRO)) + ' - ' + 'CEP:' + '" & "'" & " + RTRIM(LTRIM(T2.CEP)) + ' - ' + RTRIM(LTRIM(T2.CIDADE)) + ' / ' + T2.UF AS 'ENDERECO_EMPRESA'," & vbNewLine
-            strComando &= " T3.CNPJCPF AS 'CNPJCPF_CLIENTE'," & vbNewLine
-            strComando &= " T3.RAZSOCIAL AS 'RAZSOCIAL_CLIENTE'," & vbNewLine
-            strComando &= " RTRIM(LTRIM(T3.ENDERECO)) + ', ' + CONVERT(VARCHAR,T3.NUMERO) + ' - ' + RTRIM(LTRIM(T3.BAIRRO)) + ' - ' + 'CEP:' + '" & "'" & " + RTRIM(LTRIM(T3.CEP)) + ' - ' + RTRIM(LTRIM(T3.CIDADE)) + ' / ' + T3.UF AS 'ENDERECO_CLIENTE', " & vbNewLine
-            strComando &= " T5.CODBCO, " & vbNewLine
-            strComando &= " T4.LINHADIG," & vbNewLine
-            strComando &= " T4.CODBARRA," & vbNewLine
-            strComando &= " T4.DTVENC," & vbNewLine
-            strComando &= " T5.CODAGE," & vbNewLine
-            strComando &= " T5.DIGAGE," & vbNewLine
-            strComando &= " T5.CODCTA," & vbNewLine
-            strComando &= " T5.DIGCTA," & vbNewLine
-            strComando &= " T4.NOSSONUM," & vbNewLine
-            ' The net value is selected under two aliases, one for the unit value and one for
-            ' the document value.
-            strComando &= " T4.VALORLIQUIDO AS 'VALOR_UNITARIO'," & vbNewLine
-            strComando &= " T4.VALORLIQUIDO AS 'VALOR_DOCUMENTO'," & vbNewLine
-            strComando &= " T1.VALDESC," & vbNewLine
-            strComando &= " T6.VALMORA," & vbNewLine
-            strComando &= " T1.DTEMISS AS 'DATA_DOCUMENTO'," & vbNewLine
-            strComando &= " T1.VALOUTACR, " & vbNewLine
-            strComando &= " T1.NUMTITULO AS 'NUMDOC'," & vbNewLine
-            strComando &= " 'N' AS 'ACEITE'," & vbNewLine
-            strComando &= " T4.DTEMISS AS 'DATA_PROCESSAMENTO'," & vbNewLine
-            strComando &= " T6.CARTEIRA," & vbNewLine
-            strComando &= " T6.MENSAGEM AS 'INSTRUCAO'," & vbNewLine
-            strComando &= " t6.Especie,"
-            ' Builds the beneficiary code as agency-digit/account-digit, e.g. 1234-5/67890-1.
-            ' This only works if all four columns are text.
-            strComando &= " T5.CodAge + '-' + T5.DigAge + '/' + T5.CodCta +  '-' + T5.DigCta AS 'CODCEDENTE'" & vbNewLine
-
-            strComando &= " FROM" & vbNewLine
-            strComando &= " SATBFIN_TITULO T1 " & vbNewLine
-            ' The company comes from a subquery, which must return at most one row, or SQL
-            ' Server raises an error.
-            strComando &= " INNER JOIN SATBCAD_UNICO T2 ON T2.CODCADUNI = (SELECT CODCADUNI FROM SATBCAD_EMPRES WHERE EMPRESA = '" & fnEscapaSql(p_strEmpresa) & "')" & vbNewLine
-            strComando &= " INNER JOIN SATBCAD_UNICO T3 ON T3.CODCADUNI = T1.CODCADUNI" & vbNewLine
-            strComando &= " INNER JOIN SATBFIN_BOLETO T4 ON T4.IDTITULO = T1.IDTITULO" & vbNewLine
-            ' T5 and T6 both join on IDBANCO. Several T6 rows for one account would multiply
-            ' the rows, and only the first is read.
-            strComando &= " INNER JOIN SATBCAD_BANCO T5 ON T5.IDCONTABAN = T1.IDBANCO" & vbNewLine
-            strComando &= " INNER JOIN SATBCAD_BANCO_COM T6 ON T6.IDCONTABAN = T1.IDBANCO" & vbNewLine
-            strComando &= " WHERE T1.IDTITULO = '" & fnEscapaSql(p_strIdTitulo) & "'"
-
-            dtsLista = objDados.fnExecutaComando(strComando)
+            dtsLista = fnConsultaBoleto(objDados, p_strIdTitulo, p_strEmpresa)
 
             ' PagadorSacador and PagadorPagador both hold the client's name followed by the
             ' formatted CPF or CNPJ.
@@ -116,6 +65,65 @@ Public Class repBoleto
         Catch ee As Exception
             Throw ee
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Reads the one row of the slip: title, company, client, slip record and bank account.
+    ''' </summary>
+    Protected Overridable Function fnConsultaBoleto(ByVal objDados As Dados, ByVal p_strIdTitulo As String, ByVal p_strEmpresa As String) As DataSet
+        Dim strComando As String
+
+        strComando = "SELECT " & vbNewLine
+        strComando &= " T2.CNPJCPF AS 'CNPJ_EMPRESA'," & vbNewLine
+        strComando &= " T2.RAZSOCIAL AS 'RAZSOCIAL_EMPRESA'," & vbNewLine
+        ' CONVERT is needed because + with a number would try arithmetic instead of
+        ' concatenation. The "'" & "'" pair puts an empty literal '' after 'CEP:'. Any
+        ' NULL part makes the whole address NULL.
+        strComando &= " RTRIM(LTRIM(T2.ENDERECO)) + ', ' + CONVERT(VARCHAR,T2.NUMERO) + ' - ' + RTRIM(LTRIM(T2.BAIRRO)) + ' - ' + 'CEP:' + '" & "'" & " + RTRIM(LTRIM(T2.CEP)) + ' - ' + RTRIM(LTRIM(T2.CIDADE)) + ' / ' + T2.UF AS 'ENDERECO_EMPRESA'," & vbNewLine
+        strComando &= " T3.CNPJCPF AS 'CNPJCPF_CLIENTE'," & vbNewLine
+        strComando &= " T3.RAZSOCIAL AS 'RAZSOCIAL_CLIENTE'," & vbNewLine
+        strComando &= " RTRIM(LTRIM(T3.ENDERECO)) + ', ' + CONVERT(VARCHAR,T3.NUMERO) + ' - ' + RTRIM(LTRIM(T3.BAIRRO)) + ' - ' + 'CEP:' + '" & "'" & " + RTRIM(LTRIM(T3.CEP)) + ' - ' + RTRIM(LTRIM(T3.CIDADE)) + ' / ' + T3.UF AS 'ENDERECO_CLIENTE', " & vbNewLine
+        strComando &= " T5.CODBCO, " & vbNewLine
+        strComando &= " T4.LINHADIG," & vbNewLine
+        strComando &= " T4.CODBARRA," & vbNewLine
+        strComando &= " T4.DTVENC," & vbNewLine
+        strComando &= " T5.CODAGE," & vbNewLine
+        strComando &= " T5.DIGAGE," & vbNewLine
+        strComando &= " T5.CODCTA," & vbNewLine
+        strComando &= " T5.DIGCTA," & vbNewLine
+        strComando &= " T4.NOSSONUM," & vbNewLine
+        ' The net value is selected under two aliases, one for the unit value and one for
+        ' the document value.
+        strComando &= " T4.VALORLIQUIDO AS 'VALOR_UNITARIO'," & vbNewLine
+        strComando &= " T4.VALORLIQUIDO AS 'VALOR_DOCUMENTO'," & vbNewLine
+        strComando &= " T1.VALDESC," & vbNewLine
+        strComando &= " T6.VALMORA," & vbNewLine
+        strComando &= " T1.DTEMISS AS 'DATA_DOCUMENTO'," & vbNewLine
+        strComando &= " T1.VALOUTACR, " & vbNewLine
+        strComando &= " T1.NUMTITULO AS 'NUMDOC'," & vbNewLine
+        strComando &= " 'N' AS 'ACEITE'," & vbNewLine
+        strComando &= " T4.DTEMISS AS 'DATA_PROCESSAMENTO'," & vbNewLine
+        strComando &= " T6.CARTEIRA," & vbNewLine
+        strComando &= " T6.MENSAGEM AS 'INSTRUCAO'," & vbNewLine
+        strComando &= " t6.Especie,"
+        ' Builds the beneficiary code as agency-digit/account-digit, e.g. 1234-5/67890-1.
+        ' This only works if all four columns are text.
+        strComando &= " T5.CodAge + '-' + T5.DigAge + '/' + T5.CodCta +  '-' + T5.DigCta AS 'CODCEDENTE'" & vbNewLine
+
+        strComando &= " FROM" & vbNewLine
+        strComando &= " SATBFIN_TITULO T1 " & vbNewLine
+        ' The company comes from a subquery, which must return at most one row, or SQL
+        ' Server raises an error.
+        strComando &= " INNER JOIN SATBCAD_UNICO T2 ON T2.CODCADUNI = (SELECT CODCADUNI FROM SATBCAD_EMPRES WHERE EMPRESA = '" & fnEscapaSql(p_strEmpresa) & "')" & vbNewLine
+        strComando &= " INNER JOIN SATBCAD_UNICO T3 ON T3.CODCADUNI = T1.CODCADUNI" & vbNewLine
+        strComando &= " INNER JOIN SATBFIN_BOLETO T4 ON T4.IDTITULO = T1.IDTITULO" & vbNewLine
+        ' T5 and T6 both join on IDBANCO. Several T6 rows for one account would multiply
+        ' the rows, and only the first is read.
+        strComando &= " INNER JOIN SATBCAD_BANCO T5 ON T5.IDCONTABAN = T1.IDBANCO" & vbNewLine
+        strComando &= " INNER JOIN SATBCAD_BANCO_COM T6 ON T6.IDCONTABAN = T1.IDBANCO" & vbNewLine
+        strComando &= " WHERE T1.IDTITULO = '" & fnEscapaSql(p_strIdTitulo) & "'"
+
+        Return objDados.fnExecutaComando(strComando)
     End Function
 
     ''' <summary>

@@ -191,8 +191,8 @@ Friend Class repConsultaEmailNota_SqlServer
         Try
             Comando = "Update TBDOCNE Set"
             Comando += " EmailEnv = '" + Replace(p_ConsultaEmailNota.Enviado, "'", "''") + "',"
-            Comando += " DataEmail = " + p_ConsultaEmailNota.Data + ","
-            Comando += " HoraEmail = " + p_ConsultaEmailNota.Hora + ","
+            Comando += " DataEmail = '" + Replace(p_ConsultaEmailNota.Data, "'", "''") + "',"
+            Comando += " HoraEmail = '" + Replace(p_ConsultaEmailNota.Hora, "'", "''") + "',"
             Comando = Comando.Substring(0, Comando.Length - 1)
             Comando += " Where"
             Comando += " Seq = '" + Replace(p_ConsultaEmailNota.Documento, "'", "''") + "'"

@@ -65,5 +65,45 @@ Friend Class repNfProdutos_MySql
         Return Retorno
     End Function
 
+    ''' <summary>
+    ''' MariaDB form of the items: concat joins the "Observação: " text, which + turns into 0 there;
+    ''' the keys go as parameters.
+    ''' </summary>
+    Public Overrides Function fnConsulta01(ByVal p_intEmpresa As Int32, ByVal p_NumNota As String) As List(Of basNfProdutos)
+        Try
+            Dim objParametros As New List(Of BancoDados.clsParametrosDados)
+            Comando = "Select" & vbNewLine
+            Comando &= " 'SIM' as 'Tributavel'," & vbNewLine
+            Comando &= " rtrim(ltrim(DSCMAT)) as 'Discriminacao'," & vbNewLine
+            Comando &= " QTDMAT," & vbNewLine
+            Comando &= " VALUNIT," & vbNewLine
+            Comando &= " VALTOTAL" & vbNewLine
+            Comando &= " From" & vbNewLine
+            Comando &= " tbdocit" & vbNewLine
+            Comando &= " Where" & vbNewLine
+            Comando &= " empresa = @Empresa and seq = @Seq" & vbNewLine
+            Comando &= " union all" & vbNewLine
+            Comando &= "Select" & vbNewLine
+            Comando &= " '' as 'Tributavel'," & vbNewLine
+            Comando &= " concat('Observação: ', rtrim(ltrim(OBS))) as 'Discriminacao'," & vbNewLine
+            Comando &= " 0 as 'QTDMAT'," & vbNewLine
+            Comando &= " 0 as 'VALUNIT'," & vbNewLine
+            Comando &= " 0 as 'VALTOTAL'" & vbNewLine
+            Comando &= " From tbdoc where empresa = @Empresa and seq = @Seq" & vbNewLine
+            objParametros.Add(New BancoDados.clsParametrosDados("@Empresa", p_intEmpresa))
+            objParametros.Add(New BancoDados.clsParametrosDados("@Seq", p_NumNota))
+
+            Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando, objParametros))
+        Catch ee As BancoDados.ExcecaoBancoDados
+            If ee.Codigo = BancoDados.ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
+                Retorno = New List(Of basNfProdutos)
+            Else
+                Throw New Exception(ee.Codigo & " - " & ee.Mensagem)
+            End If
+        End Try
+
+        Return Retorno
+    End Function
+
 #End Region
 End Class

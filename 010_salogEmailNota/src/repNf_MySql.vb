@@ -128,5 +128,91 @@ Friend Class repNf_MySql
         Return Retorno
     End Function
 
+    ''' <summary>
+    ''' MariaDB form of the invoice header: concat builds the two phone numbers, which + turns into
+    ''' numbers there; the keys go as parameters.
+    ''' </summary>
+    Public Overrides Function fnConsulta01(ByVal p_NumEmpresa As String, ByVal p_NumDoc As String) As List(Of basNf)
+        Try
+            Dim objParametros As New List(Of clsParametrosDados)
+            Comando = "select" & vbCrLf
+            Comando += " dne.DataNFE as DataEmissao," & vbCrLf
+            Comando += " dne.HoraNFE as HoraEmissao," & vbCrLf
+            Comando += " left(dne.datanfe,6) as 'Competencia'," & vbCrLf
+            Comando += " dne.NumNfe as 'NumNFSe'," & vbCrLf
+            Comando += " dne.NumProOK as 'CodigoVerificacao'," & vbCrLf
+            Comando += " dne.NumNF as 'NumRPS'," & vbCrLf
+            Comando += " dne.SerieNF as 'SerieRPS'," & vbCrLf
+            Comando += " 1 as 'Tipo'," & vbCrLf
+            Comando += " doc.VALTOTNOTA," & vbCrLf
+            Comando += " Case when dnf.ValRetISS > 0 then 1 else 2 end as IssRetido," & vbCrLf
+            Comando += " dnf.ValISS," & vbCrLf
+            Comando += " dnf.BaseISS," & vbCrLf
+            Comando += " dnf.aliqiss," & vbCrLf
+            Comando += " doc.ValTotNota-dnf.ValRetCofins-dnf.ValRetPis-dnf.ValRetIR-dnf.ValRetCSLL-dnf.ValRetINSS-dnf.ValRetISS as 'ValorLiquidoNFSe'," & vbCrLf
+            Comando += " dnf.ValRetPis," & vbCrLf
+            Comando += " dnf.ValRetCofins," & vbCrLf
+            Comando += " dnf.ValRetINSS," & vbCrLf
+            Comando += " dnf.ValRetIR," & vbCrLf
+            Comando += " dnf.ValRetCSLL," & vbCrLf
+            Comando += " 0 as 'Deducoes'," & vbCrLf
+            Comando += " dnf.PerRetPis," & vbCrLf
+            Comando += " dnf.PerRetCofins," & vbCrLf
+            Comando += " dnf.PerRetINSS," & vbCrLf
+            Comando += " dnf.PerRetIR," & vbCrLf
+            Comando += " dnf.PerRetCSLL," & vbCrLf
+            Comando += " dnf.PerRetISS," & vbCrLf
+            Comando += " dnf.ValRetISS," & vbCrLf
+            Comando += " pnf.CodCNAE," & vbCrLf
+            Comando += " cne.Descricao," & vbCrLf
+            Comando += " par.cgc as 'CNPJ'," & vbCrLf
+            Comando += " RTRIM(LTRIM(par.inscmun)) as InscMunicipal," & vbCrLf
+            Comando += " par.RazSocial as 'RazSocialEmpresa'," & vbCrLf
+            Comando += " par.Endereco as 'EnderecoEmpresa'," & vbCrLf
+            Comando += " par.Numero as 'NumeroEmpresa'," & vbCrLf
+            Comando += " par.complemento as 'complementoEmpresa'," & vbCrLf
+            Comando += " par.Bairro as 'BairroEmpresa'," & vbCrLf
+            Comando += " par.Cidade as 'CidadeEmpresa'," & vbCrLf
+            Comando += " par.UF as 'UFEmpresa'," & vbCrLf
+            Comando += " par.CEP as 'CEPEmpresa'," & vbCrLf
+            Comando += " par.InscRedCom," & vbCrLf
+            Comando += " concat('(', rtrim(ltrim(par.DDD1)), ')', substring(rtrim(ltrim(par.Telefone1)),1,4), '-', substring(rtrim(ltrim(par.Telefone1)),5,4)) as 'telefoneEmpresa'," & vbCrLf
+            Comando += " cad1.email1 as 'email1Empresa'," & vbCrLf
+            Comando += " cli.cgccpf," & vbCrLf
+            Comando += " cli.RazSocial," & vbCrLf
+            Comando += " cli.Endereco," & vbCrLf
+            Comando += " cli.Numero," & vbCrLf
+            Comando += " cli.Complemento," & vbCrLf
+            Comando += " cli.Bairro," & vbCrLf
+            Comando += " cli.Cidade," & vbCrLf
+            Comando += " cli.UF," & vbCrLf
+            Comando += " cli.CEP," & vbCrLf
+            Comando += " cli.InscMun," & vbCrLf
+            Comando += " cli.InscRedCom as InscRedComCliente," & vbCrLf
+            Comando += " concat('(', rtrim(ltrim(cli.DDD1)), ')', substring(rtrim(ltrim(cli.Telefone1)),1,4), '-', substring(rtrim(ltrim(cli.Telefone1)),5,5)) as telefoneEMP," & vbCrLf
+            Comando += " cad2.Email1" & vbCrLf
+            Comando += "from tbdoc doc" & vbCrLf
+            Comando += " inner join tbdocne dne on doc.Empresa = dne.empresa and doc.seq = dne.seq" & vbCrLf
+            Comando += " inner join tbdocnf dnf on doc.empresa = dnf.empresa and doc.seq = dnf.Seq " & vbCrLf
+            Comando += " inner join tbpnf   pnf on doc.Empresa = pnf.Empresa and doc.tpmov = pnf.codigo" & vbCrLf
+            Comando += " left join TBCNAE   cne on pnf.CodCNAE = cne.CodCNAE" & vbCrLf
+            Comando += " inner join tbpar   par on doc.Empresa = par.Empresa" & vbCrLf
+            Comando += " left join tbcad   cad1 on par.Empresa = cad1.Codigo And cad1.Tipo = 5" & vbCrLf
+            Comando += " inner join tbcli   cli on doc.Empresa = cli.Empresa and doc.CodFc = cli.CodCliente" & vbCrLf
+            Comando += " left join tbcad   cad2 on cli.Empresa = cad2.Empresa and cli.CodCliente = cad2.Codigo and cad2.Tipo = 1" & vbCrLf
+            Comando += " where doc.empresa = @Empresa and doc.seq = @Seq" & vbCrLf
+            objParametros.Add(New clsParametrosDados("@Empresa", p_NumEmpresa))
+            objParametros.Add(New clsParametrosDados("@Seq", p_NumDoc))
+            Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando, objParametros))
+        Catch ex As ExcecaoBancoDados
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.Inexistente Then
+                Retorno = New List(Of basNf)
+            Else
+                Throw New Exception(CStr(ex.Codigo) & " - " & ex.Mensagem)
+            End If
+        End Try
+        Return Retorno
+    End Function
+
 #End Region
 End Class

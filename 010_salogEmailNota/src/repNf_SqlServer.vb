@@ -305,7 +305,7 @@ Friend Class repNf_SqlServer
             Comando += " par.Cidade as 'CidadeEmpresa'," & vbCrLf
             Comando += " par.UF as 'UFEmpresa'," & vbCrLf
             Comando += " par.CEP as 'CEPEmpresa'," & vbCrLf
-            ' Both this column and cli.InscRedCom below come back under the same name, InscRedCom.
+            ' The client's cli.InscRedCom below comes back as InscRedComCliente.
             Comando += " par.InscRedCom," & vbCrLf
             ' Builds "(DDD)NNNN-NNNN" from the trimmed fields. DDD1 11 with Telefone1 33445566
             ' gives (11)3344-5566. Only characters 1 to 8 of the phone are used here.
@@ -322,7 +322,7 @@ Friend Class repNf_SqlServer
             Comando += " cli.UF," & vbCrLf
             Comando += " cli.CEP," & vbCrLf
             Comando += " cli.InscMun," & vbCrLf
-            Comando += " cli.InscRedCom," & vbCrLf
+            Comando += " cli.InscRedCom as InscRedComCliente," & vbCrLf
             ' Same format as the company phone, but it takes up to five characters after the dash.
             ' 11 with 987654321 gives (11)9876-54321.
             Comando += " '(' + rtrim(ltrim(cli.DDD1))+ ')' + substring(rtrim(ltrim(cli.Telefone1)),1,4) + '-' + substring(rtrim(ltrim(cli.Telefone1)),5,5) as telefoneEMP," & vbCrLf
@@ -585,7 +585,7 @@ Friend Class repNf_SqlServer
         Try
 
             ' Column names here must match the aliases in fnConsulta01, for example VALTOTNOTA to
-            ' Baseicms, RazSocial to Razsocialcliente, and InscMun and InscRedCom for the
+            ' Baseicms, RazSocial to Razsocialcliente, and InscMun and InscRedComCliente for the
             ' customer.
             Return (From Registro As DataRow In p_dtsEntrada.Tables(0).Rows
                     Select New basNf With {
@@ -641,7 +641,7 @@ Friend Class repNf_SqlServer
                         .Uf = Registro("UF").ToString,
                         .Cep = Registro("CEP").ToString,
                         .InscMun = Registro("InscMun").ToString,
-                        .InscredcomCliente = Registro("InscRedCom").ToString,
+                        .InscredcomCliente = Registro("InscRedComCliente").ToString,
                         .Telefoneemp = Registro("telefoneEMP").ToString,
                         .Email1 = Registro("Email1").ToString}
                     ).ToList

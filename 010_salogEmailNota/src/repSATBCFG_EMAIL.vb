@@ -317,7 +317,7 @@ Friend Class repSATBCFG_EMAIL_SqlServer
 
     End Function
 
-    Public Function fnConsultaProxId() As Object Implements ISATBCFG_EMAIL.fnConsultaProxId
+    Public Overridable Function fnConsultaProxId() As Object Implements ISATBCFG_EMAIL.fnConsultaProxId
         Try
             ' Max is taken over the whole table, not per company. An empty table gives 0+1 = 1; a
             ' highest Idconfig of 7 gives 8.
@@ -423,6 +423,14 @@ Friend Class repSATBCFG_EMAIL_MySql
 
         Return Retorno
 
+    End Function
+
+    ''' <summary>
+    ''' MariaDB's isnull takes one argument; ifnull is the two-argument form.
+    ''' </summary>
+    Public Overrides Function fnConsultaProxId() As Object
+        Comando = "select ifnull(max(Idconfig), 0)+1 from SATBCFG_EMAIL" & vbCrLf
+        Return objDados.fnExecutaComando(Comando).Tables(0).Rows(0)(0).ToString
     End Function
 
 End Class

@@ -9,6 +9,8 @@ Public Module Programa
 
     <STAThread>
     Public Sub Main()
+        ' A Brazilian Windows host: dates and numbers in the screens are read and written in pt-BR.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pt-BR")
         Application.EnableVisualStyles()
         Config.sbLimparConfig(Config.Empresa, Config.Usuario)
         Application.Run(New frmMenu)

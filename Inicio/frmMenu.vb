@@ -11,6 +11,8 @@ Public Class frmMenu
             Dim intEmpresa As Integer = Config.Empresa
             Dim strUsuario As String = Config.Usuario
             Return New List(Of Tuple(Of String, String, Action)) From {
+                New Tuple(Of String, String, Action)("Faturamento", "Configuração inicial", Sub() Call New sa_ctr_faturamento.negFaturamentoTalrevel(intEmpresa, strUsuario).sbChamarConfiguracaoInicial(intEmpresa, strUsuario)),
+                New Tuple(Of String, String, Action)("Faturamento", "Faturamento - CTR (Talrevel)", Sub() Call New sa_ctr_faturamento.negFaturamentoTalrevel(intEmpresa, strUsuario).sbChamarTelaFaturamento(intEmpresa, strUsuario))
             }
         End Get
     End Property

@@ -1,0 +1,84 @@
+''' <summary>
+''' Consulta e captura dos tipos de movimento (TBPNF).
+''' </summary>
+Public Class negTipoMovimento
+    Private objRepositorio As ITipoMovimento
+    Private intEmpresa As Integer
+    Private strUsuario As String
+
+    Public Sub New(ByVal p_intEmpresa As Integer, ByVal p_strUsuario As String)
+        Try
+            intEmpresa = p_intEmpresa
+            strUsuario = p_strUsuario
+            objRepositorio = facTipoMovimento.fnConstruir()
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+
+    Public Sub Dispose()
+        Try
+            If objRepositorio IsNot Nothing Then objRepositorio.Dispose()
+            objRepositorio = Nothing
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Function fnConsulta(ByVal p_intEmpresa As Integer, ByVal p_strCodigo As String, ByVal p_strDescricao As String, ByVal p_blnEntradas As Boolean, ByVal p_blnSaidas As Boolean, ByVal p_blnServico As Boolean) As List(Of basTipoMovimentoExtendido)
+        Try
+            Return objRepositorio.fnConsulta(p_intEmpresa, p_strCodigo, p_strDescricao, p_blnEntradas, p_blnSaidas, p_blnServico)
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Lista com o tipo de movimento do código (vazia quando não existe).
+    ''' </summary>
+    Public Function fnConsulta01(ByVal p_intEmpresa As Integer, ByVal p_intCodigo As Integer) As List(Of basTipoMovimento)
+        Try
+            Return objRepositorio.fnConsulta(p_intEmpresa, p_intCodigo.ToString, "", False, False, False).Cast(Of basTipoMovimento).ToList
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' O tipo de movimento do código com FLGES/FLSERV; Nothing quando não existe.
+    ''' </summary>
+    Public Function fnConsultaTipoMovimentoExtendido(ByVal p_intEmpresa As Integer, ByVal p_intCodigo As Integer) As basTipoMovimentoExtendido
+        Try
+            Return objRepositorio.fnConsultaTipoMovimentoExtendido(p_intEmpresa, p_intCodigo)
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Abre a tela de captura filtrada por entradas/saídas; devolve o tipo escolhido ou Nothing quando cancelada.
+    ''' </summary>
+    Public Shared Function fnAbreTelaCaptura(ByVal p_intEmpresa As Integer, ByVal p_strUsuario As String, ByVal p_blnEntradas As Boolean, ByVal p_blnSaidas As Boolean) As basTipoMovimento
+        Try
+            Using frm As New frmCapturaTipoMovimento(p_intEmpresa, p_strUsuario, p_blnEntradas, p_blnSaidas, False)
+                frm.ShowDialog()
+                Return frm.objCapturado
+            End Using
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' A mesma captura, só com os movimentos de serviço.
+    ''' </summary>
+    Public Function fnCapturaMovimentoPorServico() As basTipoMovimento
+        Try
+            Using frm As New frmCapturaTipoMovimento(intEmpresa, strUsuario, False, False, True)
+                frm.ShowDialog()
+                Return frm.objCapturado
+            End Using
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+End Class

@@ -1,0 +1,106 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' Cada relatório do ImpressaoServer a partir de um XML de entrada (exemplo/entradas), conferindo o que vai parar nas
+''' páginas do PDF (texto extraído com o pdftotext do pacote poppler-utils).
+''' </summary>
+Public Class ImpressaoServerTests
+
+    Private Shared ReadOnly strPasta As String = Path.Combine(Path.GetTempPath, "quasaRel.Tests")
+
+    Private Shared Function fnEntrada(ByVal p_strArquivo As String) As String
+        Return File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "entradas", p_strArquivo & ".xml"))
+    End Function
+
+    Private Shared Function fnTextoPdf(ByVal p_strPdf As String) As String
+        Using objProcesso = Process.Start(New ProcessStartInfo("pdftotext", "-enc UTF-8 """ & p_strPdf & """ -") With {
+                                              .UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+            Dim strTexto = objProcesso.StandardOutput.ReadToEnd
+            objProcesso.WaitForExit()
+            Return strTexto
+        End Using
+    End Function
+
+    <Theory>
+    <InlineData("CARTA_COBRANCA_MODELO1", "CartaCobranca", False, "ACME Comércio Ltda", "NF 1002", "R$ 230,40", "Negativação no banco de dados da SERASA", "fone (82) 3333-1000", "Fone (82) 3333-2000 | Fax", "Pagina 1 de 1")>
+    <InlineData("CARTA_COBRANCA_MODELO2", "CartaCobranca", False, "NF 1001", "Decreto nº 18.480")>
+    <InlineData("CARTA_COBRANCA_MODELO3", "CartaCobranca", False, "NF 1001", "sem prejuízo da prerrogativa de suspensão")>
+    <InlineData("CARTA_COBRANCA_MODELO4", "CartaCobranca", False, "NF 1001", "da Lei nº 8.666/93.")>
+    <InlineData("CARTA_COBRANCA_MODELO5", "CartaCobranca", False, "NF 1001", "cadastro da SERASA.")>
+    <InlineData("CARTA_COBRANCA_MODELO6", "CartaCobranca", False, "NF 1001", "destinação final dos seus resíduos.")>
+    <InlineData("CARTA_COBRANCA_PADRAO", "CartaCobrancaPadrao", False, "Prefeitura Municipal de Exemplo", "NF 1003", "1.500,00", "R$ 1.830,30 (mil oitocentos")>
+    <InlineData("CARTA_COBRANCA_GARBEBEX", "CartaCobrancaPadrao", False, "Maceió, 20 de março de 2024.", "Comunicamos que o valor em aberto")>
+    <InlineData("CARTA_COBRANCA_GARBEBEX_PREFEITURA", "CartaCobrancaPadrao", False, "NF 1002", "Comunicamos que o valor em aberto", "na SUSPENSÃO DOS SERVIÇOS.")>
+    <InlineData("CARTA_COBRANCA_GARBEBEX_PREFEITURA_2", "CartaCobrancaPadrao", False, "NF 1002", "SUSPENSÃO DOS SERVIÇOS")>
+    <InlineData("BOLETO", "Boleto", False, "Banco Itaú S.A.", "Construtora Alfa S.A.", "Padaria Pão Quente", "1.500,00", "230,40", "34191.09008 01234.567890", "23790.12345 60000.054321")>
+    <InlineData("BOLETO_SAFRA", "Boleto", False, "Padaria Pão Quente", "230,40", "23790.12345 60000.054321")>
+    <InlineData("CERTIFICADO_GARBEBEX", "CertificadoGarbebex", True, "Hospital São Lucas", "98.765.432/0001-10", "4455")>
+    <InlineData("CERTIFICADO_GARBEBEX_COMPLETO", "CertificadoGarbebexCompleto", True, "CERT-2024-0042", "Hospital São Lucas", "12345678901234", "22345678901234")>
+    <InlineData("CERTIFICADO_CTR", "CertificadoCTR", True, "CTR 555", "Lâmpadas fluorescentes", "Óleo lubrificante usado", "200 L")>
+    <InlineData("CERTIFICADO_INCINERACAO", "CertificadoIncineracao", True, "Clínica Boa Saúde", "Laboratório Vida", "INC-0102", "Maria Souza")>
+    <InlineData("DECLARACAO_COLETA", "DeclaracaoColeta", False, "Supermercado Bom Preço", "Bombona 200 L resíduo orgânico", "Contêiner 1000 L recicláveis", "Maceió, 10 de abril de 2024")>
+    <InlineData("ETIQUETA_ELDETIA", "EtiquetasEldetia", False, "778 - 12 - 12/04/2024 - 3301", "7780012330100", "7780012330200", "Brasil, 500")>
+    <InlineData("TERMO_DEVOLUCAO", "TermodeDevolucao", False, "Padaria Pão Quente", "Construtora Alfa S.A.", "Caixa coletora 13 L", "Tampa de contêiner")>
+    <InlineData("ORDEM_SERVICO", "OrdemServico", False, "OS-5001", "OS-5002", "Padaria Pão Quente", "Rota Sul")>
+    <InlineData("ORDEM_SERVICO_ROTA", "OrdemServicoRota", False, "Carlos Lima", "OS-5001", "OS-5002", "Em frente à praça")>
+    <InlineData("CACAMBAS_RETIRADAS", "CacambasRetiradas", True, "Nordevo Locações", "OS-5002", "Rua B, 20", "05/04/2024")>
+    <InlineData("TRANSPORTE_RESIDUOS", "TransporteResiduos", False, "Residencial Mar Azul", "Edifício Sol", "Madeira", "T-3")>
+    <InlineData("RELATORIO_DE_OS", "RelatorioDeOs", True, "CT-778", "CT-779", "Rio Largo", "Concluída")>
+    <InlineData("NOTA_DEBITO", "NotaDebito", False, "ND-0042", "Caçamba 7 m³", "16/03/2024", "700,00")>
+    Public Sub GerarPDF_PoeOsDadosDaEntradaNaPagina(ByVal p_strRelatorio As String, ByVal p_strEntrada As String, ByVal p_blnPaisagem As Boolean,
+                                                    ByVal ParamArray p_arrEsperados As String())
+        Directory.CreateDirectory(strPasta)
+        Dim strPdf = Path.Combine(strPasta, p_strRelatorio & ".pdf")
+        File.Delete(strPdf)
+
+        Dim strRetorno = New ImpressaoServer().fnGerarPDF(p_strRelatorio, fnEntrada(p_strEntrada), strPdf)
+
+        Assert.Contains("<SITUACAO>00</SITUACAO>", strRetorno)
+        Dim strTexto = fnTextoPdf(strPdf)
+        For Each strEsperado In p_arrEsperados
+            Assert.Contains(strEsperado, strTexto)
+        Next
+        Assert.DoesNotContain("Teste", strTexto)
+        Using objPdf = PdfSharp.Pdf.IO.PdfReader.Open(strPdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+            Assert.Equal(p_blnPaisagem, objPdf.Pages(0).Width.Point > objPdf.Pages(0).Height.Point)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChamaImpressao_DecodificaOEnvelopeEGeraOPdf()
+        Dim strPdf = Path.Combine(strPasta, "envelope.pdf")
+        Directory.CreateDirectory(strPasta)
+        File.Delete(strPdf)
+        Dim strEntrada = fnEntrada("NotaDebito").Replace("<", "»gt").Replace(">", "»lt")
+        Dim xmlEnvelope = <ENTRADA><CHAVES><REG><relatorio>NOTA_DEBITO</relatorio><xmlentrada><%= strEntrada %></xmlentrada>
+                              <caminho><%= strPdf %></caminho></REG></CHAVES></ENTRADA>
+
+        Dim strRetorno = New ImpressaoServer().fnChamaImpressao(xmlEnvelope.ToString)
+
+        Assert.StartsWith("00/", strRetorno)
+        Assert.Contains("<SITUACAO>00</SITUACAO>", strRetorno)
+        Assert.Contains("Construtora Alfa S.A.", fnTextoPdf(strPdf))
+    End Sub
+
+    <Fact>
+    Public Sub RelatorioDesconhecido_DevolveErro99()
+        Dim strRetorno = New ImpressaoServer().fnGerarPDF("RELATORIO_X", "<x/>", Path.Combine(strPasta, "x.pdf"))
+
+        Assert.Contains("<SITUACAO>99</SITUACAO>", strRetorno)
+        Assert.Contains("Relatório RELATORIO_X não encontrado.", strRetorno)
+    End Sub
+
+    ''' <summary>Onde não há impressora (aqui), imprimir a OS chega à impressora e não grava um PDF.</summary>
+    <Fact>
+    Public Sub ImprimirOrdemServico_VaiParaAImpressoraENaoParaUmArquivo()
+        If Drawing.Printing.PrinterSettings.InstalledPrinters.Count > 0 Then Return
+
+        Dim strRetorno = New ImpressaoServer().fnImprimir("ORDEM_SERVICO", fnEntrada("OrdemServico"), "NAO")
+
+        Assert.Contains("<SITUACAO>99</SITUACAO>", strRetorno)
+        Assert.Contains("No printers are installed.", strRetorno)
+    End Sub
+
+End Class

@@ -11,8 +11,16 @@ Public Class frmMenu
             Dim intEmpresa As Integer = Config.Empresa
             Dim strUsuario As String = Config.Usuario
             Return New List(Of Tuple(Of String, String, Action)) From {
+                New Tuple(Of String, String, Action)("Cadastros", "Grupo de contratos", Sub() Call New sa_ctr_Cadastros.negGRUPOCONTRATO(intEmpresa, strUsuario).sbChamarTelaGrpEmpresa(intEmpresa, strUsuario)),
+                New Tuple(Of String, String, Action)("Cadastros", "Tipo de contrato", Sub() Call New sa_ctr_Cadastros.frmCadastroTipoContrato().ShowDialog()),
+                New Tuple(Of String, String, Action)("Cadastros", "Turnos de pesagem", Sub() Call New sa_ctr_Cadastros.frmTurnosPesagem(intEmpresa, strUsuario).ShowDialog()),
+                New Tuple(Of String, String, Action)("Cadastros", "Regiões", Sub() Call New sa_ctr_Cadastros.frmcadastroRegiao(intEmpresa, strUsuario).ShowDialog()),
+                New Tuple(Of String, String, Action)("Cadastros", "Recipientes", Sub() Call New sa_ctr_Cadastros.frmCadRecipiente(intEmpresa, strUsuario).ShowDialog()),
+                New Tuple(Of String, String, Action)("Cadastros", "Dias de coleta", Sub() Call New sa_ctr_Cadastros.negDIACOLETA(intEmpresa, strUsuario).sbChamarTelaDiaColeta(intEmpresa, strUsuario)),
+                New Tuple(Of String, String, Action)("Cadastros", "Captura de recipiente", Sub() Call New sa_ctr_Cadastros.negCadastroRecipiente(intEmpresa, strUsuario).sbCapturarRecipiente()),
                 New Tuple(Of String, String, Action)("Faturamento", "Configuração inicial", Sub() Call New sa_ctr_faturamento.negFaturamentoTalrevel(intEmpresa, strUsuario).sbChamarConfiguracaoInicial(intEmpresa, strUsuario)),
-                New Tuple(Of String, String, Action)("Faturamento", "Faturamento - CTR (Talrevel)", Sub() Call New sa_ctr_faturamento.negFaturamentoTalrevel(intEmpresa, strUsuario).sbChamarTelaFaturamento(intEmpresa, strUsuario))
+                New Tuple(Of String, String, Action)("Faturamento", "Faturamento - CTR (Talrevel)", Sub() Call New sa_ctr_faturamento.negFaturamentoTalrevel(intEmpresa, strUsuario).sbChamarTelaFaturamento(intEmpresa, strUsuario)),
+                New Tuple(Of String, String, Action)("Logística", "Envio de notas e boletos por e-mail", Sub() Call New sa_log_EmailNota.negEmailNota(intEmpresa, strUsuario).sbChamarTelaEmailNota(intEmpresa, strUsuario))
             }
         End Get
     End Property

@@ -393,7 +393,7 @@ Public Class frmEmailNota
                             objEmailArq = New List(Of String)
                             Dim objBoleto As New negBoleto
                             objbl = New basBoletoSimples
-                            objbl = objBoleto.fnConsultaDuplicatasCorporate(item.IdTitulo, Config.Empresa)
+                            objbl = objBoleto.fnConsultaDuplicatasCorporate(Config.Empresa, item.IdTitulo)
 
                             ' The values come back as text with an "R$" prefix. It is stripped so
                             ' CDbl sees a bare number, then the value is reformatted to 2
@@ -402,7 +402,7 @@ Public Class frmEmailNota
                             objbl.Dados.First.ValorDocumentoRecibo = fnFormataValor(CDbl(objbl.Dados.First.ValorDocumentoRecibo.Replace("R$", "")), 2)
 
                             Sigle = "C:\Elroro\Boleto\"
-                            Directory.CreateDirectory(Sigle)
+                            Directory.CreateDirectory(Sigle.Replace("\"c, Path.DirectorySeparatorChar))
                             ' The file name is the receipt number (slashes become "_", dots
                             ' dropped) followed by the payer name (trimmed; ".", "-", "/" and "\"
                             ' removed). For "123/1" and "Cliente S.A." this gives

@@ -83,7 +83,7 @@ Partial Class frmMenssagemEmail
         'txtAssunto
         '
         Me.txtAssunto.Location = New System.Drawing.Point(87, 23)
-        Me.txtAssunto.MaxLength = 16
+        Me.txtAssunto.MaxLength = 500
         Me.txtAssunto.Name = "txtAssunto"
         Me.txtAssunto.Size = New System.Drawing.Size(455, 21)
         Me.txtAssunto.TabIndex = 1

@@ -11,7 +11,7 @@ Public Class negBoleto
         Try
             Dim objRepositorio As repBoleto = facBoleto.fnConstruir()
             Dim objBoleto As New basBoletoSimples
-            objBoleto = objRepositorio.fnGererBoleto(p_intEmpresa, p_strIdTitulo)
+            objBoleto = objRepositorio.fnGererBoleto(p_strIdTitulo, p_intEmpresa)
 
             'tratamento campos banco e tolerancia 
             If objBoleto.Dados.Count > 0 Then

@@ -1,0 +1,63 @@
+Friend Class facNfProdutos
+
+    Private Sub New()
+
+    End Sub
+
+    Private Shared objDados As BancoDados.Dados
+
+    Public Shared Function fnConstruir(p_strServidor As String, p_strBanco As String, p_strUsuario As String,
+                                       p_strSenha As String, p_intIdConexao As Integer, p_enmTipoBanco As BancoDados.Dados.enmTipoBanco) As INfProdutos
+
+        Try
+            fnConstruir = Nothing
+            If p_intIdConexao <> Nothing Then
+                If p_enmTipoBanco = BancoDados.Dados.enmTipoBanco.SQLServer Then
+                    Return New repNfProdutos_SqlServer(p_strServidor, p_strBanco, p_strUsuario, p_strSenha, p_intIdConexao)
+                ElseIf p_enmTipoBanco = BancoDados.Dados.enmTipoBanco.MySql Then
+                    Return New repNfProdutos_MySql(p_strServidor, p_strBanco, p_strUsuario, p_strSenha, p_intIdConexao)
+                ElseIf p_enmTipoBanco = BancoDados.Dados.enmTipoBanco.Oracle Then
+                    Return New repNfProdutos_Oracle(p_strServidor, p_strBanco, p_strUsuario, p_strSenha, p_intIdConexao)
+                End If
+            Else
+                If p_enmTipoBanco = BancoDados.Dados.enmTipoBanco.SQLServer Then
+                    Return New repNfProdutos_SqlServer(p_strServidor, p_strBanco, p_strUsuario, p_strSenha)
+                ElseIf p_enmTipoBanco = BancoDados.Dados.enmTipoBanco.MySql Then
+                    Return New repNfProdutos_MySql(p_strServidor, p_strBanco, p_strUsuario, p_strSenha)
+                ElseIf p_enmTipoBanco = BancoDados.Dados.enmTipoBanco.Oracle Then
+                    Return New repNfProdutos_Oracle(p_strServidor, p_strBanco, p_strUsuario, p_strSenha)
+                End If
+            End If
+        Catch erro As BancoDados.ExcecaoBancoDados
+            Throw erro
+        Catch erro As Exception
+            Throw erro
+        End Try
+    End Function
+    Public Shared Function fnConstruir(p_strServidor As String, p_strBanco As String, p_strUsuario As String,
+                                       p_strSenha As String, p_enmTipoBanco As BancoDados.Dados.enmTipoBanco) As INfProdutos
+
+        Try
+            Return fnConstruir(p_strServidor, p_strBanco, p_strUsuario, p_strSenha, Nothing, p_enmTipoBanco)
+        Catch erro As BancoDados.ExcecaoBancoDados
+            Throw erro
+        Catch erro As Exception
+            Throw erro
+        End Try
+    End Function
+    Public Shared Function fnConstruir() As INfProdutos
+
+        Try
+            fnConstruir = Nothing
+            objDados = New BancoDados.Dados
+
+            fnConstruir = fnConstruir(objDados.Servidor, objDados.Banco, objDados.Usuario, objDados.Senha, objDados.TipoBanco)
+            objDados = Nothing
+        Catch erro As BancoDados.ExcecaoBancoDados
+            Throw erro
+        Catch erro As Exception
+            Throw erro
+        End Try
+    End Function
+
+End Class

@@ -1,0 +1,27 @@
+Imports BancoDados
+''' <summary>
+''' Fábrica dos repositórios de produto; servidor, banco e tipo de banco vêm do Dados padrão.
+''' </summary>
+Friend Class facProduto
+    Private Shared objDados As Dados
+
+    Private Sub New()
+    End Sub
+
+    Public Shared Function fnConstruir() As IProduto
+        Try
+            fnConstruir = Nothing
+            objDados = New Dados
+            If objDados.TipoBanco = Dados.enmTipoBanco.SqlServer Then
+                fnConstruir = New repProduto_SqlServer(objDados.Servidor, objDados.Banco, objDados.Usuario, objDados.Senha)
+            ElseIf objDados.TipoBanco = Dados.enmTipoBanco.MySql Then
+                fnConstruir = New repProduto_MySql(objDados.Servidor, objDados.Banco, objDados.Usuario, objDados.Senha)
+            End If
+            objDados = Nothing
+        Catch ex As ExcecaoBancoDados
+            Throw ex
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+End Class

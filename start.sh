@@ -3,7 +3,7 @@
 # (under Xvfb when there is no display), with the local SMTP sink that the company's e-mail settings name.
 set -euo pipefail
 cd "$(dirname "$0")"
-dotnet build Inicio/Inicio.vbproj -nologo -v:q -clp:ErrorsOnly >/dev/null
+dotnet build Inicio/Inicio.vbproj -nologo -v:q -clp:ErrorsOnly
 bash database/start-db.sh
 # The company's SMTP account points at the local sink (stubs/SmtpSink); messages sent from the program land in .db/smtp.
 if ! (exec 3<>/dev/tcp/127.0.0.1/2525) 2>/dev/null; then

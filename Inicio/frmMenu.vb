@@ -18,6 +18,8 @@ Public Class frmMenu
                 New Tuple(Of String, String, Action)("Cadastros", "Recipientes", Sub() Call New sa_ctr_Cadastros.frmCadRecipiente(intEmpresa, strUsuario).ShowDialog()),
                 New Tuple(Of String, String, Action)("Cadastros", "Dias de coleta", Sub() Call New sa_ctr_Cadastros.negDIACOLETA(intEmpresa, strUsuario).sbChamarTelaDiaColeta(intEmpresa, strUsuario)),
                 New Tuple(Of String, String, Action)("Cadastros", "Captura de recipiente", Sub() Call New sa_ctr_Cadastros.negCadastroRecipiente(intEmpresa, strUsuario).sbCapturarRecipiente()),
+                New Tuple(Of String, String, Action)("Contratos", "Consulta de contratos", Sub() adatbCtr_Geral.Camadas.Negocio.NegChamar.sbChamaTelaConsulta(Config.IN_EmpresaOrigem, intEmpresa)),
+                New Tuple(Of String, String, Action)("Contratos", "Manutenção de contratos", Sub() Call New adatbCtr_Geral.Camadas.Negocio.NegAdatbCtr_Geral(intEmpresa, strUsuario).sbChamaTelaManutencao(intEmpresa, strUsuario)),
                 New Tuple(Of String, String, Action)("Faturamento", "Configuração inicial", Sub() Call New sa_ctr_faturamento.negFaturamentoTalrevel(intEmpresa, strUsuario).sbChamarConfiguracaoInicial(intEmpresa, strUsuario)),
                 New Tuple(Of String, String, Action)("Faturamento", "Faturamento - CTR (Talrevel)", Sub() Call New sa_ctr_faturamento.negFaturamentoTalrevel(intEmpresa, strUsuario).sbChamarTelaFaturamento(intEmpresa, strUsuario)),
                 New Tuple(Of String, String, Action)("Logística", "Envio de notas e boletos por e-mail", Sub() Call New sa_log_EmailNota.negEmailNota(intEmpresa, strUsuario).sbChamarTelaEmailNota(intEmpresa, strUsuario))

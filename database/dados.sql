@@ -16,11 +16,10 @@ INSERT IGNORE INTO TBCLI (EMPRESA, CODCLIENTE, RAZSOCIAL, CGCCPF, ENDERECO, NUME
  (1, 102, 'Cliente Beta Comercio S.A.', '44555666000177', 'Rua XV de Novembro', '45', 'Loja 3', 'Centro', 'Sumare', 'SP', '13170-000', '554433', 'RC-BETA', '19', '38761234'),
  (1, 103, 'Cliente Gama Servicos ME', '77888999000155', 'Rua Sete', '7', '', 'Vila Nova', 'Hortolandia', 'SP', '13180-000', '112233', 'RC-GAMA', '19', '38090000');
 INSERT IGNORE INTO TBCNAE (CODCNAE, DESCRICAO) VALUES ('3811400', 'Coleta de residuos nao-perigosos');
-INSERT IGNORE INTO TBPNF (EMPRESA, CODIGO, CODCNAE) VALUES (1, 'SRV', '3811400');
 INSERT IGNORE INTO TBDOC (EMPRESA, SEQ, NUMNF, DTEMDOC, CODFC, TIPOFC, NOMEFC, STATUS, TPMOV, VALTOTNOTA, OBS) VALUES
- (1, 5001, 1001, '20240305', 101, 1, 'Cliente Alfa Industria Ltda', '4', 'SRV', 1500.00, 'Coleta de marco/2024'),
- (1, 5002, 1002, '20240310', 102, 1, 'Cliente Beta Comercio S.A.', '4', 'SRV', 2300.50, 'Contrato 77'),
- (1, 5003, 1003, '20240312', 103, 1, 'Cliente Gama Servicos ME', 'G', 'SRV', 800.00, '');
+ (1, 5001, 1001, '20240305', 101, 1, 'Cliente Alfa Industria Ltda', '4', '51', 1500.00, 'Coleta de marco/2024'),
+ (1, 5002, 1002, '20240310', 102, 1, 'Cliente Beta Comercio S.A.', '4', '51', 2300.50, 'Contrato 77'),
+ (1, 5003, 1003, '20240312', 103, 1, 'Cliente Gama Servicos ME', 'G', '51', 800.00, '');
 INSERT IGNORE INTO TBDOCIT (EMPRESA, SEQ, ITEM, DSCMAT, QTDMAT, VALUNIT, VALTOTAL) VALUES
  (1, 5001, 1, 'Coleta de cacamba 5m3', 10, 120.00, 1200.00),
  (1, 5001, 2, 'Locacao de container', 1, 300.00, 300.00),

@@ -317,7 +317,7 @@ Public Class frmCadColeta
     End Sub
     ''' <summary>
     ''' Saves the form either as a new point (blnRegistroNovo) or onto the selected point. It then
-    ''' refreshes the grid via sbConsultaContrato. Any failed required-field check shows a notice
+    ''' reloads the grid via sbCarregarGrid. Any failed required-field check shows a notice
     ''' and returns before anything is persisted.
     ''' </summary>
     Private Sub sbCadContrato()
@@ -454,9 +454,8 @@ Public Class frmCadColeta
             ' Runs after both insert and update, using the contract's company and CODCADFORCLI.
             negsatbcad_cl_rel.sbAlterarStatusCalces(objContrato.EMPRESA, objContrato.CODCADFORCLI)
 
-            ' Re-runs the current search. If the search option is still the placeholder, this
-            ' shows the "select an option" notice instead of refreshing.
-            sbConsultaContrato()
+            ' Reloads every point of the contract, so the next identifier counts them all.
+            sbCarregarGrid()
             txtId.Text = objColeta.Ident_contrato
 
 
@@ -650,7 +649,7 @@ Public Class frmCadColeta
             Dim negsatbcad_cl_rel As sa_ctr_Cadastros.negsatbcad_cl_rel = New sa_ctr_Cadastros.negsatbcad_cl_rel()
             negsatbcad_cl_rel.sbAlterarStatusCalces(objContrato.EMPRESA, objContrato.CODCADFORCLI)
 
-            sbConsultaContrato()
+            sbCarregarGrid()
             txtId.Text = objColetaUnica.Ident_contrato
             ' A fresh instance after a successful insert keeps the next add from carrying this
             ' record's fields. After a failure every field set above is overwritten on the next

@@ -225,8 +225,8 @@ namespace BasAditivo.Camadas.Repositorio
 
 
         /// <summary>
-        /// Updates by IDCONTRATO and IDADITIVO only; GRPEMPRESA, EMPRESA, VALORADITIVO, STATUS,
-        /// DTINC and HRINC are left untouched.
+        /// Updates by IDCONTRATO and IDADITIVO only; GRPEMPRESA, EMPRESA, DTINC and HRINC are left
+        /// untouched.
         /// </summary>
         public void Alterar(basAditivo entrada)
 		{
@@ -238,6 +238,8 @@ namespace BasAditivo.Camadas.Repositorio
                 // InvariantCulture keeps a dot as the decimal separator; e.g. 1234.5 stays 1234.5
                 // instead of 1234,5 under a comma culture.
                 Comando = Comando + " VALORFAT = " + entrada.VALORFAT.ToString(CultureInfo.InvariantCulture) + ", ";
+                Comando = Comando + " VALORADITIVO = " + entrada.VALORADITIVO.ToString(CultureInfo.InvariantCulture) + ", ";
+                Comando = Comando + " STATUS = '" + fnLiteral(entrada.STATUS) + "', ";
                 // A null string value yields an empty quoted literal '' here.
                 Comando = Comando + " DTINICIO = '" + fnLiteral(entrada.DTINICIO) + "', ";
                 Comando = Comando + " DTPUBLICA = '" + fnLiteral(entrada.DTPUBLICA) + "', ";

@@ -532,11 +532,9 @@ namespace adatbCtr_Geral.Camadas.Repositorio
 
                 if (objFiltros.HabilitarDataInicio == true)
                 {
-                    // This filter compares DTINC, the inclusion date, not DTINICIO, even though
-                    // the flag and bounds are named after the start date. BETWEEN on these columns
-                    // compares stored values as they are, so the bounds must use the same format
-                    // as the column for the range to be meaningful.
-                    Comando = Comando + " AND T1.DTINC BETWEEN '" + fnTrataAspas(objFiltros.DTINICIOINI) + "' AND '" + fnTrataAspas(objFiltros.DTINICIOFIM) + "' ";
+                    // BETWEEN on these columns compares stored values as they are, so the bounds
+                    // must use the same format as the column for the range to be meaningful.
+                    Comando = Comando + " AND T1.DTINICIO BETWEEN '" + fnTrataAspas(objFiltros.DTINICIOINI) + "' AND '" + fnTrataAspas(objFiltros.DTINICIOFIM) + "' ";
                 }
 
                 if (objFiltros.HabilitarDataVencimento == true)
@@ -613,7 +611,7 @@ namespace adatbCtr_Geral.Camadas.Repositorio
         /// parameter list. The result is read from the Prox_val column of the first row and
         /// trimmed.
         /// </summary>
-        public string fnHDR(string Chave)
+        public virtual string fnHDR(string Chave)
         {
             try
             {
@@ -950,7 +948,7 @@ namespace adatbCtr_Geral.Camadas.Repositorio
 
                 Comando = @"Insert into " + Dados.GetTableName<adatbCtr_Geral.Basica.AdatbCtr_Geral>() + @" (
                     " + Dados.GetColumnsForInsert<adatbCtr_Geral.Basica.AdatbCtr_Geral>() + @"              
-                Values (
+                ) Values (
                     " + Dados.GetValuesForInsert<adatbCtr_Geral.Basica.AdatbCtr_Geral>(entrada) + @"
                 )
                 ";

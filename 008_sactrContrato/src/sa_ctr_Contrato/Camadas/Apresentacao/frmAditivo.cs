@@ -224,10 +224,10 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
                 // The new code comes back as text and must be numeric, or Int32.Parse throws
                 // before anything is saved.
                 objAditivo.IDADITIVO = Int32.Parse(negGeral.SASPGLO_HDR("IDADITIVO"));
-                // The key filter lets only a comma through as separator, so "1234,5" is sent to
-                // float.Parse as "1234.5"; an empty box stores 0.
-                objAditivo.VALORADITIVO = txtValTotal.Text != "" ? float.Parse(txtValTotal.Text.Replace(",", ".")) : 0;
-                objAditivo.VALORFAT = txtValFatAdd.Text != "" ? float.Parse(txtValFatAdd.Text.Replace(",", ".")) : 0;
+                // The key filter lets only a comma through as separator, so "1234,5" is read as
+                // 1234.5 in any culture; an empty box stores 0.
+                objAditivo.VALORADITIVO = txtValTotal.Text != "" ? float.Parse(txtValTotal.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture) : 0;
+                objAditivo.VALORFAT = txtValFatAdd.Text != "" ? float.Parse(txtValFatAdd.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture) : 0;
                 objAditivo.DTINICIO = Globais.fnConverterData(dtIni.Value);
                 objAditivo.DTPUBLICA = Globais.fnConverterData(dtPub.Value);
                 objAditivo.DTASSINA = Globais.fnConverterData(dtAssinatura.Value);
@@ -275,10 +275,9 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
                 objAditivoConsulta.DTVENC = Globais.fnConverterData(dtVenc.Value);
                 objAditivoConsulta.DTCANC = Globais.fnConverterData(dtCanc.Value);
                 objAditivoConsulta.STATUS = cmbStatus.SelectedIndex.ToString();
-                // Here the text reaches float.Parse with its comma unchanged; empty still stores
-                // 0.
-                objAditivoConsulta.VALORADITIVO = txtValTotal.Text != "" ? float.Parse(txtValTotal.Text) : 0;
-                objAditivoConsulta.VALORFAT = txtValFatAdd.Text != "" ? float.Parse(txtValFatAdd.Text) : 0;
+                // Read as in Incluir; empty still stores 0.
+                objAditivoConsulta.VALORADITIVO = txtValTotal.Text != "" ? float.Parse(txtValTotal.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture) : 0;
+                objAditivoConsulta.VALORFAT = txtValFatAdd.Text != "" ? float.Parse(txtValFatAdd.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture) : 0;
                 objAditivoConsulta.OBJETO = txtObjContrato.Text;
                 objAditivoConsulta.DTATU = Globais.fnConverterData(DateTime.Now);
                 objAditivoConsulta.HRATU = DateTime.Now.TimeOfDay.ToString().Replace(":", "").Substring(0, 6);

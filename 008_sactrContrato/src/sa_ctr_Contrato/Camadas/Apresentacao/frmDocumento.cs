@@ -253,7 +253,8 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             txtRepresentante.Text = objContrato.Documento.CODCADREP.ToString();
             txtDepartamento.Text = objContrato.Documento.DPTO.ToString();
             txtNatOper.Text = objContrato.Documento.NATOPER.ToString();
-            txtObsDoc.Text = objContrato.OBS;
+            txtObsDoc.Text = objContrato.Documento.OBS;
+            txtObsContrato.Text = objContrato.OBS;
             // The encoding must match Salvar: RESFRETE "0" means destinatário and LOCALICMS "1"
             // means dentro.
             chkBtnDestinatario.Checked = objContrato.Documento.RESFRETE == "0" ? true : false;
@@ -322,10 +323,11 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             // The cost center is sent only when one was passed in (not 0) and integration is set
             // to "SIM". Otherwise an empty string is stored.
             obj.CENTRO_CUSTO = CentroDeCusto != 0 && Config.IN_AdaptaIntegrado == "SIM" ? CentroDeCusto.ToString() : "";
-            // The document row is written before the contract note. objContrato.Documento is
-            // replaced only after both calls return, so a failure leaves the in-memory contract
-            // unchanged.
-            negDoc.Alterar(obj);
+            // The document row is written before the contract note (inserted when the update finds
+            // no row, "23"). objContrato.Documento is replaced only after both calls return, so a
+            // failure leaves the in-memory contract unchanged.
+            try { negDoc.Alterar(obj); }
+            catch (Exception exDoc) when (exDoc.Message.StartsWith("23")) { obj.DTINC = obj.DTATU; obj.HRINC = obj.HRATU; negDoc.Inserir(obj); }
             negGeral.AlterarOBSContrato(txtObsContrato.Text, objContrato.IDCONTRATO);
             objContrato.Documento = obj;
             new negsatbcad_cl_rel().sbAlterarStatusCalces(objContrato.EMPRESA, objContrato.CODCADFORCLI);

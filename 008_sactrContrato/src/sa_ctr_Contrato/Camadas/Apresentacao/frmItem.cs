@@ -433,8 +433,9 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
                 if (objSelecionado != null)
                 {
                     // An item already registered in the coleta cannot be deleted. This check runs
-                    // before the confirmation and the permission check.
-                    if (new negColetaItems(Configuracao.Config.Empresa, Configuracao.Config.Usuario).fnConsultaCodItem(objContrato.IDCONTRATO.ToString(), objSelecionado.CODMAT))
+                    // before the confirmation and the permission check. 007 (VB) references this
+                    // assembly, so its negColetaItems is reached late-bound.
+                    if (((dynamic)Activator.CreateInstance(Type.GetType("sa_ctr_Coleta.negColetaItems, sactrColeta", true), Configuracao.Config.Empresa, Configuracao.Config.Usuario)).fnConsultaCodItem(objContrato.IDCONTRATO.ToString(), objSelecionado.CODMAT))
                     {
                         MostraMsg.sbMsgOk("O item já está cadastrado na coleta.", "AVISO", ImagemMsg.Exc);
                     }

@@ -5,7 +5,6 @@ using System.Windows.Forms;
 using sa_glo_Componentes;
 using sa_ctr_Contrato.Properties;
 using sa_glo_FuncoesGlobais;
-using adatbCtr_Geral.Camadas.Dados;
 using System.Diagnostics;
 using System.Reflection;
 using Configuracao;
@@ -112,6 +111,16 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             titulo.Empresa = Empresa;
 
             CarregarCmbTipo();
+            // A contract whose tender data was saved shows it, so Concluir does not overwrite it with defaults.
+            if (objContratoManutencao != null && objContratoManutencao.TPLICITACAO != "")
+            {
+                cmbTipo.SelectedIndex = Int32.Parse(objContratoManutencao.TPLICITACAO);
+                dtAssinatura.Value = (DateTime)Globais.fnConverterData(objContratoManutencao.DTASSINA);
+                dtPublicacao.Value = (DateTime)Globais.fnConverterData(objContratoManutencao.DTPUBLICA);
+                dtProcesso.Value = (DateTime)Globais.fnConverterData(objContratoManutencao.DTPROCESSO);
+                txtNumProc.Text = objContratoManutencao.NPROCESSO;
+                txtObjContrato.Text = objContratoManutencao.OBJETO;
+            }
         }
 
         private void CarregarCmbTipo()

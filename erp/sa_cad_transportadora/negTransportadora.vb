@@ -1,0 +1,34 @@
+''' <summary>
+''' Consulta e captura de transportadoras (TBTRANSP).
+''' </summary>
+Public Class negTransportadora
+    Private intEmpresa As Integer
+    Private strUsuario As String
+
+    Public Sub New(ByVal p_intEmpresa As Integer, ByVal p_strUsuario As String)
+        intEmpresa = p_intEmpresa
+        strUsuario = p_strUsuario
+    End Sub
+
+    Public Function fnConsulta(ByVal p_strRazSocial As String) As List(Of basTransportadora)
+        Try
+            Return New repTransportadora().fnConsulta(intEmpresa, p_strRazSocial)
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Abre a captura de transportadoras da empresa; devolve a escolhida ou Nothing quando cancelada.
+    ''' </summary>
+    Public Function fnCaptura() As basTransportadora
+        Try
+            Using frm As New frmCapturaTransportadora(Me, strUsuario)
+                frm.ShowDialog()
+                Return frm.objCapturado
+            End Using
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+End Class

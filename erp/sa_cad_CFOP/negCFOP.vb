@@ -23,9 +23,10 @@ Public Class negCFOP
     ''' </summary>
     Public Shared Function sbAbreTelaCaptura(ByVal p_intEmpresa As Integer, ByVal p_strUsuario As String) As basCFOP
         Try
-            Using frm As New frmCapturaCFOP(New negCFOP(p_intEmpresa, p_strUsuario), p_strUsuario)
+            Dim objNeg As New negCFOP(p_intEmpresa, p_strUsuario)
+            Using frm As New sa_glo_Componentes.frmCaptura("frmCapturaCFOP", "Captura de Naturezas de Operação (CFOP)", p_strUsuario, {{"txtFiltro", ""}}, Function(f) objNeg.fnConsulta(f(0)))
                 frm.ShowDialog()
-                Return frm.objCapturado
+                Return CType(frm.objCapturado, basCFOP)
             End Using
         Catch ex As Exception
             Throw ex

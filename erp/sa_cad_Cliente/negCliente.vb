@@ -23,9 +23,9 @@ Public Class negCliente
     ''' </summary>
     Public Function fnChamarTelaCaptura() As basCliente
         Try
-            Using frm As New frmCapturaCliente(Me, strUsuario)
+            Using frm As New sa_glo_Componentes.frmCaptura("frmCapturaCliente", "Captura de Clientes", strUsuario, {{"txtRazSocial", ""}}, Function(f) fnConsultaCaptura(f(0)))
                 frm.ShowDialog()
-                Return frm.objCapturado
+                Return CType(frm.objCapturado, basCliente)
             End Using
         Catch ex As Exception
             Throw ex

@@ -43,13 +43,27 @@ Public Class negProduto
     ''' Abre a captura de materiais da empresa configurada; devolve o material escolhido ou Nothing quando cancelada.
     ''' </summary>
     Public Shared Function fnChamarTelaCaptura() As basEquivalencia
+        Dim intEmpresa As Integer = Configuracao.Config.Empresa, negProd As negProduto = Nothing
         Try
-            Using frm As New frmCapturaProduto(Configuracao.Config.Empresa, Configuracao.Config.Usuario)
+            Using frm As New sa_glo_Componentes.frmCaptura("frmCapturaProduto", "Captura de Material", Configuracao.Config.Usuario, {{"txtCodigo", "Código:"}, {"txtDescricao", "Descrição:"}},
+                    Function(f)
+                        If negProd Is Nothing Then negProd = New negProduto(intEmpresa, Configuracao.Config.Usuario)
+                        Return negProd.fnConsultaCaptura(intEmpresa, f(0), f(1))
+                    End Function,
+                    {New DataGridViewTextBoxColumn With {.Name = "colCodigo", .HeaderText = "Código", .Width = 90},
+                     New DataGridViewTextBoxColumn With {.Name = "colDescricao", .HeaderText = "Descrição", .Width = 280},
+                     New DataGridViewTextBoxColumn With {.Name = "colUnidade", .HeaderText = "Unidade", .Width = 90}},
+                    Function(o)
+                        Dim objMaterial As basEquivalencia = CType(o, basEquivalencia)
+                        Return {objMaterial.Coditem, objMaterial.Dscitem, (objMaterial.Unditem & " " & objMaterial.Dscund).Trim}
+                    End Function)
                 frm.ShowDialog()
-                Return frm.objCapturado
+                Return CType(frm.objCapturado, basEquivalencia)
             End Using
         Catch ex As Exception
             Throw ex
+        Finally
+            If negProd IsNot Nothing Then negProd.Dispose()
         End Try
     End Function
 End Class

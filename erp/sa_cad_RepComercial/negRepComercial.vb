@@ -23,9 +23,10 @@ Public Class negRepComercial
     ''' </summary>
     Public Function fnAbreTelaCaptura(ByVal p_intEmpresa As Integer, ByVal p_strUsuario As String) As basRepComercialResumo
         Try
-            Using frm As New frmCapturaRepComercial(New negRepComercial(p_intEmpresa, p_strUsuario), p_strUsuario)
+            Dim objNeg As New negRepComercial(p_intEmpresa, p_strUsuario)
+            Using frm As New sa_glo_Componentes.frmCaptura("frmCapturaRepComercial", "Captura de Representantes Comerciais", p_strUsuario, {{"txtFiltro", ""}}, Function(f) objNeg.fnConsulta(f(0)))
                 frm.ShowDialog()
-                Return frm.objCapturado
+                Return CType(frm.objCapturado, basRepComercialResumo)
             End Using
         Catch ex As Exception
             Throw ex

@@ -58,27 +58,38 @@ Public Class negTipoMovimento
     ''' Abre a tela de captura filtrada por entradas/saídas; devolve o tipo escolhido ou Nothing quando cancelada.
     ''' </summary>
     Public Shared Function fnAbreTelaCaptura(ByVal p_intEmpresa As Integer, ByVal p_strUsuario As String, ByVal p_blnEntradas As Boolean, ByVal p_blnSaidas As Boolean) As basTipoMovimento
-        Try
-            Using frm As New frmCapturaTipoMovimento(p_intEmpresa, p_strUsuario, p_blnEntradas, p_blnSaidas, False)
-                frm.ShowDialog()
-                Return frm.objCapturado
-            End Using
-        Catch ex As Exception
-            Throw ex
-        End Try
+        Return fnCaptura(p_intEmpresa, p_strUsuario, p_blnEntradas, p_blnSaidas, False)
     End Function
 
     ''' <summary>
     ''' A mesma captura, só com os movimentos de serviço.
     ''' </summary>
     Public Function fnCapturaMovimentoPorServico() As basTipoMovimento
+        Return fnCaptura(intEmpresa, strUsuario, False, False, True)
+    End Function
+
+    Private Shared Function fnCaptura(ByVal p_intEmpresa As Integer, ByVal p_strUsuario As String, ByVal p_blnEntradas As Boolean, ByVal p_blnSaidas As Boolean, ByVal p_blnServico As Boolean) As basTipoMovimento
+        Dim negTipo As negTipoMovimento = Nothing
         Try
-            Using frm As New frmCapturaTipoMovimento(intEmpresa, strUsuario, False, False, True)
+            Using frm As New sa_glo_Componentes.frmCaptura("frmCapturaTipoMovimento", "Captura de Tipo de Movimento", p_strUsuario, {{"txtCodigo", "Código:"}, {"txtDescricao", "Descrição:"}},
+                    Function(f)
+                        If negTipo Is Nothing Then negTipo = New negTipoMovimento(p_intEmpresa, p_strUsuario)
+                        Return negTipo.fnConsulta(p_intEmpresa, f(0), f(1), p_blnEntradas, p_blnSaidas, p_blnServico)
+                    End Function,
+                    {New DataGridViewTextBoxColumn With {.Name = "colCodigo", .HeaderText = "Código", .Width = 70},
+                     New DataGridViewTextBoxColumn With {.Name = "colDescricao", .HeaderText = "Descrição", .Width = 300},
+                     New DataGridViewTextBoxColumn With {.Name = "colTipo", .HeaderText = "Tipo", .Width = 90}},
+                    Function(o)
+                        Dim objTipo As basTipoMovimentoExtendido = CType(o, basTipoMovimentoExtendido)
+                        Return {objTipo.Codigo, objTipo.Descricao, If(objTipo.Flges.Trim = "1", "Entrada", If(objTipo.Flges.Trim = "2", "Saída", ""))}
+                    End Function)
                 frm.ShowDialog()
-                Return frm.objCapturado
+                Return CType(frm.objCapturado, basTipoMovimento)
             End Using
         Catch ex As Exception
             Throw ex
+        Finally
+            If negTipo IsNot Nothing Then negTipo.Dispose()
         End Try
     End Function
 End Class

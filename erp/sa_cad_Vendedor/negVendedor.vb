@@ -24,9 +24,10 @@ Public Class negVendedor
     ''' </summary>
     Public Shared Function fnChamaTelaConsulta(ByVal p_intEmpresa As Integer, ByVal p_strUsuario As String, ByVal p_blnCaptura As Boolean) As basVendedor
         Try
-            Using frm As New frmCapturaVendedor(New negVendedor(p_intEmpresa, p_strUsuario), p_strUsuario)
+            Dim objNeg As New negVendedor(p_intEmpresa, p_strUsuario)
+            Using frm As New sa_glo_Componentes.frmCaptura("frmCapturaVendedor", "Captura de Vendedores", p_strUsuario, {{"txtFiltro", ""}}, Function(f) objNeg.fnConsulta(f(0)))
                 frm.ShowDialog()
-                Return If(p_blnCaptura, frm.objCapturado, Nothing)
+                Return If(p_blnCaptura, CType(frm.objCapturado, basVendedor), Nothing)
             End Using
         Catch ex As Exception
             Throw ex

@@ -23,9 +23,9 @@ Public Class negTransportadora
     ''' </summary>
     Public Function fnCaptura() As basTransportadora
         Try
-            Using frm As New frmCapturaTransportadora(Me, strUsuario)
+            Using frm As New sa_glo_Componentes.frmCaptura("frmCapturaTransportadora", "Captura de Transportadoras", strUsuario, {{"txtFiltro", ""}}, Function(f) fnConsulta(f(0)))
                 frm.ShowDialog()
-                Return frm.objCapturado
+                Return CType(frm.objCapturado, basTransportadora)
             End Using
         Catch ex As Exception
             Throw ex

@@ -34,9 +34,9 @@ Public Class negCentroCusto
     ''' </summary>
     Public Function fnChamaCaptura() As basCentroCusto
         Try
-            Using frm As New frmCapturaCentroCusto(Me, strUsuario)
+            Using frm As New sa_glo_Componentes.frmCaptura("frmCapturaCentroCusto", "Captura de Centros de Custo", strUsuario, {{"txtFiltro", ""}}, Function(f) fnConsulta(f(0)))
                 frm.ShowDialog()
-                Return frm.objCapturado
+                Return CType(frm.objCapturado, basCentroCusto)
             End Using
         Catch ex As Exception
             Throw ex

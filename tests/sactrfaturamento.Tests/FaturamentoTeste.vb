@@ -39,10 +39,10 @@ Public Class FaturamentoTeste
         objTela.sbEscolher(50, 51)
         objTela.sbPasso(Sub(f) Tela.sbTecla(f, "txtTpMovOrigem", Keys.Right))
         objTela.sbPasso(Sub(f) Tela.sbTecla(f, "txtTpMovDestino", Keys.Right))
-        objTela.sbPasso(Sub(f) Tela.sbClicar(f, "btnSalvar"))
-        objTela.sbPasso(Sub(f) Tela.fnControle(Of TextBox)(f, "txtTpMovDestino").Text = "1")
-        objTela.sbPasso(Sub(f) Tela.sbClicar(f, "btnSalvar"))
-        objTela.sbPasso(Sub(f) Tela.sbClicar(f, "btnSair"))
+        objTela.sbPasso(Sub(f) sbClicar(f, "btnSalvar"))
+        objTela.sbPasso(Sub(f) fnCtl(Of TextBox)(f, "txtTpMovDestino").Text = "1")
+        objTela.sbPasso(Sub(f) sbClicar(f, "btnSalvar"))
+        objTela.sbPasso(Sub(f) sbClicar(f, "btnSair"))
         Using objMsg As New Mensagens
             objTela.sbExecutar("frmConfigInicialFaturamentoTalrevel", Sub() Call New negFaturamentoTalrevel(1, "ADMIN").sbChamarConfiguracaoInicial(1, "ADMIN"))
             Assert.Equal({"Configurações salvas com sucesso!", "Tipo de movimento escolhido no destino, não é do tipo saída."}, objMsg.Textos)
@@ -61,22 +61,22 @@ Public Class FaturamentoTeste
         Dim lstVistos As New List(Of Integer())
         Dim sbPesquisar = Sub(f As Form, p_strCampo As String, p_strValor As String)
                               For Each strCampo In {"txtCodCli", "txtIdContrato", "txtNumNF"}
-                                  Tela.fnControle(Of TextBox)(f, strCampo).Text = If(strCampo = p_strCampo, p_strValor, "")
+                                  fnCtl(Of TextBox)(f, strCampo).Text = If(strCampo = p_strCampo, p_strValor, "")
                               Next
-                              Tela.sbClicar(f, "btnPesquisar")
+                              sbClicar(f, "btnPesquisar")
                               lstVistos.Add(fnDocumentos(f))
                           End Sub
         Dim sbGerar = Sub(f As Form, p_intDocumento As Integer)
-                          Dim grd = Tela.fnControle(Of DataGridView)(f, "grdDocumentos")
+                          Dim grd = fnCtl(Of DataGridView)(f, "grdDocumentos")
                           grd.CurrentCell = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, basFaturamentoTalrevelGrid).Documento = p_intDocumento).Cells(0)
-                          Tela.sbClicar(f, "btnGerar")
+                          sbClicar(f, "btnGerar")
                       End Sub
         ' The screen opens on the last 15 days; then the date filter covers 60 days.
         objTela.sbPasso(Sub(f) lstVistos.Add(fnDocumentos(f)))
         objTela.sbPasso(Sub(f)
-                            Tela.fnControle(Of CheckBox)(f, "chkDataFatura").Checked = True
-                            Tela.fnControle(Of DateTimePicker)(f, "dtpDataIni").Value = Date.Today.AddDays(-60)
-                            Tela.fnControle(Of DateTimePicker)(f, "dtpDataFim").Value = Date.Today
+                            fnCtl(Of CheckBox)(f, "chkDataFatura").Checked = True
+                            fnCtl(Of DateTimePicker)(f, "dtpDataIni").Value = Date.Today.AddDays(-60)
+                            fnCtl(Of DateTimePicker)(f, "dtpDataFim").Value = Date.Today
                             sbPesquisar(f, "txtCodCli", "102")
                         End Sub)
         objTela.sbPasso(Sub(f) sbPesquisar(f, "txtIdContrato", "7"))
@@ -85,7 +85,7 @@ Public Class FaturamentoTeste
         objTela.sbPasso(Sub(f) sbGerar(f, 1001))
         objTela.sbPasso(Sub(f) sbGerar(f, 1003))
         objTela.sbPasso(Sub(f) sbPesquisar(f, "", ""))
-        objTela.sbPasso(Sub(f) Tela.sbClicar(f, "btnSair"))
+        objTela.sbPasso(Sub(f) sbClicar(f, "btnSair"))
         Dim lstMensagens As List(Of String)
         Using objMsg As New Mensagens
             objTela.sbExecutar("frmFaturamentoTalrevel", Sub() Call New negFaturamentoTalrevel(1, "ADMIN").sbChamarTelaFaturamento(1, "ADMIN"))
@@ -115,6 +115,6 @@ Public Class FaturamentoTeste
     End Sub
 
     Private Shared Function fnDocumentos(ByVal p_frm As Form) As Integer()
-        Return Tela.fnControle(Of DataGridView)(p_frm, "grdDocumentos").Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, basFaturamentoTalrevelGrid).Documento).ToArray
+        Return fnCtl(Of DataGridView)(p_frm, "grdDocumentos").Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, basFaturamentoTalrevelGrid).Documento).ToArray
     End Function
 End Class

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Drives the modal screens as a user would: a timer picks a code in the movement-type lookup and runs the next step on
 ''' the screen under test once no dialog is open over it (the message boxes are answered by Comum's Mensagens).
@@ -34,7 +32,7 @@ Public Class Tela
         Dim lstAbertas = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList
         Dim frmCaptura = lstAbertas.FirstOrDefault(Function(f) f.Name = "frmCapturaTipoMovimento")
         If frmCaptura IsNot Nothing Then
-            Dim grd = CType(frmCaptura.Controls.Find("grdCaptura", True).First, DataGridView)
+            Dim grd = fnCtl(Of DataGridView)(frmCaptura, "grdCaptura")
             Dim intCodigo = objCodigos.Dequeue
             grd.CurrentCell = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells(0).Value) = intCodigo).Cells(0)
             sbClicar(frmCaptura, "btnCapturar")
@@ -54,17 +52,8 @@ Public Class Tela
         End If
     End Sub
 
-    Public Shared Function fnControle(Of T As Control)(ByVal p_frm As Form, ByVal p_strNome As String) As T
-        Return CType(p_frm.Controls.Find(p_strNome, True).First, T)
-    End Function
-
-    ''' <summary>A click on a button (Button or the ERP's Botao) of the form.</summary>
-    Public Shared Sub sbClicar(ByVal p_frm As Form, ByVal p_strBotao As String)
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(p_frm.Controls.Find(p_strBotao, True).First, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>A key pressed in a control (its KeyDown handler).</summary>
     Public Shared Sub sbTecla(ByVal p_frm As Form, ByVal p_strControle As String, ByVal p_enmTecla As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(p_frm.Controls.Find(p_strControle, True).First, {New KeyEventArgs(p_enmTecla)})
+        GetType(Control).GetMethod("OnKeyDown", Membro).Invoke(fnCtl(Of Control)(p_frm, p_strControle), {New KeyEventArgs(p_enmTecla)})
     End Sub
 End Class

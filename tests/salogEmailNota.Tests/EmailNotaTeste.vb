@@ -95,7 +95,7 @@ Public Class EmailNotaTeste
             frm.chkDt.Checked = False
             ' Right arrow in the client code opens the client capture; its first client (Alfa, 101) is captured.
             Using objTimer As New Timer With {.Interval = 50}
-                AddHandler objTimer.Tick, Sub() Application.OpenForms.OfType(Of sa_cad_Cliente.frmCapturaCliente).ToList.ForEach(Sub(f) f.sbCaptura())
+                AddHandler objTimer.Tick, Sub() Application.OpenForms.OfType(Of sa_glo_Componentes.frmCaptura).Where(Function(f) f.Name = "frmCapturaCliente").ToList.ForEach(Sub(f) f.sbCaptura())
                 objTimer.Start()
                 fnTecla(frm.txtCodCliente, Keys.Right)
             End Using

@@ -97,6 +97,14 @@ Public Class frmFaturamentoTalrevel
         End Try
     End Sub
 
+    Private Sub ConfigInicialToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConfigInicialToolStripMenuItem.Click
+        Try
+            objNegFaturamento.sbChamarConfiguracaoInicial(Configuracao.Config.Empresa, Configuracao.Config.Usuario)
+        Catch ex As Exception
+            sbMsgErro(ex, Configuracao.Config.Usuario)
+        End Try
+    End Sub
+
     '##################################################
     '######### Métodos
 

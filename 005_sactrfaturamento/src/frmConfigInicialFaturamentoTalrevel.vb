@@ -226,8 +226,7 @@ Public Class frmConfigInicialFaturamentoTalrevel
 
     Private Sub sbSair()
         Try
-            ' Disposing the form also closes it.
-            Dispose()
+            Close()
 
         Catch ex As Exception
             Throw ex

@@ -253,7 +253,7 @@ Public Class frmFaturamentoTalrevel
 
     Private Sub sbSair()
         Try
-            Me.Dispose()
+            Me.Close()
         Catch ex As Exception
             Throw ex
         End Try

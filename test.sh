@@ -7,10 +7,12 @@ bash database/start-db.sh
 dotnet build build.proj -nologo -v:q -clp:ErrorsOnly
 export MONO_IOMAP=all WINDIR='C:\Windows' ADAPTA_LOG="${ADAPTA_LOG:-$PWD/.db/log}"
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :97 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &
-  export DISPLAY=:97
-  trap 'kill %1 2>/dev/null || true' EXIT
-  sleep 1
+  # Xvfb picks a free display and writes its number once it is ready.
+  tela=$(mktemp)
+  Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp 3>"$tela" >/dev/null 2>&1 &
+  xvfb=$!; trap 'kill $xvfb 2>/dev/null || true; rm -f "$tela"' EXIT
+  for _ in $(seq 1 100); do [ -s "$tela" ] && break; sleep 0.1; done
+  export DISPLAY=":$(head -1 "$tela")"
 fi
 xunit="$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)/xunit.console.exe"
 passou=0; falhou=0; status=0

@@ -14,7 +14,7 @@ if [ -z "${DISPLAY:-}" ]; then
   for _ in $(seq 1 100); do [ -s "$tela" ] && break; sleep 0.1; done
   export DISPLAY=":$(head -1 "$tela")"
 fi
-xunit="$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)/xunit.console.exe"
+xunit="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 passou=0; falhou=0; status=0
 for dll in bin/*.Tests/*.Tests.dll; do
   saida=$(mono "$xunit" "$dll" -noshadow -parallel none 2>&1) || status=1

@@ -241,6 +241,7 @@ Public Class frmFaturamentoTalrevel
             If objFaturamentoGrd.Count = 0 Then
                 sbMsgOk("Nenhuma fatura encontrada.", "")
             End If
+            grdDocumentos.DataSource = Nothing
             objBindingGrid.DataSource = objFaturamentoGrd
             objBindingGrid.ResetBindings(True)
             grdDocumentos.DataSource = objBindingGrid

@@ -238,6 +238,7 @@ Public Class frmCadRecipiente
             txtComprimento.Text = dvgConsulta.CurrentRow.Cells(8).Value.ToString()
             txtLargura.Text = dvgConsulta.CurrentRow.Cells(9).Value.ToString()
             txtMc.Text = dvgConsulta.CurrentRow.Cells(10).Value.ToString()
+            cboSituacao.SelectedIndex = dvgConsulta.CurrentRow.Cells(3).Value - 1
             'readonly para não alterar o código pois é a PK
             txtCodigoBarra.ReadOnly = True
             txtCodigo.ReadOnly = True

@@ -138,9 +138,9 @@ Public Class frmDiaColeta
         If txtCodigo.Text.Trim <> "" Then
             If sa_seg_Seguranca.negSeguranca.fnChecaSeguranca(Configuracao.Config.Empresa, Configuracao.Config.Usuario, "CTR_DIACOLETA", "ALTERAR") = True Then
                 bas.Codigo = CInt(txtCodigo.Text)
-                ' A inclusão original vem das colunas ocultas da linha carregada.
-                bas.Dtinc = dvgConsulta.CurrentRow.Cells(3).Value.ToString
-                bas.Hrinc = dvgConsulta.CurrentRow.Cells(4).Value.ToString
+                ' A inclusão original vem do registro em edição, não da linha corrente da grade.
+                bas.Dtinc = RetornoConsulta.Find(Function(d) d.Codigo = bas.Codigo).Dtinc
+                bas.Hrinc = RetornoConsulta.Find(Function(d) d.Codigo = bas.Codigo).Hrinc
                 negDias.sbAlterar(bas)
                 Call MostraMsg.sbMsgOk("Registro alterado com sucesso!", "AVISO")
                 RetornoConsulta = ConsultaDias.fnConsulta(bas)

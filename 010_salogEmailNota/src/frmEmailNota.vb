@@ -307,6 +307,7 @@ Public Class frmEmailNota
 
                 listConsultaEmailNota = New List(Of basConsultaEmailNota)
                 listConsultaEmailNota = Me.negConsultaEmailNota.fnConsulta01(Config.Empresa, Config.IN_EmpresaOrigem, strCodCliente, strNumNota, strNumDoc, "0", "0", strCodCliente, Documento, strNumRPS, strDataInicial, strDataFinal, dblValor, strEnviado)
+                grdClientes.DataSource = Nothing
                 If listConsultaEmailNota.Count = 0 Then
                     objBindingGrid.DataSource = listConsultaEmailNota
                     grdClientes.DataSource = objBindingGrid
@@ -486,8 +487,8 @@ Public Class frmEmailNota
             ' invoice. Only those two are deleted, and the wait message is closed only in this
             ' branch.
             If blnEnviado Then
-                File.Delete(objEmailArq.First)
-                File.Delete(objEmailArq.Last)
+                File.Delete(objEmailArq.First.Replace("\"c, Path.DirectorySeparatorChar))
+                File.Delete(objEmailArq.Last.Replace("\"c, Path.DirectorySeparatorChar))
                 MostraMsg.sbFinalizaMsgAguarde()
                 MostraMsg.sbMsgOk("Envio realizado com sucesso!", "Envio de Notas e Boletos", ImagemMsg.Sucesso)
             End If

@@ -114,7 +114,7 @@ Public Class CadastrosTeste
                                       ({"txtComprimento", "6"}), ({"txtMc", "15"}), ({"txtLitros", "15000"})}
                     sbTexto(frm, objCampo(0), objCampo(1))
                 Next
-                sbEscolher(frm, "cboSituacao", "Disponível")
+                sbEscolher(frm, "cboSituacao", "Em Cliente")
                 sbClicar(frm, "btnIncluir")
             Next
             Assert.Equal("COMPACTADOR 19 M3", fnValor("SELECT DESCRICAO FROM ADATBCTR_PROREC WHERE CODIGO = '000113'"))
@@ -126,7 +126,7 @@ Public Class CadastrosTeste
             sbEscolher(frm, "cboSelecionar", "Geral") : sbClicar(frm, "btnConsulta")
             sbDuploClique(frm, "dvgConsulta", 0, "000112")
             sbTexto(frm, "txtTara", "1600") : sbClicar(frm, "btnAlterar")
-            Assert.Equal("1600 2.5", fnValor("SELECT CONCAT(TARA, ' ', ALTURA) FROM ADATBCTR_PROREC WHERE CODIGO = '000112'"))
+            Assert.Equal("1600 2.5 2", fnValor("SELECT CONCAT(TARA, ' ', ALTURA, ' ', SITUACAO) FROM ADATBCTR_PROREC WHERE CODIGO = '000112'"))
             For Each objBusca In {({"Código do Item", "000113", "000113"}), ({"Código de Barras", "911211", "000112"}), ({"Descrição", "COMPACTADOR", "000112 000113"})}
                 sbEscolher(frm, "cboSelecionar", objBusca(0)) : sbTexto(frm, "txtPesquisar", objBusca(1)) : sbClicar(frm, "btnConsulta")
                 Assert.Equal(objBusca(2), String.Join(" ", fnColuna(frm, "dvgConsulta", 0)))
@@ -152,15 +152,20 @@ Public Class CadastrosTeste
         Dim s = fnSufixo()
         Using objMsg As New Mensagens(), frm = fnAbrir(New frmDiaColeta(1, "ADMIN"))
             sbTexto(frm, "txtDescricao", "SEG QUA SEX " & s) : sbTexto(frm, "txtQtdColetas", "3") : sbClicar(frm, "btnIncluir")
-            sbDuploClique(frm, "dvgConsulta", 1, "SEG QUA SEX " & s)
+            sbTexto(frm, "txtDescricao", "TER QUI " & s) : sbTexto(frm, "txtQtdColetas", "2") : sbClicar(frm, "btnIncluir")
+            ' The changed plan keeps its own inclusion stamp, whichever row is current.
+            sbExecutar("UPDATE ADATBCTR_DIACOLETA SET DTINC = '20240102', HRINC = '080000' WHERE DESCRICAO = 'SEG QUA SEX " & s & "'")
+            sbTexto(frm, "txtPesquisar", s) : sbClicar(frm, "btnconsulta")
+            sbDuploClique(frm, "dvgConsulta", 1, "SEG QUA SEX " & s) : fnLinha(frm, "dvgConsulta", 1, "TER QUI " & s)
             sbTexto(frm, "txtQtdColetas", "4") : sbClicar(frm, "btnAlterar")
+            Assert.Equal("20240102080000", fnValor("SELECT CONCAT(DTINC, HRINC) FROM ADATBCTR_DIACOLETA WHERE DESCRICAO = 'SEG QUA SEX " & s & "'"))
             sbTexto(frm, "txtPesquisar", "") : sbClicar(frm, "btnconsulta")
             Assert.Equal("4", CStr(fnLinha(frm, "dvgConsulta", 1, "SEG QUA SEX " & s).Cells(2).Value))
             sbDuploClique(frm, "dvgConsulta", 1, "SEG QUA SEX " & s) : sbClicar(frm, "btnExcluir")
             sbTexto(frm, "txtPesquisar", s) : sbClicar(frm, "btnconsulta")
-            Assert.Empty(fnColuna(frm, "dvgConsulta", 1))
+            Assert.Equal({"TER QUI " & s}, fnColuna(frm, "dvgConsulta", 1))
             sbSemErro(objMsg)
-            Assert.Equal({"Registro incluído com sucesso!", "Registro alterado com sucesso!", "Deseja excluir o item?", "Registro foi excluído com sucesso.", "Não existem registros!"},
+            Assert.Equal({"Registro incluído com sucesso!", "Registro incluído com sucesso!", "Registro alterado com sucesso!", "Deseja excluir o item?", "Registro foi excluído com sucesso."},
                          objMsg.Textos)
         End Using
     End Sub

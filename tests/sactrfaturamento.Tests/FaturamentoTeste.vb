@@ -83,7 +83,8 @@ Public Class FaturamentoTeste
         objTela.sbPasso(Sub(f) sbPesquisar(f, "txtNumNF", "203"))
         objTela.sbPasso(Sub(f) sbPesquisar(f, "", ""))
         objTela.sbPasso(Sub(f) sbGerar(f, 1001))
-        objTela.sbPasso(Sub(f) sbGerar(f, 1003))
+        ' The last row stays current while the next search gives a shorter list.
+        objTela.sbPasso(Sub(f) sbGerar(f, 1004))
         objTela.sbPasso(Sub(f) sbPesquisar(f, "", ""))
         objTela.sbPasso(Sub(f) sbClicar(f, "btnSair"))
         Dim lstMensagens As List(Of String)
@@ -92,11 +93,11 @@ Public Class FaturamentoTeste
             lstMensagens = objMsg.Textos
         End Using
 
-        Assert.Equal({"1003 1001 1002", "1003 1004", "1001", "1003", "1003 1001 1002 1004", "1002 1004"}, lstVistos.Select(Function(v) String.Join(" ", v)))
+        Assert.Equal({"1003 1001 1002", "1003 1004", "1001", "1003", "1003 1001 1002 1004", "1003 1002"}, lstVistos.Select(Function(v) String.Join(" ", v)))
         Assert.Equal(4, lstMensagens.Count)
         Assert.Equal("Deseja gerar a fatura deste documento?", lstMensagens(0))
         Dim objNeg As New negDocumento(1, "ADMIN")
-        For Each intOrigem In {1001, 1003}
+        For Each intOrigem In {1001, 1004}
             Dim strMsg = lstMensagens(If(intOrigem = 1001, 1, 3))
             Assert.Matches("^Documento \d+ gerado com sucesso!$", strMsg)
             Dim objOrigem = objNeg.fnConsultaDocumentoCompleto(1, intOrigem)

@@ -38,7 +38,7 @@ Public Class EmailNotaTeste
 
     Private Shared Sub sbMarcar(ByVal p_frm As frmEmailNota, ParamArray p_strClientes As String())
         For Each objLinha As DataGridViewRow In p_frm.grdClientes.Rows
-            If p_strClientes.Any(Function(c) CType(objLinha.DataBoundItem, basConsultaEmailNota).Cliente.StartsWith(c)) Then objLinha.Cells(0).Value = True
+            If p_strClientes.Any(Function(c) CType(objLinha.DataBoundItem, basConsultaEmailNota).Cliente.StartsWith(c)) Then p_frm.grdClientes.CurrentCell = objLinha.Cells(0) : objLinha.Cells(0).Value = True
         Next
     End Sub
 
@@ -112,6 +112,8 @@ Public Class EmailNotaTeste
             Assert.Equal({"Envio realizado com sucesso!"}, fnTecla(frm, Keys.Control Or Keys.E))
             Assert.Equal({"Cliente Gama Servicos ME"}, fnClientes(frm).Where(Function(c) c.StartsWith("Cliente ")))
         End Using
+        ' The last record's two PDFs are deleted after the send; the first record's stay.
+        Assert.Equal(2, Directory.GetFiles(Path.Combine("C:", "Elroro", "Boleto")).Count(Function(a) a.Contains("5001_1") OrElse a.Contains("5002_1")))
         Dim lstMensagens = objAmbiente.fnMensagens()
         Assert.Equal(2, lstMensagens.Count)
         For Each objEsperado In {New With {.Para = "financeiro@alfa.local", .Nota = "202400000101", .Cliente = "Cliente Alfa Industria Ltda", .Titulo = "5001/1"},

@@ -151,6 +151,7 @@ INSERT IGNORE INTO ADATBCTR_PROREC (CODIGO, DESCRICAO, CAPACIDADE_MAXLT, CAPACID
 -- Company 1: the unique-register code of clients 101-103, their client relation rows (saving a contract's data marks them
 -- PENDENTE), the ICMS rate of code 0 (the containers' PERCISEN), two sellers, carriers and representatives, two CFOP,
 -- two analytic cost centres (and a synthetic one the lookup leaves out); ADMIN may include and change contracts.
+-- Contract groups 1-2 and types 1-2 of group 1 (the counters move past them, so the 006 screens number new ones from 3).
 INSERT IGNORE INTO SATBCAD_CLIENT (CODCLI, CODCADUNI) VALUES (101, 1101), (102, 1102), (103, 1103);
 INSERT IGNORE INTO satbcad_cl_rel (Empresa, CodCli) VALUES (1, 101), (1, 102), (1, 103);
 INSERT IGNORE INTO TBICM (EMPRESA, CODIGO, PERCICMS) VALUES (1, '0', 18);
@@ -160,6 +161,9 @@ INSERT IGNORE INTO TBREPCOM (EMPRESA, CODREPCOM, NOMEREPCOM) VALUES (1, 1, 'REPR
 INSERT IGNORE INTO TBCFOP (CODIGO, DESCRICAO) VALUES (5102, 'VENDA DE MERCADORIA'), (5933, 'PRESTACAO DE SERVICO TRIBUTADO PELO ISSQN');
 INSERT IGNORE INTO TBCCUSTO (EMPRESA, CCUSTO, DESCRICAO, TIPO) VALUES (1, 3, 'OPERACOES', 1), (1, 301, 'COLETA DE RESIDUOS', 3), (1, 302, 'LOCACAO DE EQUIPAMENTOS', 3);
 INSERT IGNORE INTO SATBSEG_PERMISSAO (EMPRESA, USUARIO, ROTINA, ACAO) VALUES (1, 'ADMIN', 'CTR_GERAL', 'INCLUIR'), (1, 'ADMIN', 'CTR_GERAL', 'ALTERAR');
+INSERT IGNORE INTO ADATBCTR_GRUPO_CONTRATO (IDGRUPOCONTRATO, GRPEMPRESA, DESCRICAO) VALUES (1, 1, 'CONTRATOS PUBLICOS'), (2, 1, 'CONTRATOS PRIVADOS');
+INSERT IGNORE INTO adatbctr_Tpcontrato (GRPEMPRESA, CODIGO, DESCRICAO) VALUES (1, 1, 'COLETA PERIODICA'), (1, 2, 'LOCACAO DE EQUIPAMENTOS');
+INSERT INTO SATBGLO_HDR (CHAVE, ULTIMO) VALUES ('IDGRUPOCONTRATO', 2), ('IDTPCONTRATO', 2) ON DUPLICATE KEY UPDATE ULTIMO = GREATEST(ULTIMO, 2);
 
 -- ==== 007 coleta ====
 -- The lists a collection point picks from: two regions of company 1 (group 1) and two collection-day plans (codes from

@@ -3,6 +3,7 @@ using System.Linq;
 using System.Windows.Forms;
 using adatbCtr_Geral.Basica;
 using adatbCtr_Geral.Camadas.Negocio;
+using sa_ctr_Cadastros;
 using sa_ctr_Contrato.Camadas.Apresentacao;
 using Xunit;
 using static sactrContrato.Tests.Tela;
@@ -66,6 +67,8 @@ namespace sactrContrato.Tests
         {
             string s = fnSufixo();
             int[] ids = new int[2];
+            // Contract i has group i + 1 and type i + 1 of the registers (006), chosen in the lists.
+            Func<Form, string> fnGrupoETipo = f => ((basGRUPOCONTRATO)fnCtl<ComboBox>(f, "cmbGrupo").SelectedItem).Idgrupocontrato + "|" + ((basadatbctr_Tpcontrato)fnCtl<ComboBox>(f, "cmbTpContrato").SelectedItem).Codigo;
             using (Mensagens msg = new Mensagens())
             {
                 sbModal("frmManutencaoContrato", frm =>
@@ -73,22 +76,31 @@ namespace sactrContrato.Tests
                     for (int i = 0; i < 2; i++)
                     {
                         sbTexto(frm, "txtIdentificador", s + (char)('A' + i));
-                        sbTexto(frm, "txtTpContrato", "2");
+                        ComboBox cmbGrupo = fnCtl<ComboBox>(frm, "cmbGrupo"), cmbTipo = fnCtl<ComboBox>(frm, "cmbTpContrato");
+                        cmbGrupo.SelectedItem = cmbGrupo.Items.Cast<basGRUPOCONTRATO>().First(g => g.Idgrupocontrato == i + 1);
+                        cmbTipo.SelectedItem = cmbTipo.Items.Cast<basadatbctr_Tpcontrato>().First(t => t.Codigo == i + 1);
                         sbCaptura("frmCapturaCliente", "101", () => sbTecla(frm, "txtCliente", Keys.Right));
                         fnCtl<DateTimePicker>(frm, "dtInicio").Value = new DateTime(2020, 1 + i * 5, 15);
                         fnCtl<DateTimePicker>(frm, "dtVenc").Value = new DateTime(2031, 6, 30);
                         sbTexto(frm, "txtValContrato", "1500,5");
+                        sbCaptura("frmCapturaCentroCusto", "301", () => sbTecla(frm, "txtCCusto", Keys.Right));
                         sbClicar(frm, "btnIncluir");
+                        Assert.Equal("301", fnCtl<TextBox>(frm, "txtCCusto").Text);
                         ids[i] = int.Parse(fnCtl<TextBox>(frm, "txtCodigo").Text);
                         sbClicar(frm, "btnLimpar");
                     }
                     sbTexto(frm, "txtCodigo", ids[0].ToString());
                     sbTecla(frm, "txtCodigo", Keys.Enter);
-                    sbEscolher(frm, "cmbStatus", "Suspenso");
+                    Assert.Equal("1|1", fnGrupoETipo(frm));
+                    sbEscolher(frm, "cmbStatus", "Cancelado");
+                    fnCtl<DateTimePicker>(frm, "dtCanc").Value = new DateTime(2031, 3, 10);
+                    fnCtl<DateTimePicker>(frm, "dtCanc").Checked = true;
+                    sbTexto(frm, "txtMotCanc", "RESCISAO " + s);
                     sbTexto(frm, "txtValContrato", "2000,25");
                     sbClicar(frm, "btnAlterar");
                 }, () => new NegAdatbCtr_Geral(1, "ADMIN").sbChamaTelaManutencao(1, "ADMIN"));
-                Assert.Equal(new[] { "5", "1101", "2000.25" }, new[] { "STATUS", "CODCADUNIFORCLI", "CONCAT(VALCONTRATO)" }.Select(c => fnCampo(c, "adatbCtr_Geral", ids[0])));
+                Assert.Equal(new[] { "1", "1101", "2000.25", "20310310", "RESCISAO " + s, "1", "1" },
+                    new[] { "STATUS", "CODCADUNIFORCLI", "CONCAT(VALCONTRATO)", "DTCANC", "MOTCANC", "IDGRUPOCONTRATO", "TPCONTRATO" }.Select(c => fnCampo(c, "adatbCtr_Geral", ids[0])));
 
                 sbModal("frmConsultaContrato", frm =>
                 {
@@ -97,9 +109,14 @@ namespace sactrContrato.Tests
                     sbTexto(frm, "txtIdentFim", s + "B");
                     Assert.Equal(s + "A," + s + "B", fnAchados());
                     fnCtl<CheckBox>(frm, "chkStatus").Checked = true;
-                    sbEscolher(frm, "cmbStatus", "Suspenso");
+                    sbEscolher(frm, "cmbStatus", "Cancelado");
                     Assert.Equal(s + "A", fnAchados());
                     fnCtl<CheckBox>(frm, "chkStatus").Checked = false;
+                    fnCtl<CheckBox>(frm, "chkCanc").Checked = true;
+                    fnCtl<DateTimePicker>(frm, "dtCancIni").Value = new DateTime(2031, 3, 1);
+                    fnCtl<DateTimePicker>(frm, "dtCancFim").Value = new DateTime(2031, 3, 31);
+                    Assert.Equal(s + "A", fnAchados());
+                    fnCtl<CheckBox>(frm, "chkCanc").Checked = false;
                     fnCtl<CheckBox>(frm, "chkInicio").Checked = true;
                     fnCtl<DateTimePicker>(frm, "dtInicioIni").Value = new DateTime(2020, 6, 1);
                     fnCtl<DateTimePicker>(frm, "dtInicioFim").Value = new DateTime(2020, 6, 30);
@@ -116,7 +133,7 @@ namespace sactrContrato.Tests
                     Assert.Equal("", fnAchados());
                     sbTexto(frm, "txtTipo", "2");
                     fnAchados();
-                    sbModal("frmManutencaoContrato", f => Assert.Equal(s + "B", fnCtl<TextBox>(f, "txtIdentificador").Text),
+                    sbModal("frmManutencaoContrato", f => Assert.Equal(s + "B|2|2", fnCtl<TextBox>(f, "txtIdentificador").Text + "|" + fnGrupoETipo(f)),
                         () => sbDuploClique(frm, "grdContratos", 1, s + "B"));
                 }, () => NegChamar.sbChamaTelaConsulta("1", 1));
                 msg.SemErro();
@@ -138,7 +155,7 @@ namespace sactrContrato.Tests
                         sbClicar(frm, "btnIncluir");
                     }
                     sbDuploClique(frm, "grdItens", 0, "000102");
-                    sbTexto(frm, "txtQtdMat", "5");
+                    sbDigitar(frm, "txtQtdMat", "\b\b5");
                     sbSair(frm, "txtQtdMat");
                     sbClicar(frm, "btnAlterar");
                     sbDuploClique(frm, "grdItens", 0, "000103");

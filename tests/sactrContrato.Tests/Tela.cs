@@ -48,6 +48,17 @@ namespace sactrContrato.Tests
 
         public static void sbTecla(Form frm, string nome, Keys tecla) { sbEvento(fnCtl<Control>(frm, nome), "OnKeyDown", new KeyEventArgs(tecla)); }
 
+        /// <summary>Types at the end of a box's text as the keyboard does, a character message each ('\b' is Backspace).</summary>
+        public static void sbDigitar(Form frm, string nome, string texto)
+        {
+            TextBox txt = fnCtl<TextBox>(frm, nome);
+            txt.Select(txt.TextLength, 0);
+            foreach (char c in texto)
+            {
+                typeof(Control).GetMethod("WndProc", Membro).Invoke(txt, new object[] { Message.Create(txt.Handle, 0x102, (IntPtr)c, IntPtr.Zero) });
+            }
+        }
+
         /// <summary>Leaving a box: its Validating and Leave handlers run.</summary>
         public static void sbSair(Form frm, string nome)
         {

@@ -10,6 +10,7 @@ using basDoc_Itm.Camadas.Negocio;
 using BasAditivo.Camadas.Negocio;
 using Configuracao;
 using sa_cad_Cliente;
+using sa_ctr_Cadastros;
 using sa_glo_Componentes;
 using sa_glo_FuncoesGlobais;
 using sa_log_OrdemServico;
@@ -36,9 +37,9 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
         private NegBasDoc_Itm negItem;
         private NegBasAditivo negAditivo;
 
-        private TextBox txtCodigo, txtIdentificador, txtTpContrato, txtCliente, txtRazSocial, txtValContrato, txtValorFat, txtCCusto;
-        private ComboBox cmbStatus;
-        private DateTimePicker dtInicio, dtVenc, dtPrxEmisFat, dtPrxReajuste;
+        private TextBox txtCodigo, txtIdentificador, txtCliente, txtRazSocial, txtValContrato, txtValorFat, txtCCusto, txtMotCanc;
+        private ComboBox cmbStatus, cmbTpContrato, cmbGrupo;
+        private DateTimePicker dtInicio, dtVenc, dtPrxEmisFat, dtPrxReajuste, dtCanc;
 
         public frmManutencaoContrato(int Empresa, string Usuario)
         {
@@ -60,7 +61,7 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             KeyPreview = true;
             txtCodigo = fnTexto("txtCodigo", "Contrato:", 12, 12, 80);
             txtIdentificador = fnTexto("txtIdentificador", "Identificador:", 320, 12, 180);
-            txtTpContrato = fnTexto("txtTpContrato", "Tipo de contrato:", 12, 42, 80);
+            cmbTpContrato = fnLista("cmbTpContrato", "Tipo de contrato:", 12, 42, 170, new negadatbctr_Tpcontrato(Empresa, Usuario).fnconsulta(new basadatbctr_Tpcontrato()).ToArray());
             cmbStatus = new ComboBox { Name = "cmbStatus", Location = new Point(420, 42), Width = 200, DropDownStyle = ComboBoxStyle.DropDownList };
             cmbStatus.Items.AddRange(new object[] { "Ativo", "Cancelado", "Concluído", "Em negociação", "Suspenso (Não Faturando)", "Suspenso", "Vencido" });
             fnRotulo("Status:", 320, 42);
@@ -75,9 +76,16 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             txtValContrato = fnTexto("txtValContrato", "Valor do contrato:", 12, 162, 100);
             txtValorFat = fnTexto("txtValorFat", "Valor de faturamento:", 320, 162, 100);
             txtCCusto = fnTexto("txtCCusto", "Centro de custo (→):", 12, 192, 80);
-            fnBotao("btnIncluir", "&Incluir", 12, 240, Incluir);
-            fnBotao("btnAlterar", "&Alterar", 112, 240, Alterar);
-            fnBotao("btnLimpar", "&Limpar", 212, 240, Limpar);
+            negGRUPOCONTRATO negGrupo = new negGRUPOCONTRATO(Empresa, Usuario);
+            cmbGrupo = fnLista("cmbGrupo", "Grupo de contrato:", 320, 192, 180, negGrupo.fnConsultaTodosPorEmpresa(int.Parse(Config.IN_EmpresaOrigem)).ToArray());
+            negGrupo.Dispose();
+            // Checked when the contract has a cancellation date.
+            dtCanc = fnData("dtCanc", "Cancelamento:", 12, 222);
+            dtCanc.ShowCheckBox = true;
+            txtMotCanc = fnTexto("txtMotCanc", "Motivo do cancel.:", 320, 222, 180);
+            fnBotao("btnIncluir", "&Incluir", 12, 254, Incluir);
+            fnBotao("btnAlterar", "&Alterar", 112, 254, Alterar);
+            fnBotao("btnLimpar", "&Limpar", 212, 254, Limpar);
             fnBotao("btnItens", "I&tens", 12, 290, () => AbrirTela(() => new frmItem(Empresa, objContrato)));
             fnBotao("btnDocumento", "&Documento", 112, 290, () => AbrirTela(() => new frmDocumento(Empresa, Usuario, objContrato, fnInt(txtCCusto.Text))));
             fnBotao("btnAditivos", "Aditi&vos", 212, 290, () => AbrirTela(() => new frmAditivo(Empresa, objContrato)));
@@ -108,6 +116,18 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             TextBox txt = new TextBox { Name = nome, Location = new Point(x + 128, y), Width = largura };
             Controls.Add(txt);
             return txt;
+        }
+
+        /// <summary>
+        /// A list of registered entries (006), shown by their description.
+        /// </summary>
+        private ComboBox fnLista(string nome, string rotulo, int x, int y, int largura, object[] itens)
+        {
+            fnRotulo(rotulo, x, y);
+            ComboBox cmb = new ComboBox { Name = nome, Location = new Point(x + 128, y), Width = largura, DropDownStyle = ComboBoxStyle.DropDownList, DisplayMember = "Descricao" };
+            cmb.Items.AddRange(itens);
+            Controls.Add(cmb);
+            return cmb;
         }
 
         private DateTimePicker fnData(string nome, string rotulo, int x, int y)
@@ -182,7 +202,8 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             txtCodigo.Text = objContrato.IDCONTRATO.ToString();
             txtCodigo.ReadOnly = true;
             txtIdentificador.Text = objContrato.IDENTIFICADOR;
-            txtTpContrato.Text = objContrato.TPCONTRATO.ToString();
+            cmbTpContrato.SelectedIndex = cmbTpContrato.Items.Cast<basadatbctr_Tpcontrato>().ToList().FindIndex(t => t.Codigo == objContrato.TPCONTRATO);
+            cmbGrupo.SelectedIndex = cmbGrupo.Items.Cast<basGRUPOCONTRATO>().ToList().FindIndex(g => g.Idgrupocontrato == objContrato.IDGRUPOCONTRATO);
             cmbStatus.SelectedIndex = fnInt(objContrato.STATUS) < cmbStatus.Items.Count ? fnInt(objContrato.STATUS) : 0;
             txtCliente.Text = objContrato.CODCADFORCLI.ToString();
             basCliente objCliente = new negCliente(Empresa, Usuario).fnConsultaCaptura("").Find(p => p.Codcliente == txtCliente.Text);
@@ -193,7 +214,14 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             dtPrxReajuste.Value = fnParaData(objContrato.DTPRXREAJUSTE);
             txtValContrato.Text = objContrato.VALCONTRATO.ToString();
             txtValorFat.Text = objContrato.VALORFAT.ToString();
-            txtCCusto.Text = objContrato.Documento.CENTRO_CUSTO;
+            dtCanc.Value = fnParaData(objContrato.DTCANC);
+            dtCanc.Checked = objContrato.DTCANC.Trim() != "";
+            txtMotCanc.Text = objContrato.MOTCANC;
+            // A document without a cost centre (as a new contract's) keeps the one picked on screen, which Documento saves.
+            if (objContrato.Documento.CENTRO_CUSTO != "")
+            {
+                txtCCusto.Text = objContrato.Documento.CENTRO_CUSTO;
+            }
         }
 
         /// <summary>
@@ -202,7 +230,8 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
         private void TelaParaContrato(AdatbCtr_Geral obj)
         {
             obj.IDENTIFICADOR = txtIdentificador.Text.Trim();
-            obj.TPCONTRATO = fnInt(txtTpContrato.Text);
+            obj.TPCONTRATO = cmbTpContrato.SelectedIndex < 0 ? 0 : ((basadatbctr_Tpcontrato)cmbTpContrato.SelectedItem).Codigo;
+            obj.IDGRUPOCONTRATO = cmbGrupo.SelectedIndex < 0 ? 0 : ((basGRUPOCONTRATO)cmbGrupo.SelectedItem).Idgrupocontrato;
             obj.STATUS = cmbStatus.SelectedIndex.ToString();
             obj.CODCADFORCLI = int.Parse(txtCliente.Text);
             obj.CODCADUNIFORCLI = fnInt(negGeral.fnCodCadUniForCli(txtCliente.Text.Trim()));
@@ -212,6 +241,8 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             obj.DTPRXREAJUSTE = Globais.fnConverterData(dtPrxReajuste.Value);
             obj.VALCONTRATO = fnValor(txtValContrato.Text);
             obj.VALORFAT = fnValor(txtValorFat.Text);
+            obj.DTCANC = dtCanc.Checked ? Globais.fnConverterData(dtCanc.Value) : "";
+            obj.MOTCANC = txtMotCanc.Text.Trim();
             obj.DTATU = Globais.fnConverterData(DateTime.Now);
             obj.HRATU = Globais.fnConverterHora(DateTime.Now);
             obj.USUARIO = Config.Usuario;
@@ -271,16 +302,18 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
         private void Limpar()
         {
             objContrato = null;
-            foreach (TextBox txt in new[] { txtCodigo, txtIdentificador, txtTpContrato, txtCliente, txtRazSocial, txtValContrato, txtValorFat, txtCCusto })
+            foreach (TextBox txt in new[] { txtCodigo, txtIdentificador, txtCliente, txtRazSocial, txtValContrato, txtValorFat, txtCCusto, txtMotCanc })
             {
                 txt.Text = "";
             }
             txtCodigo.ReadOnly = false;
             cmbStatus.SelectedIndex = 0;
-            foreach (DateTimePicker dt in new[] { dtInicio, dtVenc, dtPrxEmisFat, dtPrxReajuste })
+            cmbTpContrato.SelectedIndex = cmbGrupo.SelectedIndex = -1;
+            foreach (DateTimePicker dt in new[] { dtInicio, dtVenc, dtPrxEmisFat, dtPrxReajuste, dtCanc })
             {
                 dt.Value = DateTime.Today;
             }
+            dtCanc.Checked = false;
         }
 
         /// <summary>

@@ -79,10 +79,10 @@ Friend Class negCartaCobranca
             objImpressao = fnMontaImpressao(p_objCartaCobranca, False, p_strModelo)
             objImpressao = fnMontaImpressao(p_objCartaCobranca, False, p_strModelo)
 
-            ' Late-bound call: the viewer is loaded at run time from the Adapta\DLL folder on the
-            ' drive that holds Windows. A missing DLL or method only shows up here, as a run-time
+            ' Late-bound call: the viewer is loaded at run time from Danfe.dll in the program's own
+            ' folder. A missing DLL or method only shows up here, as a run-time
             ' exception.
-            Dim objVisualizacao As Object = Globais.fnChamaDll(IO.Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.Windows)) & "Adapta\DLL", "Danfe.dll", "negVisualizacao")
+            Dim objVisualizacao As Object = Globais.fnChamaDll(AppDomain.CurrentDomain.BaseDirectory, "Danfe.dll", "negVisualizacao")
             objVisualizacao.sbVisualizar(objImpressao)
 
         Catch ex As Exception

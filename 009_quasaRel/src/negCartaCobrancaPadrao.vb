@@ -54,10 +54,9 @@ Friend Class negCartaCobrancaPadrao
             If Not (p_blnVisualizar) Then
                 objNegImpressao.sbImprimir(objImpressao)
             Else
-                ' The preview is loaded at run time from Danfe.dll under the root of the Windows
-                ' drive, for example C:\Adapta\DLL. sbVisualizar is called late-bound, so it is
-                ' resolved only at that call.
-                Dim objVisualizacao As Object = Globais.fnChamaDll(IO.Path.GetPathRoot(System.Environment.GetFolderPath(Environment.SpecialFolder.Windows)) & "Adapta\DLL", "Danfe.dll", "negVisualizacao")
+                ' The preview is loaded at run time from Danfe.dll in the program's own folder.
+                ' sbVisualizar is called late-bound, so it is resolved only at that call.
+                Dim objVisualizacao As Object = Globais.fnChamaDll(AppDomain.CurrentDomain.BaseDirectory, "Danfe.dll", "negVisualizacao")
                 objVisualizacao.sbVisualizar(objImpressao)
             End If
             objNegImpressao = Nothing

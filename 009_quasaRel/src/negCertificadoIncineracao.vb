@@ -34,7 +34,7 @@ Public Class negCertificadoIncineracao
                 objNegImpressao.sbImprimir(objImpressao)
             Else
                 'Visualização
-                fnChamaDll(System.IO.Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.Windows)) & "Elroro\DLL", "Danfe.dll", "negVisualizacao").sbVisualizar(objImpressao)
+                fnChamaDll(AppDomain.CurrentDomain.BaseDirectory, "Danfe.dll", "negVisualizacao").sbVisualizar(objImpressao)
             End If
 
             objNegImpressao = Nothing

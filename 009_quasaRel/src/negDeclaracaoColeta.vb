@@ -37,9 +37,8 @@ Public Class negDeclaracaoColeta
             If Not p_blnVisualizar Then
                 objNegImpressao.sbImprimir(objImpressao)
             Else
-                ' GetPathRoot returns the system drive with its trailing separator. For example,
-                ' C:\Windows gives "C:\Adapta\DLL".
-                Dim strDiretorio As String = IO.Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.Windows)) & "Adapta\DLL"
+                ' The viewer is installed in the program's own folder.
+                Dim strDiretorio As String = AppDomain.CurrentDomain.BaseDirectory
                 ' Preview is handled by negVisualizacao, loaded from Danfe.dll in that folder.
                 With Globais.fnChamaDll(strDiretorio, "Danfe.dll", "negVisualizacao")
                     .sbVisualizar(objImpressao)

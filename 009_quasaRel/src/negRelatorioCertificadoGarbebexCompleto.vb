@@ -150,47 +150,47 @@ Public Class negRelatorioCertificadoGarbebexCompleto
             ' Each value is placed a little past its label, added further down. For example,
             ' "Cliente:" is at 49.5, 55 and this value is at 51.5, 55.5. Moving a label means
             ' moving its value with it.
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 51.5, 55.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 51.5, 55.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.Cliente)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 46, 62.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 46, 62.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.Endereco)
 
-            ' The tax ID goes to the right edge at 197, next to the "CNPJ:" label at 195, 62.9.
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 197, 64, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            ' The tax ID starts at 197, just past the "CNPJ:" label that ends at 195, 62.9.
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 197, 64, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.CNPJ)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 54, 70, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 54, 70, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.Unidade)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 56, 76.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 56, 76.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.Residuos)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 92.5, 84.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 92.5, 84.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             ' Period start at 92.5 and end at 126 bracket the fixed "à" at 120, all on the line of
             ' the "Período de Recebimento:" label at 91, 84.
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.PeriodoInicial)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 120, 84.3, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 120, 84.3, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("à")
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 126, 84.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 126, 84.5, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.PeriodoFinal)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 63, 92, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 50, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 63, 92, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 50, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.Quantidade)
 
             ' Follows the ", conforme Boleto N°" label at 177, 91.
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 179, 92, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 11, 179, 92, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.NumeroNota1)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 12, 53, 179, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 12, 53, 179, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.Dia)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 12, 74, 179, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 12, 74, 179, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.Mes)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 12, 113, 179, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 12, 113, 179, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.Ano)
 
             ' Rotated 270 and centred, unlike the other values, to sit inside the receipt box.
@@ -199,67 +199,67 @@ Public Class negRelatorioCertificadoGarbebexCompleto
 
 
             ' Rotated to match the "Nota Fiscal" label at 271, 53 in the receipt box.
-            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 12, 292, 52, FontStyle.Bold, 270, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "COURIER NEW", 12, 292, 52, FontStyle.Bold, 270, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoGarbebexCompleto.Cabecalho.NumeroNota2)
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "CALIBRI", 26, 88, 30, FontStyle.Regular, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "CALIBRI", 26, 88, 30, FontStyle.Regular, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("CERTIFICADO DE TRATAMENTO")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "CALIBRI", 18, 98, 40, FontStyle.Regular, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "CALIBRI", 18, 98, 40, FontStyle.Regular, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("DISPOSIÇÃO AMBIENTAL DE RESÍDUOS")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 49.5, 55, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 49.5, 55, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Cliente:")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 44, 62, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 44, 62, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("End.:")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 52.5, 69, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 52.5, 69, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Unidade:")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 53.5, 76, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 53.5, 76, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Resíduos:")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 91, 84, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 91, 84, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Período de Recebimento:")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 60, 91, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 60, 91, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Quantidade:")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 177, 91, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 177, 91, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(", conforme Boleto N°")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 195, 62.9, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Esquerda, 140, False, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 16, 195, 62.9, FontStyle.Bold, 0, 0, enmAlinVertical.Topo, enmAlinHorizontal.Direita, 140, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("CNPJ:")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "ARIAL", 14, 30, 115, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 190, True, 10)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "ARIAL", 14, 30, 115, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 190, True, 10)
             objEstrutura.Textos.Last.sbAdicionaValor("A GARBEBEX - Tratamento de Resíduos AL Ltda. certifica que o referido cliente disponibilizou, para tratamento,  os resíduos acima discriminados, os quais foram transportados para nossas instalações e tratados em nossos equipamentos. Os resíduos resultantes do processo de tratamento foram encaminhados para aterros sanitários devidamente licenciados pelos órgãos ambientais competentes.")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 14, 34, 181.5, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 180, True, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 14, 34, 181.5, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 180, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Maceió,")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 14, 64, 181.5, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 180, True, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 14, 64, 181.5, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 180, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("de")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 14, 102, 181.5, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 180, True, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 14, 102, 181.5, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 180, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("de")
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 14, 155, 198, FontStyle.Regular, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 180, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 14, 155, 198, FontStyle.Regular, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 180, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("GARBEBEX Tratamento de Resíduos AL")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 10, 271, 188, FontStyle.Regular, 270, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 180, True, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 10, 271, 188, FontStyle.Regular, 270, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 180, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Recebemos da Garbebex Tratamentos Resíduos AL Ltds, o Certificado ref a Nota Fiscal")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 11, 285, 188, FontStyle.Regular, 270, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 180, True, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 11, 285, 188, FontStyle.Regular, 270, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 180, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Data do Recebimento")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 11, 285, 148, FontStyle.Regular, 270, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 180, True, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 11, 285, 148, FontStyle.Regular, 270, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 180, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Identificação e Assinatura do Recebedor")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 11, 271, 53, FontStyle.Regular, 270, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 180, True, 0)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "TIMES NEW ROMAN", 11, 271, 53, FontStyle.Regular, 270, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 180, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Nota Fiscal")
 
-            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "ARIAL", 14, 30, 160, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Direita, 190, True, 10)
+            objEstrutura.sbAdicionaTexto(CType(New ColorConverter().ConvertFromString("#ffb92437"), Color), "ARIAL", 14, 30, 160, FontStyle.Bold, 0, 0, enmAlinVertical.Centro, enmAlinHorizontal.Esquerda, 190, True, 10)
             objEstrutura.Textos.Last.sbAdicionaValor("O serviço foi realizado obedecendo à legislação, conforme Licença de Operação, emitida pelo Órgão Estadual de Controle Ambiental")
 
             ' The certificate id is printed small at 10, 5, apart from the other header values.

@@ -57,10 +57,8 @@ Public Class negRelatorioEtiquetasEldetia
                 ' only as an exception at that point.
                 Dim DB As Object
 
-                ' Path.GetPathRoot keeps the trailing separator, so no backslash is needed before
-                ' "Elroro". With Windows installed under C:\Windows, the folder resolves to
-                ' C:\Elroro\DLL.
-                DB = fnChamaDll(Path.GetPathRoot(Environment.GetFolderPath(Environment.SpecialFolder.Windows)) & "Elroro\DLL", "Danfe.dll", "negVisualizacao")
+                ' The viewer's Danfe.dll is installed in the program's own folder.
+                DB = fnChamaDll(AppDomain.CurrentDomain.BaseDirectory, "Danfe.dll", "negVisualizacao")
 
                 DB.sbVisualizar(objImpressao)
 
@@ -292,13 +290,13 @@ Public Class negRelatorioEtiquetasEldetia
                 ' Within a label, captions sit at x + 2, and the three text rows sit at y + 32, 41
                 ' and 50. The client value starts at x + 15, further right than the address and
                 ' item values at x + 12, after the wider "Cliente:" caption.
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE1", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO1", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM1", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
+                objPagina.sbAdicionaColuna("CLIENTE1", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO1", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM1", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
                 ' The title runs along the top of the label at y + 4, left-aligned from x + 30.
                 ' For slot 1 that is x = 30, y = 4; for slot 9 it is x = 30 + 140 = 170, y = 4 +
                 ' 152.5 = 156.5.
@@ -311,13 +309,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 1
             indLinha = 0
             If p_qtdRegistros >= 2 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE2", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO2", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM2", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
+                objPagina.sbAdicionaColuna("CLIENTE2", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO2", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM2", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
                 objPagina.sbAdicionaColuna("TITULO2", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
@@ -325,13 +323,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 2
             indLinha = 0
             If p_qtdRegistros >= 3 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE3", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO3", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM3", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE3", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO3", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM3", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO3", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
@@ -341,13 +339,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 0
             indLinha = 1
             If p_qtdRegistros >= 4 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE4", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO4", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM4", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE4", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO4", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM4", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO4", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
@@ -355,13 +353,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 1
             indLinha = 1
             If p_qtdRegistros >= 5 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE5", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO5", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM5", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE5", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO5", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM5", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO5", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 0)
             End If
@@ -369,13 +367,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 2
             indLinha = 1
             If p_qtdRegistros >= 6 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE6", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO6", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM6", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE6", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO6", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM6", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO6", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
@@ -383,13 +381,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 0
             indLinha = 2
             If p_qtdRegistros >= 7 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE7", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO7", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM7", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE7", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO7", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM7", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO7", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
@@ -397,13 +395,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 1
             indLinha = 2
             If p_qtdRegistros >= 8 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE8", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO8", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM8", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE8", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO8", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM8", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO8", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
@@ -411,13 +409,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 2
             indLinha = 2
             If p_qtdRegistros >= 9 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE9", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO9", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM9", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE9", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO9", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM9", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO9", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
@@ -425,13 +423,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 0
             indLinha = 3
             If p_qtdRegistros >= 10 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE10", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO10", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM10", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE10", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO10", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM10", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO10", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
@@ -439,13 +437,13 @@ Public Class negRelatorioEtiquetasEldetia
             indColuna = 1
             indLinha = 3
             If p_qtdRegistros >= 11 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE11", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO11", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM11", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE11", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO11", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM11", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO11", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
@@ -456,13 +454,13 @@ Public Class negRelatorioEtiquetasEldetia
             ' twelve thresholds must stay in step with that constant and with the Select Case in
             ' fnMontaDados.
             If p_qtdRegistros >= CONST_IntQtdLinhas Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), "Cliente:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), "End.:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 2 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), "Item:", FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50, False, 0)
 
-                objPagina.sbAdicionaColuna("CLIENTE12", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 50)
-                objPagina.sbAdicionaColuna("ENDERECO12", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
-                objPagina.sbAdicionaColuna("ITEM12", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 52)
+                objPagina.sbAdicionaColuna("CLIENTE12", Color.Black, "ARIAL", 9, 15 + (CONST_DESLOCAMENTOX * indColuna), 32 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 50)
+                objPagina.sbAdicionaColuna("ENDERECO12", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
+                objPagina.sbAdicionaColuna("ITEM12", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO12", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
                                            Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If

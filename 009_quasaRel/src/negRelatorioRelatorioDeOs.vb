@@ -206,38 +206,38 @@ Public Class negRelatorioRelatorioDeOs
             objEstr.Textos.Last.sbAdicionaValor("CONTRATO")
 
 
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 11, 100, 3, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 11, 100, 3, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor("Empresa:")
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 11, 117, 3, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 11, 117, 3, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor(p_objRelatorioDeOs.Cabecalho.txEmpresa)
 
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 100, 11, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 100, 11, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor("Número do Contrato:")
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 100, 15, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 100, 15, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor("Código do Cliente:")
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 100, 19, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 100, 19, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor("Código do Ponto de Coleta:")
 
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 197, 11, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 197, 11, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor("Número da OS:")
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 197, 15, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 197, 15, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor("Data da Inclusão:")
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 197, 19, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 197, 19, FontStyle.Bold, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor("Status:")
 
 
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 133, 11, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 133, 11, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor(p_objRelatorioDeOs.Cabecalho.txNumeroContrato)
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 130, 15, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 130, 15, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor(p_objRelatorioDeOs.Cabecalho.txCodigoCliente)
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 142, 19, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 142, 19, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor(p_objRelatorioDeOs.Cabecalho.txCodPontoColeta)
 
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 222, 11, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 222, 11, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor(p_objRelatorioDeOs.Cabecalho.txNumeroOs)
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 225, 15, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 225, 15, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor(p_objRelatorioDeOs.Cabecalho.txDataInclusao)
-            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 209, 19, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Direito)
+            objEstr.sbAdicionaTexto(Color.Black, "ARIAL", 9, 209, 19, FontStyle.Regular, , , , basAlinhamento.enmAlinHorizontal.Esquerdo)
             objEstr.Textos.Last.sbAdicionaValor(p_objRelatorioDeOs.Cabecalho.txStatusUsados)
 
 
@@ -298,22 +298,22 @@ Public Class negRelatorioRelatorioDeOs
             Dim objRtn As New basDadoPagina
 
             'Coluna Cliente
-            objRtn.sbAdicionaColuna("TXCLIENTE", Color.Black, "ARIAL", 9, 22, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Direito)
+            objRtn.sbAdicionaColuna("TXCLIENTE", Color.Black, "ARIAL", 9, 22, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Esquerdo)
 
             'Coluna N OS
-            objRtn.sbAdicionaColuna("TXNOS", Color.Black, "ARIAL", 9, 2, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Direito)
+            objRtn.sbAdicionaColuna("TXNOS", Color.Black, "ARIAL", 9, 2, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Esquerdo)
 
             'Coluna Ponto Coleta
-            objRtn.sbAdicionaColuna("TXPONTOCOLETA", Color.Black, "ARIAL", 9, 102, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Direito)
+            objRtn.sbAdicionaColuna("TXPONTOCOLETA", Color.Black, "ARIAL", 9, 102, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Esquerdo)
 
             'Coluna Cidade
-            objRtn.sbAdicionaColuna("TXCIDADE", Color.Black, "ARIAL", 9, 222, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Direito)
+            objRtn.sbAdicionaColuna("TXCIDADE", Color.Black, "ARIAL", 9, 222, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Esquerdo)
 
             'Coluna Status
-            objRtn.sbAdicionaColuna("TXSTATUS", Color.Black, "ARIAL", 9, 257, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Direito)
+            objRtn.sbAdicionaColuna("TXSTATUS", Color.Black, "ARIAL", 9, 257, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Esquerdo)
 
             'Coluna Contrato
-            objRtn.sbAdicionaColuna("TXCONTRATO", Color.Black, "ARIAL", 9, 82, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Direito)
+            objRtn.sbAdicionaColuna("TXCONTRATO", Color.Black, "ARIAL", 9, 82, 38, FontStyle.Regular, , 3, , basAlinhamento.enmAlinHorizontal.Esquerdo)
 
             Return objRtn
         Catch ex As Exception

@@ -260,12 +260,12 @@ Public Class NegImprimir
             Next
         End Sub
 
-        ''' <summary>Linhas do valor: quebra nas mudanças de linha e, com Quebra e Largura, nas palavras.</summary>
+        ''' <summary>Linhas do valor: quebra nas mudanças de linha e, com Largura e Quebra (ou justificado), nas palavras.</summary>
         Private Function fnQuebrarLinhas(ByVal p_strTexto As String, ByVal p_objTexto As basTexto, ByVal p_enmEstilo As FontStyle,
                                          ByVal p_dblRecuo As Double) As List(Of String)
             Dim lstLinhas As New List(Of String)
             For Each strParagrafo In p_strTexto.Replace(vbCrLf, vbLf).Split(CChar(vbLf))
-                If Not p_objTexto.Quebra OrElse p_objTexto.Largura <= 0 Then lstLinhas.Add(strParagrafo) : Continue For
+                If Not (p_objTexto.Quebra OrElse p_objTexto.AlinhamentoHorizontal = basAlinhamento.enmAlinHorizontal.JustificadoPreserva) OrElse p_objTexto.Largura <= 0 Then lstLinhas.Add(strParagrafo) : Continue For
                 Dim strLinha As String = ""
                 For Each strPalavra In strParagrafo.Split(" "c)
                     Dim strNova = If(strLinha = "", strPalavra, strLinha & " " & strPalavra)

@@ -95,8 +95,8 @@ Public Class basValor
 End Class
 
 ''' <summary>
-''' Texto ancorado em X, Y. Cada valor adicionado começa uma linha nova; com Quebra e Largura o valor quebra nas
-''' palavras. Recuo desloca a primeira linha. Alinhamentos em basAlinhamento.
+''' Texto ancorado em X, Y. Cada valor adicionado começa uma linha nova; com Largura e Quebra (ou JustificadoPreserva)
+''' o valor quebra nas palavras. Recuo desloca a primeira linha. Alinhamentos em basAlinhamento.
 ''' </summary>
 Public Class basTexto
     Public Property Cor As Color = Color.Black

@@ -14,8 +14,8 @@ Public Class ImpressaoServerTests
         Return File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "entradas", p_strArquivo & ".xml"))
     End Function
 
-    Private Shared Function fnTextoPdf(ByVal p_strPdf As String) As String
-        Using objProcesso = Process.Start(New ProcessStartInfo("pdftotext", "-enc UTF-8 """ & p_strPdf & """ -") With {
+    Private Shared Function fnTextoPdf(ByVal p_strPdf As String, Optional ByVal p_strOpcoes As String = "") As String
+        Using objProcesso = Process.Start(New ProcessStartInfo("pdftotext", "-enc UTF-8 " & p_strOpcoes & " """ & p_strPdf & """ -") With {
                                               .UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
             Dim strTexto = objProcesso.StandardOutput.ReadToEnd
             objProcesso.WaitForExit()
@@ -40,7 +40,7 @@ Public Class ImpressaoServerTests
     <InlineData("CERTIFICADO_GARBEBEX_COMPLETO", "CertificadoGarbebexCompleto", True, "CERT-2024-0042", "Hospital São Lucas", "12345678901234", "22345678901234")>
     <InlineData("CERTIFICADO_CTR", "CertificadoCTR", True, "CTR 555", "Lâmpadas fluorescentes", "Óleo lubrificante usado", "200 L")>
     <InlineData("CERTIFICADO_INCINERACAO", "CertificadoIncineracao", True, "Clínica Boa Saúde", "Laboratório Vida", "INC-0102", "Maria Souza")>
-    <InlineData("DECLARACAO_COLETA", "DeclaracaoColeta", False, "Supermercado Bom Preço", "Bombona 200 L resíduo orgânico", "Contêiner 1000 L recicláveis", "Maceió, 10 de abril de 2024")>
+    <InlineData("DECLARACAO_COLETA", "DeclaracaoColeta", False, "Supermercado Bom Preço", "Bombona 200 L resíduo orgânico", "Contêiner 1000 L recicláveis", "Maceió, 10 de abril de 2024", "licenciado pela CPRH;", "cargas fracionadas")>
     <InlineData("ETIQUETA_ELDETIA", "EtiquetasEldetia", False, "778 - 12 - 12/04/2024 - 3301", "7780012330100", "7780012330200", "Brasil, 500")>
     <InlineData("TERMO_DEVOLUCAO", "TermodeDevolucao", False, "Padaria Pão Quente", "Construtora Alfa S.A.", "Caixa coletora 13 L", "Tampa de contêiner")>
     <InlineData("ORDEM_SERVICO", "OrdemServico", False, "OS-5001", "OS-5002", "Padaria Pão Quente", "Rota Sul")>
@@ -66,6 +66,47 @@ Public Class ImpressaoServerTests
         Using objPdf = PdfSharp.Pdf.IO.PdfReader.Open(strPdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
             Assert.Equal(p_blnPaisagem, objPdf.Pages(0).Width.Point > objPdf.Pages(0).Height.Point)
         End Using
+    End Sub
+
+    ''' <summary>Na página 1, o rótulo (ou a coluna da esquerda) e o valor ficam dentro da página, um depois do outro.</summary>
+    <Theory>
+    <InlineData("ORDEM_SERVICO", "OrdemServico", "Cliente:", "Construtora")>
+    <InlineData("RELATORIO_DE_OS", "RelatorioDeOs", "OS-5001", "Construtora")>
+    <InlineData("ETIQUETA_ELDETIA", "EtiquetasEldetia", "End.:", "Rua")>
+    <InlineData("CERTIFICADO_GARBEBEX_COMPLETO", "CertificadoGarbebexCompleto", "Cliente:", "Hospital")>
+    Public Sub GerarPDF_PoeORotuloAntesDoValorNaPagina(ByVal p_strRelatorio As String, ByVal p_strEntrada As String,
+                                                        ByVal p_strRotulo As String, ByVal p_strValor As String)
+        Directory.CreateDirectory(strPasta)
+        Dim strPdf = Path.Combine(strPasta, p_strRelatorio & "-posicoes.pdf")
+        Call New ImpressaoServer().fnGerarPDF(p_strRelatorio, fnEntrada(p_strEntrada), strPdf)
+
+        Dim strCaixas = fnTextoPdf(strPdf, "-bbox -f 1 -l 1")
+        Dim fnX = Function(p_strPalavra As String, p_intLado As Integer) Double.Parse(Regex.Match(strCaixas,
+                      "xMin=""([-\d.]+)"" yMin=""[-\d.]+"" xMax=""([-\d.]+)"" yMax=""[-\d.]+"">" & p_strPalavra & "<").Groups(p_intLado).Value,
+                      CultureInfo.InvariantCulture)
+        Dim dblLargura = Double.Parse(Regex.Match(strCaixas, "<page width=""([\d.]+)""").Groups(1).Value, CultureInfo.InvariantCulture)
+        Assert.InRange(fnX(p_strRotulo, 1), 0, fnX(p_strRotulo, 2))
+        Assert.InRange(fnX(p_strValor, 1), fnX(p_strRotulo, 2), fnX(p_strValor, 2))
+        Assert.InRange(fnX(p_strValor, 2), 0, dblLargura)
+    End Sub
+
+    ''' <summary>SIM abre a visualização (Danfe.dll, instalada junto do programa), que aqui é fechada assim que aparece.</summary>
+    <Fact>
+    Public Sub ImprimirCartaCobranca_ComSIMAbreAVisualizacao()
+        Dim strJanela As String = Nothing
+        Dim objFechar As EventHandler = Sub()
+                                            For Each frm In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList
+                                                strJanela = frm.Text
+                                                frm.Close()
+                                            Next
+                                        End Sub
+        AddHandler Application.Idle, objFechar
+        Try
+            Assert.Contains("<SITUACAO>00</SITUACAO>", New ImpressaoServer().fnImprimir("CARTA_COBRANCA_MODELO1", fnEntrada("CartaCobranca"), "SIM"))
+        Finally
+            RemoveHandler Application.Idle, objFechar
+        End Try
+        Assert.Equal("Visualização", strJanela)
     End Sub
 
     <Fact>

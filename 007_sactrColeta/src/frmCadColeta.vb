@@ -44,8 +44,8 @@ Public Class frmCadColeta
 
     Private Sub btnEndereco_Click(sender As Object, e As EventArgs) Handles btnEndereco.Click
         Try
-            ' Only the company and user are passed; the screen receives no contract or point.
-            Dim fEndereco As New frmOutroEndereco(intEmpresa, Configuracao.Config.Usuario)
+            ' The point picked in the grid (it holds the contract and the point) receives the address.
+            Dim fEndereco As New frmOutroEndereco(intEmpresa, Configuracao.Config.Usuario, objColetaSelecionada)
             fEndereco.ShowDialog()
         Catch ex As Exception
             sa_glo_Componentes.MostraMsg.sbMsgErro(ex, Configuracao.Config.Usuario)
@@ -466,17 +466,18 @@ Public Class frmCadColeta
     End Sub
     ''' <summary>
     ''' Builds the identifier for the next point from the contract identifier and the number of
-    ''' points currently loaded. It drops the last three characters and appends the count padded to
+    ''' points of the contract. It drops the last three characters and appends the count padded to
     ''' three digits. For example, with "12345000" and 2 loaded points the result is "12345" &amp;
-    ''' "002" = "12345002". With no points loaded it returns the contract identifier unchanged. When
-    ''' points are loaded, the identifier must have at least 3 characters or Substring raises. The
-    ''' count is of objPontosColeta, so after a filtered search it is the filtered count. A count of
-    ''' 1000 or more is not truncated and yields four digits.
+    ''' "002" = "12345002". With no points it returns the contract identifier unchanged. When the
+    ''' contract has points, the identifier must have at least 3 characters or Substring raises. The
+    ''' points are counted in the database, not in objPontosColeta, which a filtered search narrows.
+    ''' A count of 1000 or more is not truncated and yields four digits.
     ''' </summary>
     Private Function fnGerarIdentificador() As String
         Try
-            If objPontosColeta.Count >= 1 Then
-                Return objContrato.IDENTIFICADOR.Substring(0, objContrato.IDENTIFICADOR.Length - 3) & objPontosColeta.Count.ToString.PadLeft(3, "0")
+            Dim intPontos = negColeta.fnConsultaExtendida(objContrato.IDCONTRATO).Count
+            If intPontos >= 1 Then
+                Return objContrato.IDENTIFICADOR.Substring(0, objContrato.IDENTIFICADOR.Length - 3) & intPontos.ToString.PadLeft(3, "0")
             End If
 
             Return objContrato.IDENTIFICADOR
@@ -525,11 +526,14 @@ Public Class frmCadColeta
             End If
 
 
-            ' The grid is bound to objBinding once in sbCarregarGrid; swapping the binding's
-            ' source is what refreshes it. Results here are not sorted, unlike the initial load.
+            ' The grid lets go of objBinding while its source is swapped: under Mono a grid whose
+            ' current row lies past the end of the new list fails. Results here are not sorted,
+            ' unlike the initial load.
+            dgvConsulta.DataSource = Nothing
             objBinding.DataSource = objPontosColeta
             objBinding.ResetBindings(True)
             objBinding.ResetCurrentItem()
+            dgvConsulta.DataSource = objBinding
         Catch ex As Exception
             sa_glo_Componentes.MostraMsg.sbMsgErro(ex, Configuracao.Config.Usuario)
         End Try

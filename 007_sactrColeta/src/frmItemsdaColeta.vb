@@ -523,7 +523,7 @@ Public Class frmItemsdaColeta
                             objItemColeta.Valunit = CDbl(txtPrecoUnitario.Text)
                             objItemColeta.Valtotal = CDbl(txtValorTotal.Text)
                             objItemColeta.Percipi = objDoc.PERCIPI
-                            objItemColeta.Percicms = objDoc.PERCICMSS
+                            objItemColeta.Percicms = objDoc.PERCICMS
                             objItemColeta.Sittrib = objDoc.SITTRIB
                             objItemColeta.Dtinc = strDataAtu
                             objItemColeta.Hrinc = strHoraAtu

@@ -9,13 +9,16 @@ Public Class frmOutroEndereco
 
     Private objnegEndereco As negContratoColeta
     Private objListaEndereco As List(Of basContratoColeta)
+    Private objColeta As basContratoColeta
 
     ''' <summary>
-    ''' Errors here are shown, not raised, so the caller still gets the form.
+    ''' Errors here are shown, not raised, so the caller still gets the form. The address is saved
+    ''' on p_objColeta, the collection point the caller picked.
     ''' </summary>
-    Public Sub New(ByVal empresa As Integer, ByVal usuario As String)
+    Public Sub New(ByVal empresa As Integer, ByVal usuario As String, ByVal p_objColeta As basContratoColeta)
         Try
             InitializeComponent()
+            objColeta = p_objColeta
 
             objnegEndereco = New negContratoColeta(empresa, usuario)
 
@@ -56,7 +59,7 @@ Public Class frmOutroEndereco
 
     Private Sub sbCadastrarEndereco()
         Try
-            Dim objEndereco As New basContratoColeta
+            Dim objEndereco As basContratoColeta = objColeta
 
             ' Saves when at least one field has non-blank text; only all-blank input shows the
             ' warning and writes nothing.

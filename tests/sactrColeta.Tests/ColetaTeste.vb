@@ -25,23 +25,27 @@ Public Class ColetaTeste
             sbPonto(frm, "ALMOXARIFADO", "ZONA NORTE", "SEGUNDA E QUINTA") : sbClicar(frm, "btnAdd")
             Assert.Equal({id & "000|PORTARIA|902|902|1|28", id & "001|ALMOXARIFADO|901|901|1|28"},
                          fnLinhas("SELECT IDENT_CONTRATO, PONTO_COLETA, REGIAO, DIA_COLETA, DIA_INI_COLETA, DIA_FIM_COLETA FROM ADATBCTR_COLETA WHERE IDCONTRATO = @p0 ORDER BY IDENT_CONTRATO", id))
-            ' Change one: picked in the grid, its contact and region edited.
-            sbDuploClique(frm, "dgvConsulta", 3, "PORTARIA")
+            ' Change the second one: picked in the grid, its contact and region edited.
+            sbDuploClique(frm, "dgvConsulta", 3, "ALMOXARIFADO")
             Assert.Equal("MARIA", fnTexto(frm, "txtContato"))
-            sbTexto(frm, "txtContato", "JOAO") : sbEscolher(frm, "cboRegiao", "ZONA NORTE") : sbClicar(frm, "btnSalvar")
-            Assert.Equal({"ALMOXARIFADO|MARIA|901", "PORTARIA|JOAO|901"},
+            sbTexto(frm, "txtContato", "JOAO") : sbEscolher(frm, "cboRegiao", "ZONA SUL") : sbClicar(frm, "btnSalvar")
+            Assert.Equal({"ALMOXARIFADO|JOAO|902", "PORTARIA|MARIA|902"},
                          fnLinhas("SELECT PONTO_COLETA, CONTATO, REGIAO FROM ADATBCTR_COLETA WHERE IDCONTRATO = @p0 ORDER BY PONTO_COLETA", id))
-            ' The three searches.
+            ' The three searches; the one-row search comes while the second row is the grid's current one.
             sbEscolher(frm, "cboSelecionar", "Geral") : sbClicar(frm, "btnConsulta")
             Assert.Equal({"PORTARIA", "ALMOXARIFADO"}, fnColuna(frm, "dgvConsulta", 3))
             sbEscolher(frm, "cboSelecionar", "Identificador") : sbTexto(frm, "txtPesquisar", id & "001") : sbClicar(frm, "btnConsulta")
             Assert.Equal({"ALMOXARIFADO"}, fnColuna(frm, "dgvConsulta", 3))
+            sbDuploClique(frm, "dgvConsulta", 3, "ALMOXARIFADO") : Assert.Equal("JOAO", fnTexto(frm, "txtContato"))
             sbEscolher(frm, "cboSelecionar", "Ponto de Coleta") : sbTexto(frm, "txtPesquisar", "PORT") : sbClicar(frm, "btnConsulta")
             Assert.Equal({"PORTARIA"}, fnColuna(frm, "dgvConsulta", 3))
+            ' A point added after a filtered search takes the next identifier of all the contract's points.
             sbClicar(frm, "btnLimpar")
             Assert.Equal("", fnTexto(frm, "txtContato") & fnTexto(frm, "txtPontoColeta") & fnTexto(frm, "txtTelefone"))
+            sbPonto(frm, "GUARITA", "ZONA SUL", "TERCA E SEXTA") : sbClicar(frm, "btnAdd")
+            Assert.Equal(id & "002", fnLinhas("SELECT IDENT_CONTRATO FROM ADATBCTR_COLETA WHERE IDCONTRATO = @p0 AND PONTO_COLETA = 'GUARITA'", id).Single)
             sbSemErro(objMsg)
-            Assert.Equal(3, objMsg.Textos.Where(Function(t) t.StartsWith("Registro")).Count)
+            Assert.Equal(4, objMsg.Textos.Where(Function(t) t.StartsWith("Registro")).Count)
             Assert.DoesNotContain("Selecione uma opção de pesquisa.", objMsg.Textos)
             Assert.Equal("PENDENTE", fnLinhas("SELECT StatusCalces FROM satbcad_cl_rel WHERE Empresa = 1 AND CodCli = 101").Single)
         End Using
@@ -49,7 +53,7 @@ Public Class ColetaTeste
 
     Private Function fnItem(ByVal p_strCodigo As String, ByVal p_strDescricao As String) As basDoc_Itm.Basica.BasDoc_Itm
         Return New basDoc_Itm.Basica.BasDoc_Itm With {.CODMAT = p_strCodigo, .DSCMAT = p_strDescricao, .UNDMAT = "UN", .QTDUND = 1,
-            .VALUNIT = 100, .QTDMAT = 10, .VALTOTAL = 1000, .SITTRIB = "0", .PERCICMSS = 18}
+            .VALUNIT = 100, .QTDMAT = 10, .VALTOTAL = 1000, .SITTRIB = "0", .PERCICMS = 12, .PERCICMSS = 18}
     End Function
 
     <Fact>
@@ -64,7 +68,7 @@ Public Class ColetaTeste
         Dim intDoc = 900000 + id Mod 99999
         sbExecutar("INSERT IGNORE INTO TBDOC (EMPRESA, SEQ, STATUS) VALUES (1, @p0, '1')", intDoc)
         sbExecutar("INSERT INTO ADATBCTR_MOVCOL (IDMOVIMENTACAO, IDCONTRATO, IDCOLETA, CODITEM, NUMDOC, STATUS) VALUES (@p0, @p0, @p1, '000102', @p2, '3')", id, objPonto.Idcoleta, intDoc)
-        Dim strItens = "SELECT CODITEM, QTDMAT, VALINCINERACAO FROM ADATBCTR_COLETA_ITM WHERE IDCONTRATO = @p0 ORDER BY CODITEM"
+        Dim strItens = "SELECT CODITEM, QTDMAT, VALINCINERACAO, PERCICMS FROM ADATBCTR_COLETA_ITM WHERE IDCONTRATO = @p0 ORDER BY CODITEM"
         Using objMsg As New Mensagens(), frm = fnAbrir(New frmItemsdaColeta("1", 1, objContrato, objPonto))
             sbDuploClique(frm, "grdContratoItens", 0, "000101")
             sbTexto(frm, "txtQtdColetada", "11", "txtIncinerada", "1,5") : sbClicar(frm, "btnIncluir")
@@ -72,16 +76,16 @@ Public Class ColetaTeste
             sbTexto(frm, "txtQtdColetada", "4") : sbClicar(frm, "btnIncluir")
             sbDuploClique(frm, "grdContratoItens", 0, "000102")
             sbTexto(frm, "txtQtdColetada", "2") : sbClicar(frm, "btnIncluir")
-            Assert.Equal({"000101|4|1.5", "000102|2|0"}, fnLinhas(strItens.Replace("VALINCINERACAO", "REPLACE(VALINCINERACAO, ',', '.')"), id))
+            Assert.Equal({"000101|4|1.5|12", "000102|2|0|12"}, fnLinhas(strItens.Replace("VALINCINERACAO", "REPLACE(VALINCINERACAO, ',', '.')"), id))
             ' Change: the incineration value comes back as the screen shows it ("1,5") and is kept as 1.5.
             sbDuploClique(frm, "grdContratoItens", 0, "000101")
             Assert.Equal("1,5", fnTexto(frm, "txtIncinerada"))
             sbTexto(frm, "txtQtdColetada", "3") : sbClicar(frm, "btnAlterar")
-            Assert.Equal({"000101|3|1.5", "000102|2|0"}, fnLinhas(strItens.Replace("VALINCINERACAO", "REPLACE(VALINCINERACAO, ',', '.')"), id))
+            Assert.Equal({"000101|3|1.5|12", "000102|2|0|12"}, fnLinhas(strItens.Replace("VALINCINERACAO", "REPLACE(VALINCINERACAO, ',', '.')"), id))
             sbDuploClique(frm, "grdContratoItens", 0, "000102") : sbClicar(frm, "btnExcluir")
             Assert.Contains("Não foi possível excluir o produto devido a uma movimentação existente.", objMsg.Textos)
             sbDuploClique(frm, "grdContratoItens", 0, "000101") : sbClicar(frm, "btnExcluir")
-            Assert.Equal({"000102|2|0"}, fnLinhas(strItens, id))
+            Assert.Equal({"000102|2|0|12"}, fnLinhas(strItens, id))
             Assert.Equal({"000102"}, fnColuna(frm, "grdColetaItens", 0))
             sbSemErro(objMsg)
             Assert.Contains("O item foi excluído com sucesso.", objMsg.Textos)
@@ -89,16 +93,29 @@ Public Class ColetaTeste
     End Sub
 
     <Fact>
-    Public Sub OutroEndereco_SalvaComoATela()
-        Dim strRua = "RUA " & Now.ToString("HHmmssfff")
-        Using objMsg As New Mensagens(), frm = fnAbrir(New frmOutroEndereco(1, "ADMIN"))
-            sbTexto(frm, "txtEndereco", strRua, "txtNumero", "10", "txtBairro", "CENTRO", "txtCidade", "CAMPINAS", "txtUf", "SP", "txtCep", "13010-000")
-            sbClicar(frm, "btnSalvar")
+    Public Sub OutroEndereco_SalvaNoPontoEscolhido()
+        Dim objContrato = fnContrato()
+        Dim id = objContrato.IDCONTRATO
+        Dim objNeg As New negContratoColeta(1, "ADMIN")
+        For Each strPonto In {"PORTARIA", "ALMOXARIFADO"}
+            objNeg.sbPersistir(New basContratoColeta With {.Idcontrato = id, .Idcoleta = CInt(objNeg.fnHDR()), .Local_coleta = 101,
+                               .Ident_contrato = id & If(strPonto = "PORTARIA", "000", "001"), .Ponto_coleta = strPonto})
+        Next
+        Using objMsg As New Mensagens(), frm = fnAbrir(New frmCadColeta(1, "ADMIN", objContrato))
+            ' Each point picked in the grid gets its own other address.
+            For Each strPonto In {"PORTARIA", "ALMOXARIFADO"}
+                sbDuploClique(frm, "dgvConsulta", 3, strPonto)
+                sbModal("frmOutroEndereco", Sub(f)
+                                                sbTexto(f, "txtEndereco", "RUA " & strPonto, "txtNumero", "10", "txtBairro", "CENTRO", "txtCidade", "CAMPINAS", "txtUf", "SP", "txtCep", "13010-000")
+                                                sbClicar(f, "btnSalvar")
+                                            End Sub, Sub() sbClicar(frm, "btnEndereco"))
+            Next
             sbSemErro(objMsg)
-            Assert.Equal({"Registro salvo!"}, objMsg.Textos)
-            ' The screen gets no contract or point: the address goes to the row with both keys 0.
-            Assert.Equal({strRua & "|10||CENTRO|CAMPINAS|SP|13010-000"},
-                         fnLinhas("SELECT ENDERECO, NUMERO, COMPLEMENTO, BAIRRO, CIDADE, UF, CEP FROM ADATBCTR_COLETA WHERE IDCONTRATO = 0 AND IDCOLETA = 0"))
+            Assert.Equal({"Registro salvo!", "Registro salvo!"}, objMsg.Textos)
+            Assert.Equal({"ALMOXARIFADO|RUA ALMOXARIFADO|10||CENTRO|CAMPINAS|SP|13010-000", "PORTARIA|RUA PORTARIA|10||CENTRO|CAMPINAS|SP|13010-000"},
+                         fnLinhas("SELECT PONTO_COLETA, ENDERECO, NUMERO, COMPLEMENTO, BAIRRO, CIDADE, UF, CEP FROM ADATBCTR_COLETA WHERE IDCONTRATO = @p0 ORDER BY PONTO_COLETA", id))
+            sbDuploClique(frm, "dgvConsulta", 3, "PORTARIA")
+            Assert.Equal("RUA PORTARIA", fnTexto(frm, "txtEndereco"))
         End Using
     End Sub
 

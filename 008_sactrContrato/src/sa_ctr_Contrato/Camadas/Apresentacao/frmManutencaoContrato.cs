@@ -82,7 +82,6 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             fnBotao("btnDocumento", "&Documento", 112, 290, () => AbrirTela(() => new frmDocumento(Empresa, Usuario, objContrato, fnInt(txtCCusto.Text))));
             fnBotao("btnAditivos", "Aditi&vos", 212, 290, () => AbrirTela(() => new frmAditivo(Empresa, objContrato)));
             fnBotao("btnPublico", "Lici&tação", 312, 290, () => AbrirTela(() => new frmPublico(Empresa, objContrato)));
-            fnBotao("btnDadosColeta", "Dados Coleta", 412, 290, () => AbrirTela(() => new frmDadosColeta(Empresa, Usuario)));
             // 007 (VB) references this assembly, so its collection screen is reached late-bound.
             fnBotao("btnColeta", "&Coleta", 512, 290, () => AbrirTela(() => (Form)Activator.CreateInstance(Type.GetType("sa_ctr_Coleta.frmCadColeta, sactrColeta", true), Empresa, Usuario, objContrato)));
             fnBotao("btnSair", "&Sair", 528, 350, Close);

@@ -105,10 +105,13 @@ Public Class ColetaTeste
             ' Each point picked in the grid gets its own other address.
             For Each strPonto In {"PORTARIA", "ALMOXARIFADO"}
                 sbDuploClique(frm, "dgvConsulta", 3, strPonto)
-                sbModal("frmOutroEndereco", Sub(f)
-                                                sbTexto(f, "txtEndereco", "RUA " & strPonto, "txtNumero", "10", "txtBairro", "CENTRO", "txtCidade", "CAMPINAS", "txtUf", "SP", "txtCep", "13010-000")
-                                                sbClicar(f, "btnSalvar")
-                                            End Sub, Sub() sbClicar(frm, "btnEndereco"))
+                Using New Modal("frmOutroEndereco", Sub(f)
+                                                        sbTexto(f, "txtEndereco", "RUA " & strPonto, "txtNumero", "10", "txtBairro", "CENTRO", "txtCidade", "CAMPINAS", "txtUf", "SP", "txtCep", "13010-000")
+                                                        sbClicar(f, "btnSalvar")
+                                                        sbClicar(f, "btnSair")
+                                                    End Sub)
+                    sbClicar(frm, "btnEndereco")
+                End Using
             Next
             sbSemErro(objMsg)
             Assert.Equal({"Registro salvo!", "Registro salvo!"}, objMsg.Textos)

@@ -18,33 +18,6 @@ Public Module Tela
         Next
     End Sub
 
-    ''' <summary>
-    ''' Runs p_objAbrir, which opens the modal screen p_strTela, and on that screen's message loop the step, then closes
-    ''' the screen; a failure of the step reaches the caller.
-    ''' </summary>
-    Public Sub sbModal(ByVal p_strTela As String, ByVal p_objPasso As Action(Of Form), ByVal p_objAbrir As Action)
-        Dim frmModal As Form = Nothing, objErro As Exception = Nothing
-        Dim objIdle As EventHandler = Sub(s, e)
-                                          If frmModal IsNot Nothing Then Return
-                                          frmModal = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = p_strTela AndAlso f.Visible)
-                                          If frmModal Is Nothing Then Return
-                                          Try
-                                              p_objPasso(frmModal)
-                                          Catch ex As Exception
-                                              objErro = ex
-                                          End Try
-                                          frmModal.Close()
-                                      End Sub
-        AddHandler Application.Idle, objIdle
-        Try
-            p_objAbrir()
-        Finally
-            RemoveHandler Application.Idle, objIdle
-        End Try
-        Xunit.Assert.True(frmModal IsNot Nothing, p_strTela & " não abriu")
-        If objErro IsNot Nothing Then Throw New Exception(p_strTela & ": " & objErro.Message, objErro)
-    End Sub
-
     ''' <summary>Rows of a query, each as its columns joined by "|".</summary>
     Public Function fnLinhas(ByVal p_strConsulta As String, ByVal ParamArray p_arrParametros() As Object) As List(Of String)
         Dim lst = p_arrParametros.Select(Function(v, i) New BancoDados.clsParametrosDados("@p" & i, v)).ToList

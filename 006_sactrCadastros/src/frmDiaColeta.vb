@@ -139,8 +139,9 @@ Public Class frmDiaColeta
             If sa_seg_Seguranca.negSeguranca.fnChecaSeguranca(Configuracao.Config.Empresa, Configuracao.Config.Usuario, "CTR_DIACOLETA", "ALTERAR") = True Then
                 bas.Codigo = CInt(txtCodigo.Text)
                 ' A inclusão original vem do registro em edição, não da linha corrente da grade.
-                bas.Dtinc = RetornoConsulta.Find(Function(d) d.Codigo = bas.Codigo).Dtinc
-                bas.Hrinc = RetornoConsulta.Find(Function(d) d.Codigo = bas.Codigo).Hrinc
+                Dim objEditado As basDIACOLETA = RetornoConsulta.Find(Function(d) d.Codigo = bas.Codigo)
+                bas.Dtinc = objEditado.Dtinc
+                bas.Hrinc = objEditado.Hrinc
                 negDias.sbAlterar(bas)
                 Call MostraMsg.sbMsgOk("Registro alterado com sucesso!", "AVISO")
                 RetornoConsulta = ConsultaDias.fnConsulta(bas)

@@ -383,7 +383,7 @@ Public Class frmCadColeta
                 objColeta.Codcaduni = (objContrato.CODCADUNIFORCLI)
                 ' Both identifier fields get the same generated value.
                 objColeta.Ident_contrato = fnGerarIdentificador()
-                objColeta.Identificador_num = fnGerarIdentificador()
+                objColeta.Identificador_num = objColeta.Ident_contrato
                 objColeta.Idcontrato = (objContrato.IDCONTRATO)
                 objColeta.Local_coleta = (objContrato.CODCADFORCLI)
                 objColeta.Telefone = (txtTelefone.Text)
@@ -621,7 +621,7 @@ Public Class frmCadColeta
             objColetaUnica.Local_coleta = (objContrato.CODCADFORCLI)
             objColetaUnica.Codcaduni = (objContrato.CODCADUNIFORCLI)
             objColetaUnica.Ident_contrato = fnGerarIdentificador()
-            objColetaUnica.Identificador_num = fnGerarIdentificador()
+            objColetaUnica.Identificador_num = objColetaUnica.Ident_contrato
             objColetaUnica.Idcontrato = (objContrato.IDCONTRATO)
             txtDDi.Text = txtDDi.Text.PadLeft(2, "0")
             txtDDf.Text = txtDDf.Text.PadLeft(2, "0")

@@ -82,7 +82,7 @@ Public Class frmOutroEndereco
 
                 ' Runs only after sbPersistir returns without error, so a failed save changes no
                 ' status and shows no confirmation.
-                objCl.sbAlterarStatusCalces(Config.Empresa, objEndereco.Codcaduni)
+                objCl.sbAlterarStatusCalces(Config.Empresa, objEndereco.Local_coleta)
 
                 MostraMsg.sbMsgOk("Registro salvo!", "AVISO")
             Else

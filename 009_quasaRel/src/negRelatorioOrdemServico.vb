@@ -228,107 +228,107 @@ Public Class negRelatorioOrdemServico
                 .sbAdicionaTexto(Color.Black, "ARIAL", 11, 160, 25, FontStyle.Regular)
                 LstPagina.Textos.Last.sbAdicionaValor("OS:")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 25, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 25, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Cliente:")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 30, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 30, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Solicitante:")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 35, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 35, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Local da Coleta:")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 40, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 40, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Roteiro:")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 45, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 45, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("CNPJ:")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 50, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 50, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Chegada:")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 55, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 55, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Saída:")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 25, 50, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 25, 50, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Data")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 25, 55, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 25, 55, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Data")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 97, 50, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 97, 50, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Hora")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 97, 55, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 97, 55, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Hora")
 
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 50, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 50, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Ass")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 55, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 55, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Ass")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 40, 62, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 40, 62, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Caminhão Chegada")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 62, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 62, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Caminhão Saída")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 30, 67, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 30, 67, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Placa")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 30, 72, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 30, 72, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Motorista")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 67, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 67, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Placa")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 72, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 72, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Motorista")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 67, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 67, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Colocar")
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 72, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 72, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Retirar")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 172, 72, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 172, 72, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Caixa Nº")
 
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 80, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 80, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("OBSERVAÇÕES:")
 
 
                 ' Numbered rules start at x 37 and their continuation lines at x 41. The y step is
                 ' 3 to a continuation and 4 to the next rule, for example 80, 83, 87.
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 80, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 80, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("1. A caçamba fica disponível no local da obra pelo prazo de 7 dias corridos. ")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 83, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 83, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("Se ultrapassado esse prazo, será cobrada uma nova caçamba e a mesma ficará por mais 7 dias.")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 87, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 87, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("2. A escolha do local de colocação da caçamba é de responsabilidade do contratante.")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 90, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 90, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("E não deve ser mudada após colocação.")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 94, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 94, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("3. Eventuais danos a caçamba são de total responsabilidade do contratante.")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 98, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 98, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("4. Os entulhos colocados dentro da caçamba são de total responsabilidade do contratante.")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 102, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 102, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("5. O contratante se responsabiliza por informar a Nordevo assim que a caçamba estiver cheia na altura")
 
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 105, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 105, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("limitada à borda, sem qualquer coroamento, mesmo que antes do prazo de 7 dias.")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 109, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 109, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("6. O não respeito as regras acima pode gerar advertência, notificação e/ou autuação dos órgãos competentes, ")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 112, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 112, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("com posterior multa, multa essa que será de total responsabilidade do cliente.")
 
                 ' The footer row at y 121 closes the upper copy. The lower copy's footer sits 135
                 ' lower, at 256.
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 121, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 121, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("NORDEVO - End - Rua Exemplo - 100 - Centro - Cidade - UF")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 115, 121, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 115, 121, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("FONE (fax): 55550000")
 
-                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 153, 121, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaTexto(Color.Black, "ARIAL", 9, 153, 121, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                 LstPagina.Textos.Last.sbAdicionaValor("1º Via CLIENTE - 2º Via NORDEVO")
 
 
@@ -337,24 +337,24 @@ Public Class negRelatorioOrdemServico
                 ' Any other value, including " 1", leaves both boxes empty. This overload takes
                 ' the text directly, so no Textos.Last call follows.
                 If p_colocar = "1" Then
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 12, 163.7, 66.5, "X", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Direita)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 12, 163.7, 66.5, "X", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Direita)
 
                 ElseIf p_colocar = "2" Then
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 12, 163.7, 71.5, "X", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Direita)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 12, 163.7, 71.5, "X", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Direita)
 
                 End If
 
                 'Adiciona colunas
-                .sbAdicionaColuna("TXCLIENTE", Color.Black, "ARIAL", 10, 35, 25, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda, )
+                .sbAdicionaColuna("TXCLIENTE", Color.Black, "ARIAL", 10, 35, 25, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda, )
                 ' Column names here must match the keys used with sbAdicionaValorAColuna in
                 ' fnMontaDados, including the TXCPNJ spelling. Telephone prints on the Solicitante
                 ' row at x 170, over the underline that runs from 150 to 190 at y 32.
                 .sbAdicionaColuna("TXTELEFONE", Color.Black, "ARIAL", 10, 170, 30, FontStyle.Bold)
-                .sbAdicionaColuna("TXCONTATO", Color.Black, "ARIAL", 10, 35, 30, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
-                .sbAdicionaColuna("TXCOLETA", Color.Black, "ARIAL", 10, 40, 35, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
-                .sbAdicionaColuna("TXROTEIRO", Color.Black, "ARIAL", 10, 32, 40, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
-                .sbAdicionaColuna("TXCPNJ", Color.Black, "ARIAL", 10, 25, 45, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
-                .sbAdicionaColuna("TXOS", Color.Black, "ARIAL", 10, 166, 25, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaColuna("TXCONTATO", Color.Black, "ARIAL", 10, 35, 30, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaColuna("TXCOLETA", Color.Black, "ARIAL", 10, 40, 35, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaColuna("TXROTEIRO", Color.Black, "ARIAL", 10, 32, 40, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaColuna("TXCPNJ", Color.Black, "ARIAL", 10, 25, 45, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
+                .sbAdicionaColuna("TXOS", Color.Black, "ARIAL", 10, 166, 25, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
 
 
                 ' The lower copy repeats every element above, shifted down by 135 or 136: the
@@ -363,7 +363,7 @@ Public Class negRelatorioOrdemServico
                 ' here.
                 If p_colocar2.Trim <> "" Then
                     'Se informou segunda via crie outra ordem de serviço
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 20, -4, 130, "- - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 20, -4, 130, "- - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
 
                     ' Same logo call as the upper copy, with the last argument moved from 0 to
                     ' 136.
@@ -405,124 +405,124 @@ Public Class negRelatorioOrdemServico
                     .sbAdicionaTexto(Color.Black, "ARIAL", 11, 160, 161, FontStyle.Regular)
                     LstPagina.Textos.Last.sbAdicionaValor("OS:")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 161, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 161, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Cliente:")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 166, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 166, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Solicitante:")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 171, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 171, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Local da Coleta:")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 176, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 176, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Roteiro:")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 181, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 181, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("CNPJ:")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 186, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 186, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Chegada:")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 191, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 191, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Saída:")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 25, 186, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 25, 186, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Data")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 25, 191, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 25, 191, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Data")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 97, 186, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 97, 186, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Hora")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 97, 191, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 97, 191, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Hora")
 
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 186, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 186, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Ass")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 191, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 191, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Ass")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 40, 198, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 40, 198, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Caminhão Chegada")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 198, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 198, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Caminhão Saída")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 30, 203, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 30, 203, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Placa")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 30, 207, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 30, 207, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Motorista")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 203, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 203, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Placa")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 207, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 90, 207, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Motorista")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 203, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 203, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Colocar")
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 207, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 145, 207, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Retirar")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 172, 207, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 172, 207, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Caixa Nº")
 
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 215, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 215, FontStyle.Regular, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("OBSERVAÇÕES:")
 
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 215, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 215, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("1. A caçamba fica disponível no local da obra pelo prazo de 7 dias corridos. ")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 218, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 218, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("Se ultrapassado esse prazo, será cobrada uma nova caçamba e a mesma ficará por mais 7 dias.")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 222, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 222, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("2. A escolha do local de colocação da caçamba é de responsabilidade do contratante.")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 225, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 225, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("E não deve ser mudada após colocação.")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 229, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 229, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("3. Eventuais danos a caçamba são de total responsabilidade do contratante.")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 233, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 233, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("4. Os entulhos colocados dentro da caçamba são de total responsabilidade do contratante.")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 237, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 237, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("5. O contratante se responsabiliza por informar a Nordevo assim que a caçamba estiver cheia na altura")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 240, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 240, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("limitada à borda, sem qualquer coroamento, mesmo que antes do prazo de 7 dias.")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 244, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 37, 244, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("6. O não respeito as regras acima pode gerar advertência, notificação e/ou autuação dos órgãos competentes, ")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 247, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 41, 247, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("com posterior multa, multa essa que será de total responsabilidade do cliente.")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 256, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 10, 256, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("NORDEVO - End - Rua Exemplo - 100 - Centro - Cidade - UF")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 115, 256, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 115, 256, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("FONE (fax): 55550000")
 
-                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 153, 256, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaTexto(Color.Black, "ARIAL", 9, 153, 256, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
                     LstPagina.Textos.Last.sbAdicionaValor("1º Via CLIENTE - 2º Via NORDEVO")
 
                     ' Same rule as for p_colocar, with the marks at 201.5 and 206.5.
                     If p_colocar2 = "1" Then
-                        .sbAdicionaTexto(Color.Black, "ARIAL", 12, 163.7, 201.5, "X", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Direita)
+                        .sbAdicionaTexto(Color.Black, "ARIAL", 12, 163.7, 201.5, "X", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Direita)
 
                     ElseIf p_colocar2 = "2" Then
-                        .sbAdicionaTexto(Color.Black, "ARIAL", 12, 163.7, 206.5, "X", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Direita)
+                        .sbAdicionaTexto(Color.Black, "ARIAL", 12, 163.7, 206.5, "X", FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Direita)
 
                     End If
 
                     'Adiciona colunas
-                    .sbAdicionaColuna("TXCLIENTE2", Color.Black, "ARIAL", 10, 35, 161, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda, )
+                    .sbAdicionaColuna("TXCLIENTE2", Color.Black, "ARIAL", 10, 35, 161, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda, )
                     ' Same column set as the upper copy, with a 2 suffix and y shifted by 136.
                     ' fnMontaDados fills these only when txCliente2 is non-blank.
                     .sbAdicionaColuna("TXTELEFONE2", Color.Black, "ARIAL", 10, 170, 166, FontStyle.Bold)
-                    .sbAdicionaColuna("TXCONTATO2", Color.Black, "ARIAL", 10, 35, 166, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
-                    .sbAdicionaColuna("TXCOLETA2", Color.Black, "ARIAL", 10, 40, 171, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
-                    .sbAdicionaColuna("TXROTEIRO2", Color.Black, "ARIAL", 10, 32, 176, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
-                    .sbAdicionaColuna("TXCPNJ2", Color.Black, "ARIAL", 10, 25, 181, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
-                    .sbAdicionaColuna("TXOS2", Color.Black, "ARIAL", 10, 166, 161, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Topo, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaColuna("TXCONTATO2", Color.Black, "ARIAL", 10, 35, 166, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaColuna("TXCOLETA2", Color.Black, "ARIAL", 10, 40, 171, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaColuna("TXROTEIRO2", Color.Black, "ARIAL", 10, 32, 176, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaColuna("TXCPNJ2", Color.Black, "ARIAL", 10, 25, 181, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
+                    .sbAdicionaColuna("TXOS2", Color.Black, "ARIAL", 10, 166, 161, FontStyle.Bold, , , basAlinhamento.enmAlinVertical.Centro, basAlinhamento.enmAlinHorizontal.Esquerda)
 
                 End If
 

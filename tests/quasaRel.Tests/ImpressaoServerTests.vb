@@ -90,6 +90,38 @@ Public Class ImpressaoServerTests
         Assert.InRange(fnX(p_strValor, 2), 0, dblLargura)
     End Sub
 
+    ''' <summary>
+    ''' ORDEM_SERVICO com as duas vias: o valor do Cliente fica logo acima do traço da sua linha, o X de "1" na caixa Colocar
+    ''' (via de cima) e o de "2" na caixa Retirar (via de baixo). Posições lidas do conteúdo da página 1 (y para cima).
+    ''' </summary>
+    <Fact>
+    Public Sub GerarPDF_OrdemServicoPoeOValorSobreOTracoEOXNaCaixa()
+        Directory.CreateDirectory(strPasta)
+        Dim strPdf = Path.Combine(strPasta, "ORDEM_SERVICO-vias.pdf")
+        Dim strEntrada = fnEntrada("OrdemServico").Replace("<txCliente2 />", "<txCliente2>Segunda Via Ltda</txCliente2>").Replace("<colocar2 />", "<colocar2>2</colocar2>")
+        Call New ImpressaoServer().fnGerarPDF("ORDEM_SERVICO", strEntrada, strPdf)
+
+        Dim strConteudo As String
+        Using objPdf = PdfSharp.Pdf.IO.PdfReader.Open(strPdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+            strConteudo = Text.Encoding.ASCII.GetString(objPdf.Pages(0).Contents.CreateSingleContent().Stream.UnfilteredValue)
+        End Using
+        Dim fnNumeros = Function(p_strPadrao As String) Regex.Matches(strConteudo, p_strPadrao).Cast(Of Match).Select(Function(m) m.Groups.Cast(Of Group).Skip(1).
+                            Select(Function(g) Double.Parse(g.Value, CultureInfo.InvariantCulture)).ToArray).ToList
+        Dim lstTracos = fnNumeros("([-\d.]+) ([-\d.]+) m\s+([-\d.]+) \2 l")   ' x inicial, y, x final
+        Dim lstCaixas = fnNumeros("[-\d.]+ ([-\d.]+) [-\d.]+ ([-\d.]+) re")    ' y de baixo, altura
+        ' x e linha de base de um texto: a translação (cm) mais o deslocamento (Td).
+        Dim fnTexto = Function(p_strTexto As String) fnNumeros("1 0 0 1 ([-\d.]+) ([-\d.]+) cm[^()]*?([-\d.]+) ([-\d.]+) Td\s+\(" & Regex.Escape(p_strTexto) & "\)").
+                          Select(Function(n) {n(0) + n(2), n(1) + n(3)}).ToList
+        For Each strValor In {"Construtora Alfa S.A.", "Segunda Via Ltda"}
+            Dim arrValor = fnTexto(strValor).Single
+            Dim arrTraco = lstTracos.Where(Function(t) t(0) <= arrValor(0) AndAlso arrValor(0) <= t(2)).OrderBy(Function(t) Math.Abs(t(1) - arrValor(1))).First
+            Assert.InRange(arrValor(1) - arrTraco(1), 0.5, 5)
+        Next
+        Dim lstX = fnTexto("X")
+        Assert.InRange(lstX(0)(1), lstCaixas(0)(0), lstCaixas(0)(0) + lstCaixas(0)(1))
+        Assert.InRange(lstX(1)(1), lstCaixas(4)(0), lstCaixas(4)(0) + lstCaixas(4)(1))
+    End Sub
+
     ''' <summary>SIM abre a visualização (Danfe.dll, instalada junto do programa), que aqui é fechada assim que aparece.</summary>
     <Fact>
     Public Sub ImprimirCartaCobranca_ComSIMAbreAVisualizacao()

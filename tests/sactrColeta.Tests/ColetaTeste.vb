@@ -95,10 +95,12 @@ Public Class ColetaTeste
     <Fact>
     Public Sub OutroEndereco_SalvaNoPontoEscolhido()
         Dim objContrato = fnContrato()
+        objContrato.CODCADFORCLI = 103 : objContrato.CODCADUNIFORCLI = 1103
         Dim id = objContrato.IDCONTRATO
         Dim objNeg As New negContratoColeta(1, "ADMIN")
+        sbExecutar("UPDATE satbcad_cl_rel SET StatusCalces = '' WHERE Empresa = 1 AND CodCli = 103")
         For Each strPonto In {"PORTARIA", "ALMOXARIFADO"}
-            objNeg.sbPersistir(New basContratoColeta With {.Idcontrato = id, .Idcoleta = CInt(objNeg.fnHDR()), .Local_coleta = 101,
+            objNeg.sbPersistir(New basContratoColeta With {.Idcontrato = id, .Idcoleta = CInt(objNeg.fnHDR()), .Local_coleta = 103, .Codcaduni = 1103,
                                .Ident_contrato = id & If(strPonto = "PORTARIA", "000", "001"), .Ponto_coleta = strPonto})
         Next
         Using objMsg As New Mensagens(), frm = fnAbrir(New frmCadColeta(1, "ADMIN", objContrato))
@@ -119,6 +121,7 @@ Public Class ColetaTeste
                          fnLinhas("SELECT PONTO_COLETA, ENDERECO, NUMERO, COMPLEMENTO, BAIRRO, CIDADE, UF, CEP FROM ADATBCTR_COLETA WHERE IDCONTRATO = @p0 ORDER BY PONTO_COLETA", id))
             sbDuploClique(frm, "dgvConsulta", 3, "PORTARIA")
             Assert.Equal("RUA PORTARIA", fnTexto(frm, "txtEndereco"))
+            Assert.Equal("PENDENTE", fnLinhas("SELECT StatusCalces FROM satbcad_cl_rel WHERE Empresa = 1 AND CodCli = 103").Single)
         End Using
     End Sub
 

@@ -126,6 +126,14 @@ namespace BasAditivo.Camadas.Negocio
             catch (Exception)
             {
             }
+            finally
+            {
+                if (!string.IsNullOrEmpty(strLockConfig))
+                {
+                    Configuracao.Config.sbDesativarLock(strLockConfig);
+                    strLockConfig = "";
+                }
+            }
         }
 
 		public List<basAditivo> ConsultaTodos()

@@ -11,9 +11,10 @@ namespace BasAditivo.Camadas.Repositorio
     public class FacBasAditivo
 	{
 		/// <summary>
-		/// Shared static field, so concurrent Construir calls on different threads overwrite each
-		/// other's Dados while resolving defaults.
+		/// Per-thread static field, so concurrent Construir calls on different threads each use
+		/// their own Dados while resolving defaults.
 		/// </summary>
+		[ThreadStatic]
 		private static Dados objDados;
 		
 		private FacBasAditivo()

@@ -115,12 +115,35 @@ namespace BasAditivo.Camadas.Repositorio
 		public List<basAditivo> ConsultaTodos(int limite)
 		{
             try {
+                if (objDados.TipoBanco == Dados.enmTipoBanco.SqlServer)
+                {
                 Comando = String.Format(
                 @"Select top {0}
                                  {1}
                 From
                                  {2}
                 ", limite, Dados.GetColumns<basAditivo>(), Dados.GetTableName<basAditivo>());
+                }
+                else if (objDados.TipoBanco == Dados.enmTipoBanco.MySql)
+                {
+                    Comando = String.Format(
+                    @"Select
+                                 {1}
+                From
+                                 {2}
+                Limit {0}
+                ", limite, Dados.GetColumns<basAditivo>(), Dados.GetTableName<basAditivo>());
+                }
+                else
+                {
+                    Comando = String.Format(
+                    @"Select
+                                 {1}
+                From
+                                 {2}
+                Where ROWNUM <= {0}
+                ", limite, Dados.GetColumns<basAditivo>(), Dados.GetTableName<basAditivo>());
+                }
                 Retorno = objDados.fnExecutaComando<basAditivo>(Comando);
             }
             catch (ExcecaoBancoDados eBD)

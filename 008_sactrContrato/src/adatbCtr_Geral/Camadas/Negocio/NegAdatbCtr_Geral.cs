@@ -147,6 +147,18 @@ namespace adatbCtr_Geral.Camadas.Negocio
             catch (Exception)
             {
             }
+            try
+            {
+                if (!string.IsNullOrEmpty(strLockConfig))
+                {
+                    string strLock = strLockConfig;
+                    strLockConfig = "";
+                    Configuracao.Config.sbDesativarLock(strLock);
+                }
+            }
+            catch (Exception)
+            {
+            }
         }
 
         public List<AdatbCtr_Geral> ConsultaTodos(string GrpEmpresa, string Empresa)

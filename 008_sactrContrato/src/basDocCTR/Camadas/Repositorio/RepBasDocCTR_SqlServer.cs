@@ -259,13 +259,15 @@ namespace basDocCTR.Camadas.Repositorio
 				Dictionary<string,object> parametros = 
 					Dados.GetParameters<basDocCTR.Basica.BasDocCTR>(entrada);
 			
-				// Matches on IDCONTRATO alone, so every row with that contract id across all
-				// companies gets the same values.
+				// Matches on company group, company and contract id, so only that contract's row
+				// gets the values.
 				Comando = @"Update " + Dados.GetTableName<basDocCTR.Basica.BasDocCTR>() + @"
                 SET
                     " + Dados.GetColumnsForUpdate<basDocCTR.Basica.BasDocCTR>() + @"
                 Where
-                           IDCONTRATO = @IDCONTRATO
+                           GRPEMPRESA = @GRPEMPRESA
+                           and EMPRESA = @EMPRESA
+                           and IDCONTRATO = @IDCONTRATO
                 ";
 				
 				// Commits right after the single statement; there is no rollback path here.
@@ -315,7 +317,7 @@ namespace basDocCTR.Camadas.Repositorio
 				Comando = Comando + ", DTATU = @DTATU";
 				Comando = Comando + ", HRATU = @HRATU";
 				Comando = Comando + ", USUARIO = @USUARIO ";
-				// Unlike Alterar, this one also filters by EMPRESA.
+				// Like Alterar, this one also filters by EMPRESA.
 				Comando = Comando + "  WHERE IDCONTRATO = " + entrada.IDCONTRATO.ToString();
 				Comando = Comando + "  AND EMPRESA = " + entrada.EMPRESA.ToString();
 				objDados.sbExecutaComando(Comando, parametros);

@@ -77,17 +77,17 @@ namespace basDoc_Itm.Camadas.Negocio
         }
 
         /// <summary>
-        /// The parameterless constructor never calls sbLock and never builds a repository, so
-        /// strLockConfig is still null here. null != "" is true, so sbDesativarLock is called with
-        /// null. Dispose then does nothing, because there is no repository to close.
+        /// The parameterless constructor never calls sbLock, so strLockConfig is still null here
+        /// and no lock is released. It builds the default repository after Dispose.
         /// </summary>
         public NegBasDoc_Itm()
         {
-            if (strLockConfig != "")
+            if (!string.IsNullOrEmpty(strLockConfig))
             {
                 Config.sbDesativarLock(strLockConfig);
             }
             Dispose();
+            objRepositorio = FacBasDoc_Itm.Construir();
         }
         /// <summary>
         /// The lock is only taken when no lock is active yet. In that case the configuration is
@@ -113,6 +113,11 @@ namespace basDoc_Itm.Camadas.Negocio
         {
             try
             {
+                if (!string.IsNullOrEmpty(strLockConfig))
+                {
+                    Config.sbDesativarLock(strLockConfig);
+                    strLockConfig = "";
+                }
                 if (objRepositorio != null)
                 {
                     objRepositorio.Dispose();

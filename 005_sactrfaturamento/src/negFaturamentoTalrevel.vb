@@ -114,10 +114,15 @@ Public Class negFaturamentoTalrevel
         End Try
     End Sub
     ''' <summary>
-    ''' Releases the repository once. Later calls do nothing, and errors while closing are ignored.
+    ''' Releases the lock this instance took and the repository, once. Later calls do nothing, and
+    ''' errors while closing are ignored.
     ''' </summary>
     Public Sub Dispose()
         Try
+            If strLockConfig <> "" Then
+                Configuracao.Config.sbDesativarLock(strLockConfig)
+                strLockConfig = ""
+            End If
             If Not objRepositorio Is Nothing Then
                 objRepositorio.Dispose()
                 objRepositorio = Nothing

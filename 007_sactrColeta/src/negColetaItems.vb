@@ -117,11 +117,15 @@ Public Class negColetaItems
         End Try
     End Sub
     ''' <summary>
-    ''' A second call does nothing once the repository is released. Any error from the
-    ''' repository's Dispose is discarded.
+    ''' Releases the lock this instance took. A second call does nothing once the repository is
+    ''' released. Any error from the repository's Dispose is discarded.
     ''' </summary>
     Public Sub Dispose()
         Try
+            If strLockConfig <> "" Then
+                Configuracao.Config.sbDesativarLock(strLockConfig)
+                strLockConfig = ""
+            End If
             If objRepositorio IsNot Nothing Then
                 objRepositorio.Dispose()
                 objRepositorio = Nothing

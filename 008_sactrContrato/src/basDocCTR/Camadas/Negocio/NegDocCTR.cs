@@ -191,8 +191,8 @@ namespace basDocCTR.Camadas.Negocio
 		}
 		
 		/// <summary>
-		/// The lock is released only by this finalizer, so it stays held until garbage collection
-		/// runs. An empty strLockConfig means this instance never took the lock.
+		/// Releases the lock if Dispose has not. An empty strLockConfig means this instance never
+		/// took the lock or has released it.
 		/// </summary>
 		~NegDocCTR()
 		{
@@ -237,6 +237,14 @@ namespace basDocCTR.Camadas.Negocio
 			catch(Exception)
 			{
 				
+			}
+			finally
+			{
+				if (!string.IsNullOrEmpty(strLockConfig))
+				{
+					Configuracao.Config.sbDesativarLock(strLockConfig);
+					strLockConfig = "";
+				}
 			}
 		}
 		

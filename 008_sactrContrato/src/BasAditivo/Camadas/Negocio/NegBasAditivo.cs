@@ -86,16 +86,17 @@ namespace BasAditivo.Camadas.Negocio
         #endregion
 
         /// <summary>
-        /// Parameterless constructor: strLockConfig is still null here, so the check passes and
-        /// sbDesativarLock gets null; objRepositorio is also null.
+        /// Parameterless constructor: strLockConfig is still null here, so no lock is released. It
+        /// builds the default repository after Dispose.
         /// </summary>
         public NegBasAditivo()
         {
-            if (strLockConfig != "")
+            if (!string.IsNullOrEmpty(strLockConfig))
             {
                 Configuracao.Config.sbDesativarLock(strLockConfig);
             }
             Dispose();
+            objRepositorio = FacBasAditivo.Construir();
         }
 
         /// <summary>

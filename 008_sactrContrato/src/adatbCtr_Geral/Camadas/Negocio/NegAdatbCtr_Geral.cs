@@ -108,11 +108,12 @@ namespace adatbCtr_Geral.Camadas.Negocio
         }
         public NegAdatbCtr_Geral()
         {
-            if (strLockConfig != "")
+            if (!string.IsNullOrEmpty(strLockConfig))
             {
                 Configuracao.Config.sbDesativarLock(strLockConfig);
             }
             Dispose();
+            objRepositorio = FacAdatbCtr_Geral.Construir();
         }
 
         /// <summary>

@@ -14,7 +14,7 @@ Friend Class facRemessa
     ''' Shared by every overload. Each overload creates it, reads the defaults it needs, and
     ''' clears it after a successful call.
     ''' </summary>
-    Private Shared objDados As Dados
+    <ThreadStatic> Private Shared objDados As Dados
 
 #End Region
 

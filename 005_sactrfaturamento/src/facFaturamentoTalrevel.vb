@@ -1,6 +1,6 @@
 Friend Class facFaturamentoTalrevel
 
-    Private Shared objDados As BancoDados.Dados
+    <ThreadStatic> Private Shared objDados As BancoDados.Dados
 
 
     Private Sub New()

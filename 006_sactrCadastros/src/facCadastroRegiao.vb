@@ -4,7 +4,7 @@ Imports BancoDados
 ''' configuração em Dados (mesmo modelo de facsatbcad_cl_rel).
 ''' </summary>
 Friend Class facCadastroRegiao
-    Shared objDados As Dados
+    <ThreadStatic> Shared objDados As Dados
     Private Sub New()
     End Sub
     Public Shared Function fnConstruir(ByVal p_strServidor As String,

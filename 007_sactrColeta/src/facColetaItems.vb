@@ -9,7 +9,7 @@ Friend Class facColetaItems
     ''' Shared by all overloads. Each call creates a Dados only to read the configured server,
     ''' database, credentials or database type, then sets the field back to Nothing.
     ''' </summary>
-    Shared objDados As Dados
+    <ThreadStatic> Shared objDados As Dados
     Private Sub New()
     End Sub
     ''' <summary>

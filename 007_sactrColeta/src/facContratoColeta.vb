@@ -4,7 +4,7 @@ Imports BancoDados
 ''' modelo de facColetaItems: sem argumentos, lê a configuração em Dados.
 ''' </summary>
 Friend Class facContratoColeta
-    Shared objDados As Dados
+    <ThreadStatic> Shared objDados As Dados
     Private Sub New()
     End Sub
     Public Shared Function fnConstruir(ByVal p_strServidor As String,

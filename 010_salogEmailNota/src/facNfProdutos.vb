@@ -4,7 +4,7 @@ Friend Class facNfProdutos
 
     End Sub
 
-    Private Shared objDados As BancoDados.Dados
+    <ThreadStatic> Private Shared objDados As BancoDados.Dados
 
     Public Shared Function fnConstruir(p_strServidor As String, p_strBanco As String, p_strUsuario As String,
                                        p_strSenha As String, p_intIdConexao As Integer, p_enmTipoBanco As BancoDados.Dados.enmTipoBanco) As INfProdutos

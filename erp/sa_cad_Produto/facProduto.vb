@@ -3,7 +3,7 @@ Imports BancoDados
 ''' Fábrica dos repositórios de produto; servidor, banco e tipo de banco vêm do Dados padrão.
 ''' </summary>
 Friend Class facProduto
-    Private Shared objDados As Dados
+    <ThreadStatic> Private Shared objDados As Dados
 
     Private Sub New()
     End Sub

@@ -3,7 +3,7 @@ Imports BancoDados
 ''' Fábrica dos repositórios de tipo de movimento; servidor, banco e tipo de banco vêm do Dados padrão.
 ''' </summary>
 Friend Class facTipoMovimento
-    Private Shared objDados As Dados
+    <ThreadStatic> Private Shared objDados As Dados
 
     Private Sub New()
     End Sub

@@ -3,7 +3,7 @@ Imports BancoDados
 ''' Fábrica dos repositórios de documento; servidor, banco e tipo de banco vêm do Dados padrão.
 ''' </summary>
 Friend Class facDocumento
-    Private Shared objDados As Dados
+    <ThreadStatic> Private Shared objDados As Dados
 
     Private Sub New()
     End Sub

@@ -14,6 +14,7 @@ namespace adatbCtr_Geral.Camadas.Repositorio
         /// Shared by all overloads and set back to null once each build finishes, so it holds a
         /// value only while a build is running.
         /// </summary>
+        [ThreadStatic]
         private static BancoDados.Dados objDados;
 
         /// <summary>

@@ -10,9 +10,10 @@ namespace basDocCTR.Camadas.Repositorio
 	public class FacBasDocCTR
 	{
 		/// <summary>
-		/// Shared static field reused by every overload without locking, so concurrent calls can
-		/// overwrite each other's instance.
+		/// Per-thread static field reused by every overload, so concurrent calls on different
+		/// threads each use their own instance.
 		/// </summary>
+		[ThreadStatic]
 		private static Dados objDados;
 		
 		private FacBasDocCTR()

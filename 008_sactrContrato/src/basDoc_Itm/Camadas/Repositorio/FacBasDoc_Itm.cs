@@ -19,6 +19,7 @@ namespace basDoc_Itm.Camadas.Repositorio
         /// This holds a Dados instance only for the length of one call, to read the configured
         /// connection settings. It is cleared afterwards.
         /// </summary>
+        [ThreadStatic]
         private static Dados objDados;
 
         #endregion

@@ -155,8 +155,10 @@ namespace adatbCtr_Geral.Camadas.Repositorio
 
             try
             {
-                // Top {0} is formatted straight from the int, so zero returns no rows. Which rows
+                // The limit is formatted straight from the int, so zero returns no rows. Which rows
                 // come back is not fixed, because there is no ORDER BY.
+                if (objDados.TipoBanco == Dados.enmTipoBanco.SqlServer)
+                {
                 Comando = string.Format(@"Select top {0}
                                  {1}
                 From
@@ -166,6 +168,27 @@ namespace adatbCtr_Geral.Camadas.Repositorio
                   Dados.GetColumns<adatbCtr_Geral.Basica.AdatbCtr_Geral>(),
                   Dados.GetTableName<adatbCtr_Geral.Basica.AdatbCtr_Geral>()
                 );
+                }
+                else if (objDados.TipoBanco == Dados.enmTipoBanco.MySql)
+                {
+                    Comando = string.Format(
+                    @"Select
+                                 {1}
+                From
+                                 {2}
+                Limit {0}
+                ", limite, Dados.GetColumns<adatbCtr_Geral.Basica.AdatbCtr_Geral>(), Dados.GetTableName<adatbCtr_Geral.Basica.AdatbCtr_Geral>());
+                }
+                else
+                {
+                    Comando = string.Format(
+                    @"Select
+                                 {1}
+                From
+                                 {2}
+                Where ROWNUM <= {0}
+                ", limite, Dados.GetColumns<adatbCtr_Geral.Basica.AdatbCtr_Geral>(), Dados.GetTableName<adatbCtr_Geral.Basica.AdatbCtr_Geral>());
+                }
 
                 Retorno = objDados.fnExecutaComando<adatbCtr_Geral.Basica.AdatbCtr_Geral>(Comando);
             }

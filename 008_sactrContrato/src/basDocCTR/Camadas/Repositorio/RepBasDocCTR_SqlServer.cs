@@ -145,12 +145,35 @@ namespace basDocCTR.Camadas.Repositorio
 			try
 			{
 				// The limit goes into the text as an integer. Example: 50 gives "Select top 50
-				// ...".
+				// ..." on SQL Server.
+				if (objDados.TipoBanco == Dados.enmTipoBanco.SqlServer)
+				{
 				Comando = string.Format(@"Select top {0}
                                  {1}
                 From
                                  {2}
                 ", limite, Dados.GetColumns<basDocCTR.Basica.BasDocCTR>(), Dados.GetTableName<BasDocCTR>());
+				}
+				else if (objDados.TipoBanco == Dados.enmTipoBanco.MySql)
+				{
+					Comando = string.Format(
+					@"Select
+                                 {1}
+                From
+                                 {2}
+                Limit {0}
+                ", limite, Dados.GetColumns<basDocCTR.Basica.BasDocCTR>(), Dados.GetTableName<BasDocCTR>());
+				}
+				else
+				{
+					Comando = string.Format(
+					@"Select
+                                 {1}
+                From
+                                 {2}
+                Where ROWNUM <= {0}
+                ", limite, Dados.GetColumns<basDocCTR.Basica.BasDocCTR>(), Dados.GetTableName<BasDocCTR>());
+				}
 				
 				Retorno = objDados.fnExecutaComando<basDocCTR.Basica.BasDocCTR>(Comando);
 			}

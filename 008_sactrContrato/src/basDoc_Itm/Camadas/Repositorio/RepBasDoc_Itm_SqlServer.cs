@@ -123,19 +123,42 @@ namespace basDoc_Itm.Camadas.Repositorio
             return Retorno;
         }
         /// <summary>
-        /// The limit is written straight into the text as "top N". That is SQL Server syntax, yet
-        /// the same text is used by the MySQL and Oracle subclasses.
+        /// The limit is written straight into the text, in the syntax of the database type: "top N"
+        /// for SQL Server, "Limit N" for MySQL and "ROWNUM <= N" for Oracle.
         /// </summary>
         public List<BasDoc_Itm> ConsultaTodos(int limite)
         {
             try
             {
+                if (objDados.TipoBanco == Dados.enmTipoBanco.SqlServer)
+                {
                 Comando = string.Format(@"Select top {0}
                                  {1}
                 From
                                  {2}
                 ", limite, Dados.GetColumns<BasDoc_Itm>(), Dados.GetTableName<BasDoc_Itm>()
                 );
+                }
+                else if (objDados.TipoBanco == Dados.enmTipoBanco.MySql)
+                {
+                    Comando = string.Format(
+                    @"Select
+                                 {1}
+                From
+                                 {2}
+                Limit {0}
+                ", limite, Dados.GetColumns<BasDoc_Itm>(), Dados.GetTableName<BasDoc_Itm>());
+                }
+                else
+                {
+                    Comando = string.Format(
+                    @"Select
+                                 {1}
+                From
+                                 {2}
+                Where ROWNUM <= {0}
+                ", limite, Dados.GetColumns<BasDoc_Itm>(), Dados.GetTableName<BasDoc_Itm>());
+                }
 
                 Retorno = objDados.fnExecutaComando<BasDoc_Itm>(Comando);
             }

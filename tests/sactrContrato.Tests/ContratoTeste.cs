@@ -219,6 +219,27 @@ namespace sactrContrato.Tests
         }
 
         [Fact]
+        public void DocumentoPersistido_NaoTocaODeOutraEmpresa()
+        {
+            int id = fnContrato(fnSufixo());
+            BancoDados.Dados dados = new BancoDados.Dados();
+            dados.sbExecutaComando("INSERT INTO ADATBCTR_DOCUME (GRPEMPRESA, EMPRESA, IDCONTRATO, OBS) VALUES (1, 2, " + id + ", 'DA EMPRESA 2')");
+            dados.sbFazCommit();
+            new basDocCTR.Camadas.Negocio.NegDocCTR(1, "ADMIN").Persistir(new basDocCTR.Basica.BasDocCTR { GRPEMPRESA = 1, EMPRESA = 1, IDCONTRATO = id, OBS = "DA EMPRESA 1" });
+            Assert.Equal("DA EMPRESA 1|DA EMPRESA 2", fnValor("SELECT GROUP_CONCAT(OBS ORDER BY EMPRESA SEPARATOR '|') FROM ADATBCTR_DOCUME WHERE IDCONTRATO = " + id));
+        }
+
+        [Fact]
+        public void ListagensLimitadas_LeemNoMariaDB()
+        {
+            fnContrato(fnSufixo());
+            Assert.Single(new NegAdatbCtr_Geral(1, "ADMIN").ConsultaTodos(1));
+            Assert.InRange(new BasAditivo.Camadas.Negocio.NegBasAditivo(1, "ADMIN").ConsultaTodos(1).Count, 0, 1);
+            Assert.InRange(new basDoc_Itm.Camadas.Negocio.NegBasDoc_Itm(1, "ADMIN").ConsultaTodos(1).Count, 0, 1);
+            Assert.InRange(new basDocCTR.Camadas.Negocio.NegDocCTR(1, "ADMIN").ConsultaTodos(1).Count, 0, 1);
+        }
+
+        [Fact]
         public void Aditivos_IncluiUmEAltera()
         {
             string s = fnSufixo();

@@ -65,12 +65,12 @@ Partial Class negBoleto
         Try
 
             objImpressao = fnMontaImpressao(p_objBoleto)
-            Dim objObjeto As Object
+            Dim objVisualizacao As Object
 
             ' The viewer object is called late-bound, so a missing sbVisualizar member fails only
             ' at run time.
-            objObjeto = Globais.fnChamaDll("Danfe", "negVisualizacao", "sbVisualizar")
-            objObjeto.sbVisualizar(objImpressao)
+            objVisualizacao = Globais.fnChamaDll("Danfe", "negVisualizacao", "sbVisualizar")
+            objVisualizacao.sbVisualizar(objImpressao)
 
         Catch ex As Exception
             Throw ex

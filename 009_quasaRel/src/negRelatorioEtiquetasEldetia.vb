@@ -55,12 +55,12 @@ Public Class negRelatorioEtiquetasEldetia
                 ' Declared As Object, so sbVisualizar is bound late. The call is resolved at run
                 ' time against whatever object fnChamaDll returns, and a missing member surfaces
                 ' only as an exception at that point.
-                Dim DB As Object
+                Dim objVisualizacao As Object
 
                 ' The viewer's Danfe.dll is installed in the program's own folder.
-                DB = fnChamaDll(AppDomain.CurrentDomain.BaseDirectory, "Danfe.dll", "negVisualizacao")
+                objVisualizacao = fnChamaDll(AppDomain.CurrentDomain.BaseDirectory, "Danfe.dll", "negVisualizacao")
 
-                DB.sbVisualizar(objImpressao)
+                objVisualizacao.sbVisualizar(objImpressao)
 
             End If
 
@@ -142,7 +142,7 @@ Public Class negRelatorioEtiquetasEldetia
     ''' </summary>
     Private Function fnMontaDados(p_objEtiquetasEldetia As basEtiquetasEldetia) As List(Of Impressao.basDadoPagina)
         Try
-            Dim ListadematuridadePaginaLista As New List(Of Impressao.basDadoPagina)
+            Dim objPaginas As New List(Of Impressao.basDadoPagina)
             Dim indPagina As Integer = 1
             Dim indLinha As Integer = 0
             Dim indLinhaAux As Integer = 0
@@ -152,7 +152,7 @@ Public Class negRelatorioEtiquetasEldetia
             ' The first page is created before the loop, so an empty Dados still yields one page.
             ' With zero records fnMontaPagina receives 0, and that single page declares no
             ' captions or value columns at all.
-            ListadematuridadePaginaLista.Add(fnMontaPagina(p_objEtiquetasEldetia, p_objEtiquetasEldetia.Dados.Count - indLinhaAux))
+            objPaginas.Add(fnMontaPagina(p_objEtiquetasEldetia, p_objEtiquetasEldetia.Dados.Count - indLinhaAux))
 
             For indRegistro As Integer = 0 To p_objEtiquetasEldetia.Dados.Count - 1
 
@@ -165,19 +165,19 @@ Public Class negRelatorioEtiquetasEldetia
                     ' fnMontaPagina can leave trailing slots empty on the last page. For 15
                     ' records the first page receives 15 and lays out all 12 slots. The second
                     ' receives 15 - 12 = 3 and lays out only slots 1 to 3.
-                    ListadematuridadePaginaLista.Add(fnMontaPagina(p_objEtiquetasEldetia, p_objEtiquetasEldetia.Dados.Count - indLinhaAux))
+                    objPaginas.Add(fnMontaPagina(p_objEtiquetasEldetia, p_objEtiquetasEldetia.Dados.Count - indLinhaAux))
                     indLinha = 0
                 End If
 
                 ' In VB, + binds tighter than &, so this builds "CLIENTE1" to "CLIENTE12" rather
                 ' than appending a 1 to the text of indLinha. These names must match exactly the
                 ' column names declared by fnMontaPagina for the same slot.
-                ListadematuridadePaginaLista.Last.sbAdicionaValorAColuna("CLIENTE" & indLinha + 1, p_objEtiquetasEldetia.Dados(indRegistro).Cliente)
-                ListadematuridadePaginaLista.Last.sbAdicionaValorAColuna("ENDERECO" & indLinha + 1, p_objEtiquetasEldetia.Dados(indRegistro).Endereco)
-                ListadematuridadePaginaLista.Last.sbAdicionaValorAColuna("ITEM" & indLinha + 1, p_objEtiquetasEldetia.Dados(indRegistro).Item)
+                objPaginas.Last.sbAdicionaValorAColuna("CLIENTE" & indLinha + 1, p_objEtiquetasEldetia.Dados(indRegistro).Cliente)
+                objPaginas.Last.sbAdicionaValorAColuna("ENDERECO" & indLinha + 1, p_objEtiquetasEldetia.Dados(indRegistro).Endereco)
+                objPaginas.Last.sbAdicionaValorAColuna("ITEM" & indLinha + 1, p_objEtiquetasEldetia.Dados(indRegistro).Item)
                 ' All four parts are always joined with " - ", so an empty contract, route or
                 ' collection number still leaves its separators in the title line.
-                ListadematuridadePaginaLista.Last.sbAdicionaValorAColuna("TITULO" & indLinha + 1, p_objEtiquetasEldetia.Dados(indRegistro).Contrato & " - " & _
+                objPaginas.Last.sbAdicionaValorAColuna("TITULO" & indLinha + 1, p_objEtiquetasEldetia.Dados(indRegistro).Contrato & " - " & _
                                                                                                   p_objEtiquetasEldetia.Dados(indRegistro).IdRota & " - " & _
                                                                                                   fnFormatarData(p_objEtiquetasEldetia.Dados(indRegistro).Data) & " - " & _
                                                                                                   p_objEtiquetasEldetia.Dados(indRegistro).IdColeta)
@@ -235,7 +235,7 @@ Public Class negRelatorioEtiquetasEldetia
                     ' from the label corner. Slot 5 gives x = 6 + 70 * 1 = 76 and y = 7 + 76.25 *
                     ' 1 = 83.25. Slot 12 gives x = 6 + 70 * 2 = 146 and y = 7 + 76.25 * 3 =
                     ' 235.75.
-                    ListadematuridadePaginaLista.Last.sbAdicionaCodigoDeBarra(Impressao.basCodigoDeBarra.enmTipoCodigo.Code128, _
+                    objPaginas.Last.sbAdicionaCodigoDeBarra(Impressao.basCodigoDeBarra.enmTipoCodigo.Code128, _
                                                                       p_objEtiquetasEldetia.Dados(indRegistro).CodigoDeBarras, _
                                                                       20, _
                                                                       48, _
@@ -247,7 +247,7 @@ Public Class negRelatorioEtiquetasEldetia
                 indLinhaAux += 1
             Next
 
-            Return ListadematuridadePaginaLista
+            Return objPaginas
 
         Catch ex As Exception
             Throw ex

@@ -367,7 +367,7 @@ Public Class frmEmailNota
             Dim objNegNf As New negNf
             Dim objNegNfProduto As New negNfProdutos
             Dim objDanfeRel As New negRelatorioDanfeNFSECorporate
-            Dim Sigle As String
+            Dim strCaminho As String
             For Each Row As DataGridViewRow In grdClientes.Rows
 
                 If Row.Cells.Item(0).Value = True Then
@@ -381,7 +381,7 @@ Public Class frmEmailNota
             Dim objbl As basBoletoSimples
             Dim Listanf As List(Of basNf)
             Dim ListanfProdutos As List(Of basNfProdutos)
-            Dim Listanfdesc As basDanfeNFSECorporate
+            Dim objNota As basDanfeNFSECorporate
             Dim objEmailArq As List(Of String)
             ' The message body and subject come from the newest saved configuration. When none
             ' exists, both are Nothing and nothing is sent.
@@ -402,17 +402,17 @@ Public Class frmEmailNota
                             objbl.Dados.First.ValorDocumentoSacador = fnFormataValor(CDbl(objbl.Dados.First.ValorDocumentoSacador.Replace("R$", "")), 2)
                             objbl.Dados.First.ValorDocumentoRecibo = fnFormataValor(CDbl(objbl.Dados.First.ValorDocumentoRecibo.Replace("R$", "")), 2)
 
-                            Sigle = "C:\Elroro\Boleto\"
-                            Directory.CreateDirectory(Sigle.Replace("\"c, Path.DirectorySeparatorChar))
+                            strCaminho = "C:\Elroro\Boleto\"
+                            Directory.CreateDirectory(strCaminho.Replace("\"c, Path.DirectorySeparatorChar))
                             ' The file name is the receipt number (slashes become "_", dots
                             ' dropped) followed by the payer name (trimmed; ".", "-", "/" and "\"
                             ' removed). For "123/1" and "Cliente S.A." this gives
                             ' "BOLETO_123_1Cliente SA.pdf".
-                            objImpressaoBoleto.sbGerarPDF(objbl, Sigle & "BOLETO_" & objbl.Dados.First.NumeroDocumentoRecibo.Replace("/", "_").Replace("\", "_").Replace(".", "") & objbl.Dados.First.PagadorSacador.Trim.Replace(".", "").Replace("-", "").Replace("/", "").Replace("\", "") & ".pdf")
+                            objImpressaoBoleto.sbGerarPDF(objbl, strCaminho & "BOLETO_" & objbl.Dados.First.NumeroDocumentoRecibo.Replace("/", "_").Replace("\", "_").Replace(".", "") & objbl.Dados.First.PagadorSacador.Trim.Replace(".", "").Replace("-", "").Replace("/", "").Replace("\", "") & ".pdf")
 
                             ' The same expression as the PDF path above; both must change
                             ' together.
-                            objEmailArq.Add(Sigle & "BOLETO_" & objbl.Dados.First.NumeroDocumentoRecibo.Replace("/", "_").Replace("\", "_").Replace(".", "") & objbl.Dados.First.PagadorSacador.Trim.Replace(".", "").Replace("-", "").Replace("/", "").Replace("\", "") & ".pdf")
+                            objEmailArq.Add(strCaminho & "BOLETO_" & objbl.Dados.First.NumeroDocumentoRecibo.Replace("/", "_").Replace("\", "_").Replace(".", "") & objbl.Dados.First.PagadorSacador.Trim.Replace(".", "").Replace("-", "").Replace("/", "").Replace("\", "") & ".pdf")
 
                             Listanf = New List(Of basNf)
                             ' The invoice and its items are looked up by the record's Documento.
@@ -421,15 +421,15 @@ Public Class frmEmailNota
                             Listanf = objNegNf.fnConsulta01(CStr(Config.Empresa), item.Documento)
                             ListanfProdutos = New List(Of basNfProdutos)
                             ListanfProdutos = objNegNfProduto.fnConsulta01(Config.Empresa, item.Documento)
-                            Listanfdesc = fnMontaNota(Listanf.First, ListanfProdutos)
+                            objNota = fnMontaNota(Listanf.First, ListanfProdutos)
 
                             ' The document number goes in twice. The first copy has "/" and "\"
                             ' turned into "_" and dots dropped. The second has ".", "-", "/" and
                             ' "\" removed. For "12/3-4" this gives "NOTA_12_3-41234.pdf".
-                            Sigle = "C:\Elroro\Boleto\NOTA_" & objbl.Dados.First.NumeroDocumentoRecibo.Replace("/", "_").Replace("\", "_").Replace(".", "") & objbl.Dados.First.NumeroDocumentoRecibo.Trim.Replace(".", "").Replace("-", "").Replace("/", "").Replace("\", "") & ".pdf"
+                            strCaminho = "C:\Elroro\Boleto\NOTA_" & objbl.Dados.First.NumeroDocumentoRecibo.Replace("/", "_").Replace("\", "_").Replace(".", "") & objbl.Dados.First.NumeroDocumentoRecibo.Trim.Replace(".", "").Replace("-", "").Replace("/", "").Replace("\", "") & ".pdf"
 
-                            objDanfeRel.sbGerarPDF(Listanfdesc, Sigle)
-                            ' This path must stay identical to Sigle above, or the attachment
+                            objDanfeRel.sbGerarPDF(objNota, strCaminho)
+                            ' This path must stay identical to strCaminho above, or the attachment
                             ' points to a file that was never written.
                             objEmailArq.Add("C:\Elroro\Boleto\NOTA_" & objbl.Dados.First.NumeroDocumentoRecibo.Replace("/", "_").Replace("\", "_").Replace(".", "") & objbl.Dados.First.NumeroDocumentoRecibo.Trim.Replace(".", "").Replace("-", "").Replace("/", "").Replace("\", "") & ".pdf")
                             Dim objEmp As New List(Of basEmpresMail)
@@ -610,8 +610,8 @@ Public Class frmEmailNota
         Try
 
             ' The dialog is modal, so the reload below sees whatever was saved there.
-            Dim Rel2 As New frmMenssagemEmail(CStr(Config.Empresa))
-            Rel2.ShowDialog()
+            Dim objTelaMensagem As New frmMenssagemEmail(CStr(Config.Empresa))
+            objTelaMensagem.ShowDialog()
             Dim listaEmail As New List(Of basSATBCFG_EMAIL)
             listaEmail = negMensagemEmail.fnConsultaTodos
 

@@ -764,16 +764,16 @@ Public Class mySql
                                         Throw ex
                                     End Try
                                 End Function)
-                Dim _Livre As Boolean = True
+                Dim bNaoAchou As Boolean = True
                 For Conn As Integer = 0 To objConexao.Count - 1
                     ' Entries with IdConexao 0 never count as a gap.
                     If (Conn + 1 <> objConexao(Conn).IdConexao) And objConexao(Conn).IdConexao <> 0 Then
                         intConn = Conn + 1
-                        _Livre = False
+                        bNaoAchou = False
                         Exit For
                     End If
                 Next
-                If _Livre Then intConn = objConexao.Last.IdConexao + 1
+                If bNaoAchou Then intConn = objConexao.Last.IdConexao + 1
             Else
                 intConn = 1
             End If

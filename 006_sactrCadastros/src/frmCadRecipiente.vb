@@ -309,16 +309,16 @@ Public Class frmCadRecipiente
         Try
 
             If txtCodigo.Text.Trim() <> "" Then 'so verificar se for diferente de Vazio
-                Dim ItegData As New List(Of sa_cad_Produto.basProduto)
+                Dim lstEquivalencias As New List(Of sa_cad_Produto.basProduto)
                 ' This pads to IN_TamanhoCodigo, a different setting from the IN_TamCodigoItem
                 ' used by the capture screen. PadLeft never shortens text that is already longer.
                 txtCodigo.Text = txtCodigo.Text.PadLeft(Configuracao.Config.IN_TamanhoCodigo, "0")
 
-                ItegData = negProd.fnConsultaEquivalencia(Configuracao.Config.Empresa, txtCodigo.Text)
+                lstEquivalencias = negProd.fnConsultaEquivalencia(Configuracao.Config.Empresa, txtCodigo.Text)
                 ' With no match the typed code stays and only a message is shown. With several
                 ' matches the first description is used.
-                If (ItegData.Count > 0) Then
-                    txtDescricao.Text = ItegData.First.Dscitem
+                If (lstEquivalencias.Count > 0) Then
+                    txtDescricao.Text = lstEquivalencias.First.Dscitem
                 Else
                     MostraMsg.sbMsgOk("Item nao encontrado")
                 End If

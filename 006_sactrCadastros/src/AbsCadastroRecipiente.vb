@@ -135,33 +135,33 @@ Public MustInherit Class absCadastroRecipiente
             Dim doc As XDocument = New XDocument(New Object() {New XElement(XName.Get("CadastroRecipiente", ""), "")})
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Codigo", ""), Me.strCodigo))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Descricao", ""), Me.strDescricao))
-            ' Numbers are passed as Object so LINQ to XML formats them with XmlConvert,
+            ' LINQ to XML formats numbers with XmlConvert,
             ' independent of culture. For example, 1.5 is always written as "1.5", never
             ' "1,5". For a round trip, Globais.fnToDbl must accept that form.
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Capacidade_maxlt", ""), CType(Me.dblCapacidade_maxlt, Object)))
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Capacidade_maxkg", ""), CType(Me.dblCapacidade_maxkg, Object)))
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Capacidade_maxm3", ""), CType(Me.dblCapacidade_maxm3, Object)))
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Altura", ""), CType(Me.dblAltura, Object)))
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Comprimento", ""), CType(Me.dblComprimento, Object)))
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Largura", ""), CType(Me.dblLargura, Object)))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Capacidade_maxlt", ""), Me.dblCapacidade_maxlt))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Capacidade_maxkg", ""), Me.dblCapacidade_maxkg))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Capacidade_maxm3", ""), Me.dblCapacidade_maxm3))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Altura", ""), Me.dblAltura))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Comprimento", ""), Me.dblComprimento))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Largura", ""), Me.dblLargura))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Data_compra", ""), Me.strData_compra))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Codigo_barra", ""), Me.strCodigo_barra))
             ' Integers are written without a decimal part, for example 3 becomes "3".
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Situacao", ""), CType(Me.intSituacao, Object)))
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Estado_conserv", ""), CType(Me.intEstado_conserv, Object)))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Situacao", ""), Me.intSituacao))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Estado_conserv", ""), Me.intEstado_conserv))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Dtinc", ""), Me.strDtinc))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Hrinc", ""), Me.strHrinc))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Dtatu", ""), Me.strDtatu))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Hratu", ""), Me.strHratu))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Usuario", ""), Me.strUsuario))
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Idcontrato", ""), CType(Me.intIdcontrato, Object)))
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Idcoleta", ""), CType(Me.intIdcoleta, Object)))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Idcontrato", ""), Me.intIdcontrato))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Idcoleta", ""), Me.intIdcoleta))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Data_saida", ""), Me.strData_saida))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Data_retorno", ""), Me.strData_retorno))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Placa", ""), Me.strPlaca))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Motorista", ""), Me.strMotorista))
             doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Identificador", ""), Me.strIdentificador))
-            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Tara", ""), CType(Me.dblTara, Object)))
+            doc.Elements(XName.Get("CadastroRecipiente", "")).First.Add(New XElement(XName.Get("Tara", ""), Me.dblTara))
 
             Return doc
         Catch ex As Exception

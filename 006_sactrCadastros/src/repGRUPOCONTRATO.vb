@@ -390,9 +390,7 @@ Friend Class repGRUPOCONTRATO_SqlServer
     ''' </summary>
     Protected Overridable Function fnMontaRetorno(p_dtsEntrada As DataSet) As List(Of basGRUPOCONTRATO)
         Try
-            Dim lstLinhas As IEnumerable(Of Object) = p_dtsEntrada.Tables(0).Rows.Cast(Of Object)()
-
-            Dim lstLinhasTipadas As IEnumerable(Of DataRow) = lstLinhas.Select(Function(Registro) CType(Registro, DataRow))
+            Dim lstLinhasTipadas As IEnumerable(Of DataRow) = p_dtsEntrada.Tables(0).Rows.Cast(Of DataRow)()
 
             Dim lstRetorno As IEnumerable(Of basGRUPOCONTRATO) = lstLinhasTipadas.Select(Function(Registro) New basGRUPOCONTRATO With {
                 .Idgrupocontrato = IIf(Registro.Item("IDGRUPOCONTRATO").ToString <> "", Registro.Item("IDGRUPOCONTRATO").ToString, 0),

@@ -423,8 +423,7 @@ Friend Class repsatbcad_cl_rel_SqlServer
     Protected Overridable Function fnMontaRetorno(p_dtsEntrada As DataSet) As List(Of bassatbcad_cl_rel)
         Try
             Return p_dtsEntrada.Tables(0).
-                                Rows.Cast(Of Object)().
-                                Select(Function(Registro) CType(Registro, DataRow)).
+                                Rows.Cast(Of DataRow)().
                                 Select(Function(Registro) New bassatbcad_cl_rel With
                                        {
                                          .Empresa = IIf(

@@ -236,9 +236,7 @@ Friend Class repNfProdutos_SqlServer
     ''' </summary>
     Protected Overridable Function fnMontaRetorno(ByVal p_dtsEntrada As DataSet) As List(Of basNfProdutos)
         Try
-            Return (From Registro In p_dtsEntrada.Tables(0).Rows
-                    Select CType(Registro, DataRow)
-                   ).Select(Function(Registro As DataRow) New basNfProdutos() With {
+            Return p_dtsEntrada.Tables(0).Rows.Cast(Of DataRow)().Select(Function(Registro As DataRow) New basNfProdutos() With {
                        .Tributavel = Registro("Tributavel").ToString,
                        .Discriminacao = Registro("Discriminacao").ToString,
                        .Qtdmat = Registro("QTDMAT").ToString,

@@ -378,11 +378,9 @@ namespace basDoc_Itm.Camadas.Repositorio
                 Parametros.Add("UNDMAT", entrada.UNDMAT ?? "");
                 Parametros.Add("SITTRIB", entrada.SITTRIB ?? "");
                 Parametros.Add("CCUSTO", entrada.CCUSTO ?? "");
-                // Convert.ToString of null gives an empty string, so the ?? fallback never applies
-                // here. Date, time and user are always sent as text.
-                Parametros.Add("DTATU", Convert.ToString(entrada.DTATU) ?? "");
-                Parametros.Add("HRATU", Convert.ToString(entrada.HRATU) ?? "");
-                Parametros.Add("USUARIO", Convert.ToString(entrada.USUARIO) ?? "");
+                Parametros.Add("DTATU", entrada.DTATU ?? "");
+                Parametros.Add("HRATU", entrada.HRATU ?? "");
+                Parametros.Add("USUARIO", entrada.USUARIO ?? "");
 
                 Comando = @"UPDATE  ADATBCTR_DOCUME_ITM ";
                 Comando += "SET";

@@ -259,11 +259,7 @@ Public Class basColetaItems
     ''' </summary>
     Public Function Clone() As basColetaItems
         Try
-            Dim objRetorno As basColetaItems = Nothing
-
-            objRetorno = New basColetaItems(Me.fnToXml())
-
-            Return objRetorno
+            Return New basColetaItems(Me.fnToXml())
         Catch ex As Exception
             Throw ex
         End Try
@@ -530,11 +526,7 @@ Public Class basColetaItemsResumo
     ''' </summary>
     Public Function Clone() As basColetaItemsResumo
         Try
-            Dim objRetorno As basColetaItemsResumo = Nothing
-
-            objRetorno = New basColetaItemsResumo(Me.fnToXml())
-
-            Return objRetorno
+            Return New basColetaItemsResumo(Me.fnToXml())
         Catch ex As Exception
             Throw ex
         End Try

@@ -113,11 +113,7 @@ Friend Class basCabecalhoEtiquetaEldetiaZebra
 
     Public Function fnToXml() As XDocument
         Try
-            Dim saida As XDocument
-
-            saida = New XDocument(<Cabecalho></Cabecalho>)
-
-            Return saida
+            Return New XDocument(<Cabecalho></Cabecalho>)
         Catch exErro As Exception
             Throw exErro
         End Try

@@ -222,8 +222,6 @@ Public Class frmEmailNota
             cmbBanco.DisplayMember = "Nombco"
             cmbBanco.ValueMember = "CodBco"
 
-            Dim somenteCks As Boolean = ckMostrarEmailEnviado.Checked
-
             ' The grid starts with a preloaded list; filters apply only after a search.
             listConsultaEmailNota = Me.negConsultaEmailNota.fnConsultaTodos(Config.Empresa, 20, Config.IN_EmpresaOrigem)
 

@@ -74,10 +74,10 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
             Comando &= " WHERE GRPEMPRESA = " & Configuracao.Config.IN_EmpresaOrigem
             Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando))
         Catch ex As ExcecaoBancoDados
-            ' A database error with code 23 becomes an empty list instead of an error. Any other
+            ' A not-found error (RegistroNaoEncontrado) becomes an empty list instead of an error. Any other
             ' code is rethrown as a plain Exception with the text "code - message", so callers
             ' catching ExcecaoBancoDados will not see it.
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 Retorno = New List(Of basadatbctr_Tpcontrato)
             Else
                 Throw New Exception(ex.Codigo & " - " & ex.Mensagem)
@@ -108,7 +108,7 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
             Comando &= " WHERE GRPEMPRESA = " & Configuracao.Config.IN_EmpresaOrigem
             Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando))
         Catch ex As ExcecaoBancoDados
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 Retorno = New List(Of basadatbctr_Tpcontrato)
             Else
                 Throw New Exception(ex.Codigo & " - " & ex.Mensagem)
@@ -139,7 +139,7 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
             Comando &= " adatbctr_Tpcontrato"
             Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando))
         Catch ex As ExcecaoBancoDados
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 Retorno = New List(Of basadatbctr_Tpcontrato)
             Else
                 Throw New Exception(ex.Codigo & " - " & ex.Mensagem)
@@ -173,7 +173,7 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
             Comando &= " And CODIGO = " & p_intCodigo & vbNewLine
             Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando))
         Catch ex As ExcecaoBancoDados
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 Retorno = New List(Of basadatbctr_Tpcontrato)
             Else
                 Throw New Exception(ex.Codigo & " - " & ex.Mensagem)
@@ -208,7 +208,7 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
 
             Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando))
         Catch ex As ExcecaoBancoDados
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 Retorno = New List(Of basadatbctr_Tpcontrato)
             Else
                 Throw New Exception(ex.Codigo & " - " & ex.Mensagem)
@@ -233,7 +233,7 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
             ' returned as a String.
             fnHDR = CInt(objDados.fnExecutaComando(Comando).Tables(0).Rows(0).Item("Prox_val").ToString.Trim)
         Catch ex As ExcecaoBancoDados
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 fnHDR = CInt("")
             Else
                 Throw ex
@@ -268,7 +268,7 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
             End If
             Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando))
         Catch ex As ExcecaoBancoDados
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 Retorno = New List(Of basadatbctr_Tpcontrato)
             Else
                 Throw New Exception(ex.Codigo & " - " & ex.Mensagem)

@@ -144,10 +144,10 @@ Friend Class repNf_SqlServer
 
         Catch ex As ExcecaoBancoDados
 
-            ' Database code 23 is turned into an empty list instead of an error. Any other code
+            ' A not-found error (RegistroNaoEncontrado) is turned into an empty list instead of an error. Any other code
             ' becomes a plain Exception with the text "code - message", so callers can no longer
             ' catch ExcecaoBancoDados.
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 Retorno = New List(Of basNf)
             Else
                 Throw New Exception(CStr(ex.Codigo) & " - " & ex.Mensagem)
@@ -229,7 +229,7 @@ Friend Class repNf_SqlServer
 
         Catch ex As ExcecaoBancoDados
 
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 Retorno = New List(Of basNf)
             Else
                 Throw New Exception(CStr(ex.Codigo) & " - " & ex.Mensagem)
@@ -347,7 +347,7 @@ Friend Class repNf_SqlServer
 
         Catch ex As ExcecaoBancoDados
 
-            If ex.Codigo = 23 Then
+            If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
                 Retorno = New List(Of basNf)
             Else
                 Throw New Exception(CStr(ex.Codigo) & " - " & ex.Mensagem)

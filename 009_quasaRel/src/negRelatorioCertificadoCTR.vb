@@ -70,7 +70,7 @@ Public Class negRelatorioCertificadoCTR
             With objRetorno.Configuracao
                 .Preview = p_blnVisualizar
                 .ExibeDialogo = True
-                .Orientacao = 1
+                .Orientacao = Impressao.basConfiguracao.enmOrientacao.Paisagem
                 .Tamanho.Altura = 297
                 .Tamanho.Largura = 210
                 .BordaEsquerda = CONST_BordaEsquerda
@@ -156,40 +156,40 @@ Public Class negRelatorioCertificadoCTR
             objEstrutura.sbAdicionaLinha(Color.Black, 0, 250, 75, 250, 205)
 
             'CABEÇALHO
-            objEstrutura.sbAdicionaTexto(Color.Red, "ARIAL", 11, 267, 4, FontStyle.Bold, 0, 0, 0, 2, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Red, "ARIAL", 11, 267, 4, FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Nº")
-            objEstrutura.sbAdicionaTexto(Color.Red, "ARIAL", 11, 286, 4, FontStyle.Regular, 0, 0, 0, 2, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Red, "ARIAL", 11, 286, 4, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoCTR.Cabecalho.txtNumero)
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 26, 148, 25, FontStyle.Bold, 0, 0, 0, 0, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 26, 148, 25, FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Centro, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("CERTIFICADO")
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 18, 148, 35, FontStyle.Regular, 0, 0, 0, 0, 0, False, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 18, 148, 35, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Centro, 0, False, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("DE DESTINAÇÃO FINAL DE RESÍDUOS")
 
             ' "#DataEmissao" here, and "#Site", "#Email" and "#Telefone" below, are filled from
             ' the substitution list built for this certificate.
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 90, FontStyle.Regular, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 90, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Certificado emitido em #DataEmissao")
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 95, FontStyle.Regular, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 95, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("EXEMPLO AMBIENTAL S.A.")
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 100, FontStyle.Regular, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 100, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Acesse #Site para verificar a autenticidade.")
 
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 180, FontStyle.Regular, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 180, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Centro de tratamento de resíduos")
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 185, FontStyle.Regular, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 185, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoCTR.Cabecalho.lblEndereco1)
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 190, FontStyle.Regular, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 190, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor(p_objCertificadoCTR.Cabecalho.txtEndereco2)
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 195, FontStyle.Regular, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 195, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("#Site - #Email")
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 200, FontStyle.Regular, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 11, 5, 200, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Fone: #Telefone")
 
             ' Column headings sit at Y 77.5, above the line at Y 80; row values begin at Y 83.
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 9, 175, 77.5, FontStyle.Bold, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 9, 175, 77.5, FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Resíduos")
-            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 9, 253.5, 77.5, FontStyle.Bold, 0, 0, 0, 1, 200, True, 0)
+            objEstrutura.sbAdicionaTexto(Color.Black, "ARIAL", 9, 253.5, 77.5, FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 0)
             objEstrutura.Textos.Last.sbAdicionaValor("Quantidade (Ton)")
 
             Return objEstrutura
@@ -278,19 +278,19 @@ Public Class negRelatorioCertificadoCTR
             ' Only page 1 carries the statement with the period, company and invoice placeholders;
             ' later pages show "Continuação." instead.
             If p_intNumPagina = 1 Then
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 11, 48, 50, "No período de #DataIni à #DataFim recebemos da #Empresa referente a Nota Fiscal de Número #NumNf para Destinação Final, conforme legislação em vigor, os resíduos abaixo descriminados:", FontStyle.Regular, 0, 0, 0, 1, 200, True, 10)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 11, 48, 50, "No período de #DataIni à #DataFim recebemos da #Empresa referente a Nota Fiscal de Número #NumNf para Destinação Final, conforme legislação em vigor, os resíduos abaixo descriminados:", FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 200, True, 10)
             Else
-                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 11, 148, 50, "Continuação.", FontStyle.Regular, 0, 0, 0, 0, 200, True, 0)
+                objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 11, 148, 50, "Continuação.", FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Centro, 200, True, 0)
             End If
 
-            objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 275, 40, FontStyle.Bold, 0, 0, 0, 0, 0, False, 0)
+            objPagina.sbAdicionaTexto(Color.Black, "ARIAL", 9, 275, 40, FontStyle.Bold, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Centro, 0, False, 0)
             ' Uses the total worked out before paging, so every page shows the same "de N".
             objPagina.Textos.Last.sbAdicionaValor("Página " & p_intNumPagina & " de " & p_intTotalPagina)
 
             ' The column keys "RESIDUO" and "QUANTIDADE" must match the keys used when filling
             ' rows in fnMontaDados.
-            objPagina.sbAdicionaColuna("RESIDUO", Color.Black, "ARIAL", 9, 126, 83, FontStyle.Regular, 0, 0, 0, 1, 0)
-            objPagina.sbAdicionaColuna("QUANTIDADE", Color.Black, "ARIAL", 9, 280, 83, FontStyle.Regular, 0, 0, 0, 2, 0)
+            objPagina.sbAdicionaColuna("RESIDUO", Color.Black, "ARIAL", 9, 126, 83, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 0)
+            objPagina.sbAdicionaColuna("QUANTIDADE", Color.Black, "ARIAL", 9, 280, 83, FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Centro, Impressao.basAlinhamento.enmAlinHorizontal.Direita, 0)
 
             Return objPagina
         Catch ex As System.Exception

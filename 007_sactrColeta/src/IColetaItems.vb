@@ -24,7 +24,7 @@ Friend Interface IColetaItems
     ''' <summary>
     ''' All three keys are passed as String here, unlike the Integer keys of fnConsulta01.
     ''' </summary>
-    Function fnConsultaMOVCOL(ByVal p_intIdcontrato As String, ByVal p_intIdcoleta As String, ByVal p_CodItem As String) As List(Of basMovCol)
+    Function fnConsultaMOVCOL(ByVal p_strIdcontrato As String, ByVal p_strIdcoleta As String, ByVal p_CodItem As String) As List(Of basMovCol)
 
 
     Sub sbAlterar(ByVal p_ColetaItems As basColetaItems)

@@ -44,7 +44,7 @@ Public MustInherit Class absContratoColeta
     ''' These four fields are not in Definicoes, not set by either constructor and not written to or
     ''' read from XML, so a fnToXml/New(XDocument) round trip does not carry them.
     ''' </summary>
-    Protected intTPVALORFAT As String
+    Protected strTPVALORFAT As String
     Protected DblValorFat As String
     Protected strStatus As String
 

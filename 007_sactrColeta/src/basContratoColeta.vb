@@ -519,10 +519,10 @@ Public Class basContratoColeta
 
     Public Property [TPVALORFAT] As String
         Get
-            Return intTPVALORFAT
+            Return strTPVALORFAT
         End Get
         Set(value As String)
-            intTPVALORFAT = value
+            strTPVALORFAT = value
         End Set
     End Property
     Public Property [ValorFat] As String

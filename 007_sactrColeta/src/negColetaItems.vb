@@ -154,9 +154,9 @@ Public Class negColetaItems
         End Try
     End Sub
 
-    Public Function fnConsultaMOVCOL(ByVal p_intIdcontrato As String, ByVal p_intIdcoleta As String, p_CodItem As String) As List(Of basMovCol)
+    Public Function fnConsultaMOVCOL(ByVal p_strIdcontrato As String, ByVal p_strIdcoleta As String, p_CodItem As String) As List(Of basMovCol)
         Try
-            Return objRepositorio.fnConsultaMOVCOL(p_intIdcontrato, p_intIdcoleta, p_CodItem)
+            Return objRepositorio.fnConsultaMOVCOL(p_strIdcontrato, p_strIdcoleta, p_CodItem)
         Catch ex As Exception
             Throw ex
         End Try

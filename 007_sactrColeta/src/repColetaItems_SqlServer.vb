@@ -439,8 +439,8 @@ Friend Class repColetaItems_SqlServer
     ''' The ids arrive as text and go through fnNumero. A non-numeric id ends in
     ''' ArgumentException rather than an empty list.
     ''' </summary>
-    Public Function fnConsultaMOVCOL(ByVal p_intIdcontrato As String,
-                                  ByVal p_intIdcoleta As String, ByVal p_CodItem As String) As List(Of basMovCol) Implements IColetaItems.fnConsultaMOVCOL
+    Public Function fnConsultaMOVCOL(ByVal p_strIdcontrato As String,
+                                  ByVal p_strIdcoleta As String, ByVal p_CodItem As String) As List(Of basMovCol) Implements IColetaItems.fnConsultaMOVCOL
         '** 
         '** Declaração de variáveis locais da função
         Dim Retorno As List(Of basMovCol)
@@ -450,8 +450,8 @@ Friend Class repColetaItems_SqlServer
             Retorno = New List(Of basMovCol)
             '** 
             Comando = "SELECT * FROM ADATBCTR_MOVCOL 
-                                WHERE IDCONTRATO = " & fnNumero(p_intIdcontrato) & "
-                                and IDCOLETA =  " & fnNumero(p_intIdcoleta) & "
+                                WHERE IDCONTRATO = " & fnNumero(p_strIdcontrato) & "
+                                and IDCOLETA =  " & fnNumero(p_strIdcoleta) & "
                                 and CODITEM = '" & fnEscapa(p_CodItem) & "'"
 
             ' Replaces the empty list created above. A not-found code resets it to empty again

@@ -355,14 +355,14 @@ Public Class ImpressaoServer
         Catch ex As Exception
 
             Dim erro As String = ex.Message
-            Dim erroS As String = ex.StackTrace
+            Dim strPilha As String = ex.StackTrace
 
             While ex.InnerException IsNot Nothing
                 ex = ex.InnerException
                 erro &= vbCrLf & ex.Message
             End While
 
-            erro &= vbCrLf & vbCrLf & erroS
+            erro &= vbCrLf & vbCrLf & strPilha
 
 
             xmlSaida = New Xml.Linq.XDocument(New Xml.Linq.XElement("RETORNO", _

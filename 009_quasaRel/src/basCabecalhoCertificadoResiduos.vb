@@ -93,24 +93,24 @@ Public Class basCabecalhoCertificadoResiduos
 
     Try
 
-      Dim nlstBase As New XDocument(New Object() {
+      Dim xmlRetorno As New XDocument(New Object() {
                                     <Cabecalho></Cabecalho>
       })
 
-      nlstBase.<Cabecalho>.First.Add(<txtNumCertificado><%= Me.strtxtNumCertificado %></txtNumCertificado>)
-      nlstBase.<Cabecalho>.First.Add(<txtRazSocial><%= Me.strtxtRazSocial %></txtRazSocial>)
-      nlstBase.<Cabecalho>.First.Add(<txtDiaIni><%= Me.strtxtDiaIni %></txtDiaIni>)
-      nlstBase.<Cabecalho>.First.Add(<txtMesIni><%= Me.strtxtMesIni %></txtMesIni>)
-      nlstBase.<Cabecalho>.First.Add(<txtAnoIni><%= Me.strtxtAnoIni %></txtAnoIni>)
-      nlstBase.<Cabecalho>.First.Add(<txtDiaFim><%= Me.strtxtDiaFim %></txtDiaFim>)
-      nlstBase.<Cabecalho>.First.Add(<txtMesFim><%= Me.strtxtMesFim %></txtMesFim>)
-      nlstBase.<Cabecalho>.First.Add(<txtAnoFim><%= Me.strtxtAnoFim %></txtAnoFim>)
-      nlstBase.<Cabecalho>.First.Add(<txtNumNF><%= Me.strtxtNumNF %></txtNumNF>)
-      nlstBase.<Cabecalho>.First.Add(<txtData><%= Me.strtxtData %></txtData>)
-      nlstBase.<Cabecalho>.First.Add(<txtMes><%= Me.strtxtMes %></txtMes>)
-      nlstBase.<Cabecalho>.First.Add(<txtAno><%= Me.strtxtAno %></txtAno>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtNumCertificado><%= Me.strtxtNumCertificado %></txtNumCertificado>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtRazSocial><%= Me.strtxtRazSocial %></txtRazSocial>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtDiaIni><%= Me.strtxtDiaIni %></txtDiaIni>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtMesIni><%= Me.strtxtMesIni %></txtMesIni>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtAnoIni><%= Me.strtxtAnoIni %></txtAnoIni>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtDiaFim><%= Me.strtxtDiaFim %></txtDiaFim>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtMesFim><%= Me.strtxtMesFim %></txtMesFim>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtAnoFim><%= Me.strtxtAnoFim %></txtAnoFim>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtNumNF><%= Me.strtxtNumNF %></txtNumNF>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtData><%= Me.strtxtData %></txtData>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtMes><%= Me.strtxtMes %></txtMes>)
+      xmlRetorno.<Cabecalho>.First.Add(<txtAno><%= Me.strtxtAno %></txtAno>)
 
-      Return nlstBase
+      Return xmlRetorno
 
     Catch excecao As Exception
       Throw excecao

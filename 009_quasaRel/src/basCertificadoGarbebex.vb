@@ -49,16 +49,16 @@ Public Class basCertificadoGarbebex
 
     Try
 
-      Dim nlstBase As New XDocument(New Object() {
+      Dim xmlRetorno As New XDocument(New Object() {
                                     <CertificadoGarbebex></CertificadoGarbebex>
       })
       ' Nests the data object's root element. sbMontaPorXml reads it back only if that root is
       ' named Dados.
-      nlstBase.<CertificadoGarbebex>.First.Add(
+      xmlRetorno.<CertificadoGarbebex>.First.Add(
         objDados.fnToXml.Elements
       )
 
-      Return nlstBase
+      Return xmlRetorno
 
     Catch excecao As Exception
       Throw excecao

@@ -53,15 +53,15 @@ Public Class basDadosCertificadoResiduos
 
     Try
 
-      Dim nlstBase As New XDocument(New Object() {
+      Dim xmlRetorno As New XDocument(New Object() {
                                     <Dado></Dado>
       })
 
-      nlstBase.<Dado>.First.Add(<txtItem><%= Me.strtxtItem %></txtItem>)
-      nlstBase.<Dado>.First.Add(<txtQtdItem><%= Me.strtxtQtdItem %></txtQtdItem>)
-      nlstBase.<Dado>.First.Add(<txtCls><%= Me.strtxtCls %></txtCls>)
+      xmlRetorno.<Dado>.First.Add(<txtItem><%= Me.strtxtItem %></txtItem>)
+      xmlRetorno.<Dado>.First.Add(<txtQtdItem><%= Me.strtxtQtdItem %></txtQtdItem>)
+      xmlRetorno.<Dado>.First.Add(<txtCls><%= Me.strtxtCls %></txtCls>)
 
-      Return nlstBase
+      Return xmlRetorno
 
     Catch excecao As Exception
       Throw excecao

@@ -118,42 +118,42 @@ Public Class basDadosOrdemServico
         Try
 
             Dim objXml As New XDocument(New XElement("Dado", ""))
-            Dim xmlVarX As XElement
+            Dim xmlDado As XElement
 
             ' Every lookup returns the same root element, so all sixteen children end up under one
             ' "Dado".
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txCliente", strtxCliente))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txTelefone", strtxTelefone))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txContato", strtxContato))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txColeta", strtxColeta))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txRoteiro", strtxRoteiro))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txCpnj", strtxCpnj))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txOs", strtxOs))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("colocar", strColocar))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txCliente2", strtxCliente2))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txTelefone2", strtxTelefone2))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txContato2", strtxContato2))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txColeta2", strtxColeta2))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txRoteiro2", strtxRoteiro2))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txCpnj2", strtxCpnj2))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("txOs2", strtxOs2))
-            xmlVarX = objXml.Elements("Dado").First
-            xmlVarX.Add(New XElement("colocar2", strColocar2))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txCliente", strtxCliente))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txTelefone", strtxTelefone))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txContato", strtxContato))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txColeta", strtxColeta))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txRoteiro", strtxRoteiro))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txCpnj", strtxCpnj))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txOs", strtxOs))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("colocar", strColocar))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txCliente2", strtxCliente2))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txTelefone2", strtxTelefone2))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txContato2", strtxContato2))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txColeta2", strtxColeta2))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txRoteiro2", strtxRoteiro2))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txCpnj2", strtxCpnj2))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("txOs2", strtxOs2))
+            xmlDado = objXml.Elements("Dado").First
+            xmlDado.Add(New XElement("colocar2", strColocar2))
 
             Return objXml
 

@@ -70,12 +70,12 @@ Public Class basOrdemServicoRota
         Try
 
             Dim objXml As New XDocument(New XElement("OrdemServicoRota", ""))
-            Dim xmlVarX As XElement
+            Dim xmlDado As XElement
 
             objXml.Elements("OrdemServicoRota").First.Add(objCabecalho.fnToXml.Elements())
 
-            xmlVarX = objXml.Elements("OrdemServicoRota").First
-            xmlVarX.Add(New XElement("Dados", ""))
+            xmlDado = objXml.Elements("OrdemServicoRota").First
+            xmlDado.Add(New XElement("Dados", ""))
 
             Dim i_Laco As Integer
             For i_Laco = 0 To objDados.Count - 1

@@ -119,10 +119,7 @@ Public Class negFaturamentoTalrevel
     ''' </summary>
     Public Sub Dispose()
         Try
-            If strLockConfig <> "" Then
-                Configuracao.Config.sbDesativarLock(strLockConfig)
-                strLockConfig = ""
-            End If
+            Configuracao.Config.sbDesativarLock(strLockConfig)
             If Not objRepositorio Is Nothing Then
                 objRepositorio.Dispose()
                 objRepositorio = Nothing

@@ -206,17 +206,15 @@ Public Class negDIACOLETA
     End Sub
 
     ''' <summary>
-    ''' Releases the lock this instance took. Exceptions from the repository's Dispose are
-    ''' swallowed. Clearing the fields makes a second call a no-op. Any other method called afterwards fails with
+    ''' Releases the lock this instance took.
+    ''' Exceptions from the repository's Dispose are swallowed. Clearing the field makes a
+    ''' second call a no-op. Any other method called afterwards fails with
     ''' NullReferenceException. The class declares no Implements IDisposable, so this must be
     ''' called explicitly rather than through Using.
     ''' </summary>
     Public Sub Dispose()
         Try
-            If strLockConfig <> "" Then
-                Configuracao.Config.sbDesativarLock(strLockConfig)
-                strLockConfig = ""
-            End If
+            Configuracao.Config.sbDesativarLock(strLockConfig)
             If (objRepositorio IsNot Nothing) Then
                 objRepositorio.Dispose()
                 objRepositorio = Nothing

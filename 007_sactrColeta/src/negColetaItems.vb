@@ -122,10 +122,7 @@ Public Class negColetaItems
     ''' </summary>
     Public Sub Dispose()
         Try
-            If strLockConfig <> "" Then
-                Configuracao.Config.sbDesativarLock(strLockConfig)
-                strLockConfig = ""
-            End If
+            Configuracao.Config.sbDesativarLock(strLockConfig)
             If objRepositorio IsNot Nothing Then
                 objRepositorio.Dispose()
                 objRepositorio = Nothing

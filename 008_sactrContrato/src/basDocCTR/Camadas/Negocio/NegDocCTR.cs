@@ -191,21 +191,16 @@ namespace basDocCTR.Camadas.Negocio
 		}
 		
 		/// <summary>
-		/// Releases the lock if Dispose has not. An empty strLockConfig means this instance never
-		/// took the lock or has released it.
+		/// Runs Dispose, which releases the lock and the repository, when the caller has not.
 		/// </summary>
 		~NegDocCTR()
 		{
-			if (strLockConfig != "")
-			{
-				Configuracao.Config.sbDesativarLock(strLockConfig);
-			}
 			Dispose();
 		}
 		
 		/// <summary>
 		/// Clears and locks the configuration for the company and user only when no lock is active.
-		/// Otherwise it records an empty string, so the finalizer releases nothing.
+		/// Otherwise it records an empty string, so Dispose releases nothing.
 		/// </summary>
 		public void sbLock(
 			int Empresa,

@@ -17,7 +17,7 @@ Public Class Dados
   'Funções da API do windows para acessa arquivos .ini
   Private Declare Auto Function GetPrivateProfileString Lib "kernel32.dll" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As System.Text.StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
   Private Declare Auto Function WritePrivateProfileString Lib "kernel32.dll" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
-  Private Shared oRegistro As Microsoft.Win32.RegistryKey
+  Private oRegistro As Microsoft.Win32.RegistryKey
 
   'Atributo para indicar se a conexão com o banco foi feito por dados e usuário passados por parâmetro
   Private blnConexaoDireta As Boolean = False
@@ -206,7 +206,7 @@ Public Class Dados
         Try
 
           'Verificar se grava log de banco de dados, caso não encontre ou haja erro na leitura, assumo que é não
-          iRetorno = GetPrivateProfileString("ADAPTA", "GravaLog", "", sPath, sPath.Capacity, strCaminho & "BancoDados.ini")
+          iRetorno = GetPrivateProfileString("ADAPTA", "GravaLog", "", sPath, sPath.Capacity, strCaminho & "GPEBanco.ini")
           sGravaLog = sPath.ToString
 
         Catch ex As Exception
@@ -261,6 +261,10 @@ Public Class Dados
         ' Obtendo o banco
         iRetorno = GetPrivateProfileString("BANCO DE DADOS", "Banco", "", sPath, sPath.Capacity, strCaminho & "BancoDados.ini")
         sBanco = Trim(sPath.ToString)
+
+        ' Obtendo o servidor
+        iRetorno = GetPrivateProfileString("BANCO DE DADOS", "Servidor", "", sPath, sPath.Capacity, strCaminho & "BancoDados.ini")
+        sServidor = Trim(sPath.ToString)
 
         If sBanco.Trim = "" Or sServidor.Trim = "" Then Throw New Exception("Configuração de banco de dados inválida.")
 
@@ -325,8 +329,8 @@ Public Class Dados
 
       Try
         'Verificar se grava log de banco de dados, caso não encontre ou haja erro na leitura, assumo que é não
-        iRetorno = GetPrivateProfileString("BANCO DE DADOS", "GravaLog", "", sPath, sPath.Capacity, strCaminho & "BancoDados.ini")
-        sGravaLog = fnDescriptografa(Trim(sPath.ToString))
+        iRetorno = GetPrivateProfileString("BANCO DE DADOS", "GravaLog", "", sPath, sPath.Capacity, strCaminho)
+        sGravaLog = sPath.ToString
 
       Catch ex As Exception
         sGravaLog = "NAO"
@@ -1916,7 +1920,7 @@ Public Class Dados
       Return intIdConexao
     End Get
     Set(ByVal value As Integer)
-      intIdConexao = 0
+      intIdConexao = value
     End Set
   End Property
 

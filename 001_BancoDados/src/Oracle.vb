@@ -10,10 +10,11 @@ Public Class Oracle
     Implements Iconexao
 
     ''' <summary>
-    ''' This is shared by all instances. Each fnAbreConexao call overwrites it, so the latest caller
-    ''' decides whether the configured timeout applies in the overloads that check it.
+    ''' This is held per instance. Each fnAbreConexao call sets it on the instance it returns, so the
+    ''' latest caller of that instance decides whether the configured timeout applies in the
+    ''' overloads that check it.
     ''' </summary>
-    Private Shared blnConexaoDireta As Boolean = False
+    Private blnConexaoDireta As Boolean = False
     Const CNS_TIMEOUTCONEXAO As Integer = 3600
     ''' <summary>
     ''' Command timeout in seconds, so 3600 is one hour. It is used when the configured timeout is
@@ -85,7 +86,6 @@ Public Class Oracle
             ' Serializes the lookup and the add within this method, so two threads with the same
             ' key do not both search before either adds.
             SyncLock objConexao
-                blnConexaoDireta = p_ObjBancoDados.ConexaoDireta
                 Dim conex As Oracle = Nothing
                 If objConexao.Count = 0 Then
                     objConexao.Add(New Oracle(p_ObjBancoDados.Servidor, p_ObjBancoDados.Banco, p_ObjBancoDados.Usuario, p_ObjBancoDados.Senha, p_ObjBancoDados.IdConexao, p_blnGravaLog))
@@ -100,6 +100,7 @@ Public Class Oracle
                         conex = objConexao.Last
                     End If
                 End If
+                conex.blnConexaoDireta = p_ObjBancoDados.ConexaoDireta
                 Return conex
             End SyncLock
         Catch de As OracleException
@@ -121,16 +122,21 @@ Public Class Oracle
         Dim strConexao As String = ""
         Try
             If objSqlConexao IsNot Nothing Then
-                ' Only an Open connection is closed first. A Closed or Broken one is simply
-                ' replaced by the new object below.
+                ' Only an Open connection is closed first. A Closed or Broken one is only
+                ' disposed before the new object below replaces it.
                 If objSqlConexao.State = ConnectionState.Open Then
                     Try
                         objSqlConexao.Close()
-                        objSqlConexao = Nothing
                     Catch ex As Exception
 
                     End Try
                 End If
+                Try
+                    objSqlConexao.Dispose()
+                Catch ex As Exception
+
+                End Try
+                objSqlConexao = Nothing
             End If
 
             strConexao = "Data Source=(DESCRIPTION=(ADDRESS_LIST=(ADDRESS=(PROTOCOL=TCP)(HOST=" & Servidor &
@@ -180,6 +186,7 @@ Public Class Oracle
                 End If
                 ' A new command is built on every attempt, so a retry never adds the same
                 ' parameters twice.
+                If objSqlComando IsNot Nothing Then objSqlComando.Dispose()
                 objSqlComando = New OracleCommand(p_sSql, objSqlConexao)
                 ' This is set even when no transaction is open, in which case it is Nothing and
                 ' the command runs without one.
@@ -252,9 +259,9 @@ Public Class Oracle
                         sa_glo_Componentes.NegLog.sbGravaLog("BancoDados", ex)
                         sa_glo_Componentes.NegLog.sbGravaLog("BancoDados", "Erro : " & ex.Message, p_sSql, "BancoDados", "seExecutaComando", True, 0L)
                     End If
-                    ' Any other exception is retried as well, and it forces a reconnect on the
-                    ' next attempt.
-                    If intContadorTentativas <= CNS_TENTATIVAS Then
+                    ' Any other exception is retried as well, unless a transaction is pending,
+                    ' and it forces a reconnect on the next attempt.
+                    If intContadorTentativas <= CNS_TENTATIVAS AndAlso Not bBeginTransaction Then
                         System.Threading.Thread.Sleep(CNS_TEMPOTENTATIVAS)
                         blnConexaoFechada = True
                     Else
@@ -302,6 +309,7 @@ Public Class Oracle
                     fnAbreBanco()
                 End If
 
+                If objSqlComando IsNot Nothing Then objSqlComando.Dispose()
                 objSqlComando = New OracleCommand(p_sSql, objSqlConexao)
                 objSqlComando.Transaction = objSqlTransacao
                 ' The caller's timeout is used as is, and the configured value is ignored.
@@ -358,7 +366,7 @@ Public Class Oracle
                         sa_glo_Componentes.NegLog.sbGravaLog("BancoDados", ex)
                         sa_glo_Componentes.NegLog.sbGravaLog("BancoDados", "Erro : " & ex.Message, p_sSql, "BancoDados", "seExecutaComando", True, 0L)
                     End If
-                    If intContadorTentativas <= CNS_TENTATIVAS Then
+                    If intContadorTentativas <= CNS_TENTATIVAS AndAlso Not bBeginTransaction Then
                         System.Threading.Thread.Sleep(CNS_TEMPOTENTATIVAS)
                         blnConexaoFechada = True
                     Else
@@ -455,8 +463,9 @@ Public Class Oracle
     ''' empty DataSet.
     ''' </summary>
     Public Function fnExecutaComando(p_sSql As String, p_iTimeOut As Integer, p_objParametros As List(Of clsParametrosDados), p_bUtilizaTransacao As Boolean) As DataSet Implements Iconexao.fnExecutaComando
-        Dim objDataAdapter As OracleDataAdapter
-        ' The DataSet is created once, outside the loop, and each attempt fills the same object.
+        Dim objDataAdapter As OracleDataAdapter = Nothing
+        ' The DataSet is created once, outside the loop, and each attempt clears and fills the same
+        ' object.
         Dim objDataSet As New DataSet
         Dim intContadorTentativas As Integer
         Dim blnConexaoFechada As Boolean = False
@@ -474,6 +483,10 @@ Public Class Oracle
                 End If
                 ' A new adapter per attempt means the parameters are added only once to each
                 ' command.
+                If objDataAdapter IsNot Nothing Then
+                    objDataAdapter.SelectCommand.Dispose()
+                    objDataAdapter.Dispose()
+                End If
                 objDataAdapter = New OracleDataAdapter(p_sSql, objSqlConexao)
                 objDataAdapter.SelectCommand.CommandTimeout = p_iTimeOut
                 ' The transaction is begun on the connection. The adapter's SelectCommand is not
@@ -493,6 +506,7 @@ Public Class Oracle
                 End If
                 Try
                     intContadorTentativas += 1
+                    objDataSet.Clear()
                     objDataAdapter.Fill(objDataSet)
                     ' Precedence groups this as "no tables" OrElse ("has tables" AndAlso "first
                     ' table has no rows"). Only the first table is checked, so later empty tables
@@ -535,7 +549,7 @@ Public Class Oracle
                         sa_glo_Componentes.NegLog.sbGravaLog("BancoDados", ex)
                         sa_glo_Componentes.NegLog.sbGravaLog("BancoDados", "Erro : " & ex.Message, p_sSql, "BancoDados", "seExecutaComando", True, 0L)
                     End If
-                    If intContadorTentativas <= CNS_TENTATIVAS Then
+                    If intContadorTentativas <= CNS_TENTATIVAS AndAlso Not bBeginTransaction Then
                         System.Threading.Thread.Sleep(CNS_TEMPOTENTATIVAS)
                         ' Forces a reconnect before the next attempt after an unexpected
                         ' exception.
@@ -564,6 +578,11 @@ Public Class Oracle
                 sa_glo_Componentes.NegLog.sbGravaLog("BancoDados", "Erro : " & ex.Message, p_sSql, "BancoDados", "seExecutaComando", True, 0L)
             End If
             Throw New ExcecaoBancoDados(ex)
+        Finally
+            If objDataAdapter IsNot Nothing Then
+                objDataAdapter.SelectCommand.Dispose()
+                objDataAdapter.Dispose()
+            End If
         End Try
     End Function
 
@@ -679,8 +698,8 @@ Public Class Oracle
     End Sub
 
     ''' <summary>
-    ''' Does nothing when no transaction is open. An OracleException is logged and not rethrown, so
-    ''' the caller cannot tell that the commit failed. Other exceptions propagate unwrapped.
+    ''' Does nothing when no transaction is open. An OracleException is logged and rethrown as
+    ''' ExcecaoBancoDados. Other exceptions propagate unwrapped.
     ''' </summary>
     Public Sub sbFazCommit() Implements Iconexao.sbFazCommit
         Try
@@ -695,12 +714,13 @@ Public Class Oracle
             End If
         Catch de As OracleException
             If blnGerarLog Then sa_glo_Componentes.NegLog.sbGravaLog("BancoDados", de)
+            Throw New ExcecaoBancoDados(de, "")
         End Try
     End Sub
 
     ''' <summary>
-    ''' Same rules as sbFazCommit: a no-op without an open transaction, and Oracle errors are
-    ''' logged, not rethrown.
+    ''' Like sbFazCommit, a no-op without an open transaction, but Oracle errors are logged, not
+    ''' rethrown.
     ''' </summary>
     Public Sub sbFazRollback() Implements Iconexao.sbFazRollback
         Try
@@ -718,15 +738,17 @@ Public Class Oracle
     End Sub
 
     ''' <summary>
-    ''' Removes from the shared list every entry with the same server, database, user and IdConexao,
-    ''' on any thread. Only this instance's own connection is closed.
+    ''' Removes from the shared list every entry with the same server, database, user, IdConexao and
+    ''' creating thread. Only this instance's own connection is closed.
     ''' </summary>
     Public Sub sbFechaBanco() Implements Iconexao.sbFechaBanco
         Try
-            sbLimparConexoes()
-            objConexao.RemoveAll(Function(Conn As Oracle)
-                                     Return Conn.Servidor = Servidor And Conn.Banco = Banco And Conn.Usuario = Usuario And Conn.IdConexao = IdConexao
-                                 End Function)
+            SyncLock objConexao
+                sbLimparConexoes()
+                objConexao.RemoveAll(Function(Conn As Oracle)
+                                         Return Conn.Servidor = Servidor And Conn.Banco = Banco And Conn.Usuario = Usuario And Conn.IdConexao = IdConexao And Conn.intIdThread = intIdThread
+                                     End Function)
+            End SyncLock
             If objSqlConexao IsNot Nothing Then
                 objSqlConexao.Close()
                 objSqlConexao = Nothing
@@ -745,23 +767,25 @@ Public Class Oracle
     ''' </summary>
     Public Shared Function fnUltimaConexao() As Integer
         Try
-            sbLimparConexoes()
-            Dim iUltima As Integer = 0
-            If objConexao.Count > 0 Then
-                ' Sorting reorders the shared list in place. This also changes which entry the
-                ' Find calls in other methods return first.
-                objConexao.Sort(Function(con1 As Oracle, con2 As Oracle)
-                                    Try
-                                        Return con1.IdConexao.CompareTo(con2.IdConexao)
-                                    Catch ex As Exception
-                                        Throw ex
-                                    End Try
-                                End Function)
-                iUltima = objConexao.Last.IdConexao
-            Else
-                iUltima = 0
-            End If
-            Return iUltima
+            SyncLock objConexao
+                sbLimparConexoes()
+                Dim iUltima As Integer = 0
+                If objConexao.Count > 0 Then
+                    ' Sorting reorders the shared list in place. This also changes which entry the
+                    ' Find calls in other methods return first.
+                    objConexao.Sort(Function(con1 As Oracle, con2 As Oracle)
+                                        Try
+                                            Return con1.IdConexao.CompareTo(con2.IdConexao)
+                                        Catch ex As Exception
+                                            Throw ex
+                                        End Try
+                                    End Function)
+                    iUltima = objConexao.Last.IdConexao
+                Else
+                    iUltima = 0
+                End If
+                Return iUltima
+            End SyncLock
         Catch ex As Exception
             Return 0
         End Try
@@ -774,31 +798,37 @@ Public Class Oracle
     Public Shared Function fnPrimeiroIdLivre() As Integer
         Dim iLivre As Integer
         Try
-            sbLimparConexoes()
-            If objConexao.Count > 0 Then
-                objConexao.Sort(Function(con1 As Oracle, con2 As Oracle)
-                                    Try
-                                        Return con1.IdConexao.CompareTo(con2.IdConexao)
-                                    Catch ex As Exception
-                                        Throw ex
-                                    End Try
-                                End Function)
+            SyncLock objConexao
+                sbLimparConexoes()
+                If objConexao.Count > 0 Then
+                    objConexao.Sort(Function(con1 As Oracle, con2 As Oracle)
+                                        Try
+                                            Return con1.IdConexao.CompareTo(con2.IdConexao)
+                                        Catch ex As Exception
+                                            Throw ex
+                                        End Try
+                                    End Function)
 
-                Dim bNaoAchou As Boolean = True
-                For i As Integer = 0 To objConexao.Count - 1
-                    ' Entries with IdConexao 0 are skipped when looking for a gap.
-                    If (i + 1) <> objConexao(i).IdConexao And objConexao(i).IdConexao <> 0 Then
-                        iLivre = i + 1
-                        bNaoAchou = False
-                        Exit For
+                    Dim bNaoAchou As Boolean = True
+                    Dim iEsperado As Integer = 1
+                    For i As Integer = 0 To objConexao.Count - 1
+                        ' Entries with IdConexao 0 are skipped when looking for a gap.
+                        If objConexao(i).IdConexao <> 0 Then
+                            If objConexao(i).IdConexao > iEsperado Then
+                                iLivre = iEsperado
+                                bNaoAchou = False
+                                Exit For
+                            End If
+                            iEsperado = Math.Max(iEsperado, objConexao(i).IdConexao + 1)
+                        End If
+                    Next
+                    If bNaoAchou Then
+                        iLivre = objConexao.Last.IdConexao + 1
                     End If
-                Next
-                If bNaoAchou Then
-                    iLivre = objConexao.Last.IdConexao + 1
+                Else
+                    iLivre = 1
                 End If
-            Else
-                iLivre = 1
-            End If
+            End SyncLock
         Catch ex As Exception
             iLivre = 1
         End Try

@@ -61,6 +61,7 @@ Namespace Client
     End Class
 
     Public Class OracleCommand
+        Implements IDisposable
 
         Public Sub New(ByVal p_strSql As String, ByVal p_objConexao As OracleConnection)
         End Sub
@@ -73,9 +74,13 @@ Namespace Client
             Throw New OracleException("A conexão Oracle não está aberta.")
         End Function
 
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+
     End Class
 
     Public Class OracleDataAdapter
+        Implements IDisposable
 
         Public Sub New(ByVal p_strSql As String, ByVal p_objConexao As OracleConnection)
             SelectCommand = New OracleCommand(p_strSql, p_objConexao)
@@ -86,6 +91,9 @@ Namespace Client
         Public Function Fill(ByVal p_objDataSet As DataSet) As Integer
             Throw New OracleException("A conexão Oracle não está aberta.")
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
     End Class
 

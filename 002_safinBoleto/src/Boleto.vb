@@ -14,11 +14,11 @@ Public Class Boleto
         ) As String
 
         Dim strSaida As String = "00"
+        Dim fileDialog As New OpenFileDialog
         Try
             objNegocio = New negFinBoleto(1, "")
             Dim bolGeraVisual As Boolean = False
 
-            Dim fileDialog As New OpenFileDialog
             Dim boletos As New List(Of basBoletoSimples)
             Dim boleto As New basBoletoSimples
 
@@ -89,6 +89,8 @@ Public Class Boleto
 
         Catch ex As Exception
             fnImprimirBoletoCorporate = "99/" + ex.Message
+        Finally
+            fileDialog.Dispose()
         End Try
 
     End Function

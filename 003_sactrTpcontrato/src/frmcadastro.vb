@@ -6,6 +6,7 @@ Public Class frmcadastro
     Dim consultacon As negadatbctr_Tpcontrato
     Dim retornoconsulta As List(Of basadatbctr_Tpcontrato)
     Dim chamar As neg_Tpcontrato
+    Dim dtincsel, hrincsel As String
 
     ''' <summary>
     ''' The business objects use the passed company and user, while the title bar shows the
@@ -98,17 +99,22 @@ Public Class frmcadastro
                     Return True
                 Case Keys.Control Or Keys.P
                     sbconsultar()
+                    Return True
                 Case Else
                     Return False
             End Select
         Catch ex As Exception
-            Throw ex
+            MostraMsg.sbMsgErro(ex, "")
+            Return True
         End Try
     End Function
     Private Sub dvgconsulta_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dvgconsulta.CellDoubleClick
         Try
+            If dvgconsulta.CurrentRow Is Nothing Then Exit Sub
             txtcodigo.Text = dvgconsulta.CurrentRow.Cells(0).Value.ToString
             txtdescriçao.Text = dvgconsulta.CurrentRow.Cells(1).Value.ToString
+            dtincsel = dvgconsulta.CurrentRow.Cells(3).Value.ToString
+            hrincsel = dvgconsulta.CurrentRow.Cells(4).Value.ToString
         Catch ex As Exception
             Throw ex
         End Try
@@ -150,10 +156,10 @@ Public Class frmcadastro
                 'ATUALIZAR
                 cad.Codigo = txtcodigo.Text
                 cad.Descricao = txtdescriçao.Text
-                ' On update the creation date and time are taken from cells 3 and 4 of the current
-                ' grid row, so that row must be the record loaded into the text boxes.
-                cad.Dtinc = dvgconsulta.CurrentRow.Cells(3).Value.ToString
-                cad.Hrinc = dvgconsulta.CurrentRow.Cells(4).Value.ToString
+                ' On update the creation date and time are those kept from cells 3 and 4 of the
+                ' row that was double-clicked into the text boxes.
+                cad.Dtinc = dtincsel
+                cad.Hrinc = hrincsel
                 cad.Dtatu = dtatu
                 cad.Hratu = hratu
                 cad.Usuario = "LOGADO"

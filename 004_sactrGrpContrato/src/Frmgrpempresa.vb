@@ -7,6 +7,7 @@ Public Class Frmgrpempresa
     Dim cadcontrato As negGRUPOCONTRATO
     Dim consultacon As negGRUPOCONTRATO
     Dim retornoconsulta As List(Of basGRUPOCONTRATO)
+    Dim registroSelecionado As basGRUPOCONTRATO
 
     Sub New(empresa As Integer, usuario As String)
 
@@ -68,9 +69,10 @@ Public Class Frmgrpempresa
                 obj.Grpempresa = CInt(Configuracao.Config.IN_EmpresaOrigem)
             End If
 
-            ' This only warns; it does not stop the save below.
+            ' An empty description warns and stops the save below.
             If txtDescricao.Text = "" Then
                 MostraMsg.sbMsgOk("Preencha o campo!", "AVISO")
+                Exit Sub
             End If
 
             ' A filled code means a row was picked by double-click, so the record is updated; an
@@ -79,14 +81,13 @@ Public Class Frmgrpempresa
             If txtCodigo.Text <> "" Then
                 obj.Descricao = txtDescricao.Text()
                 obj.Idgrupocontrato = txtCodigo.Text
-                ' Inclusion time and date are kept from the selected grid row; indexes 3 and 2
-                ' follow the column order CÓDIGO, DESCRIÇÃO, DATAINC, HORAINC, HORAATU, DATAATU.
-                obj.Horainc = dgvconsulta.CurrentRow.Cells(3).Value.ToString()
-                obj.Datainc = dgvconsulta.CurrentRow.Cells(2).Value.ToString()
+                ' Inclusion time, date and user are kept from the record picked by double-click.
+                obj.Horainc = registroSelecionado.Horainc
+                obj.Datainc = registroSelecionado.Datainc
                 obj.Dataatu = dataHJ
                 obj.Horaatu = dataHHmmss
-                obj.Usuarioatu = "admin"
-                obj.Usuarioinc = "admin"
+                obj.Usuarioatu = Configuracao.Config.Usuario
+                obj.Usuarioinc = registroSelecionado.Usuarioinc
                 cadcontrato.sbAlterar(obj)
                 MostraMsg.sbMsgOk("Registro salvo!", "AVISO")
                 dgvconsulta.Rows.Clear()
@@ -138,7 +139,8 @@ Public Class Frmgrpempresa
         For Each item As basGRUPOCONTRATO In retornoconsulta
             ' Values are added by position, so this argument order must match the grid's column
             ' order, where HORAATU comes before DATAATU.
-            dgvconsulta.Rows.Add(item.Idgrupocontrato, item.Descricao, Globais.fnFormatarData(item.Datainc), Globais.fnFormatarHora(item.Horainc), Globais.fnFormatarHora(item.Horaatu), Globais.fnFormatarData(item.Dataatu))
+            Dim linha As Integer = dgvconsulta.Rows.Add(item.Idgrupocontrato, item.Descricao, Globais.fnFormatarData(item.Datainc), Globais.fnFormatarHora(item.Horainc), Globais.fnFormatarHora(item.Horaatu), Globais.fnFormatarData(item.Dataatu))
+            dgvconsulta.Rows(linha).Tag = item
 
         Next
     End Sub
@@ -152,29 +154,35 @@ Public Class Frmgrpempresa
 
         ' Ctrl+P and Ctrl+M end with no Return, so the function returns False and the key is still
         ' passed on after the action runs.
-        Select Case keydata
-            Case Keys.S + Keys.Control
-                Me.SbCadastrar()
-                Return True
-            Case Keys.A + Keys.Control
-                Me.SbCadastrar()
-                Return True
-            Case Keys.I + Keys.Control
-                Me.SbCadastrar()
-                Return True
-            Case Keys.P + Keys.Control
-                Me.SbConsultar()
+        Try
+            Select Case keydata
+                Case Keys.S + Keys.Control
+                    Me.SbCadastrar()
+                    Return True
+                Case Keys.A + Keys.Control
+                    Me.SbCadastrar()
+                    Return True
+                Case Keys.I + Keys.Control
+                    Me.SbCadastrar()
+                    Return True
+                Case Keys.P + Keys.Control
+                    Me.SbConsultar()
 
-            Case Keys.M + Keys.Control
-                Me.txtCodigo.Text = ""
-                Me.txtDescricao.Text = ""
-            Case Else
-                Return False
-        End Select
+                Case Keys.M + Keys.Control
+                    Me.txtCodigo.Text = ""
+                    Me.txtDescricao.Text = ""
+                Case Else
+                    Return False
+            End Select
+        Catch ex As Exception
+            MostraMsg.sbMsgErro(ex, "")
+            Return True
+        End Try
     End Function
 
     Private Sub dgvconsulta_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvconsulta.CellDoubleClick
         If dgvconsulta.CurrentRow Is Nothing Then Exit Sub
+        registroSelecionado = DirectCast(dgvconsulta.CurrentRow.Tag, basGRUPOCONTRATO)
         txtCodigo.Text = dgvconsulta.CurrentRow.Cells(0).Value.ToString()
         txtDescricao.Text = dgvconsulta.CurrentRow.Cells(1).Value.ToString()
     End Sub
@@ -184,11 +192,19 @@ Public Class Frmgrpempresa
     End Sub
 
     Private Sub AlterarToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles AlterarToolStripMenuItem.Click
-        SbCadastrar()
+        Try
+            SbCadastrar()
+        Catch ex As Exception
+            MostraMsg.sbMsgErro(ex, "")
+        End Try
     End Sub
 
     Private Sub IncluirToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles IncluirToolStripMenuItem.Click
-        SbCadastrar()
+        Try
+            SbCadastrar()
+        Catch ex As Exception
+            MostraMsg.sbMsgErro(ex, "")
+        End Try
     End Sub
 
     Private Sub LimparToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LimparToolStripMenuItem.Click

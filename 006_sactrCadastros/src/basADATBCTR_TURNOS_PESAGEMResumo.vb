@@ -62,7 +62,9 @@ Public Class basADATBCTR_TURNOS_PESAGEMResumo
 
     Public Shared Function fnDeserializar(p_strJson As String) As basADATBCTR_TURNOS_PESAGEMResumo
         Try
-            Return JsonConvert.DeserializeObject(Of basADATBCTR_TURNOS_PESAGEMResumo)(p_strJson)
+            Dim objEditavel As basADATBCTR_TURNOS_PESAGEM = JsonConvert.DeserializeObject(Of basADATBCTR_TURNOS_PESAGEM)(p_strJson)
+            If objEditavel Is Nothing Then Return Nothing
+            Return New basADATBCTR_TURNOS_PESAGEMResumo(objEditavel)
         Catch ex As Exception
             Throw
         End Try

@@ -59,11 +59,11 @@ Public Class frmCapturaRecipiente
                 sbInicio()
             End If
 
-            If e.KeyCode = Keys.PageUp AndAlso e.Modifiers = Keys.F7 Then
+            If e.KeyCode = Keys.PageUp AndAlso btnRetorna.Enabled Then
                 sbRetorna()
             End If
 
-            If e.KeyCode = Keys.PageDown AndAlso e.KeyCode = Keys.F8 Then
+            If e.KeyCode = Keys.PageDown AndAlso btnAvanca.Enabled Then
                 sbAvanca()
             End If
 
@@ -228,13 +228,13 @@ Public Class frmCapturaRecipiente
 
     ''' <summary>
     ''' Returns the start index of the last page. For example, 23 items round up to 30, giving 20.
-    ''' With fewer than ten items it returns 0 and also sets intIndex to 10 as a side effect.
+    ''' With fewer than ten items it returns 0 and also sets intIndex to 0 as a side effect.
     ''' </summary>
     Private Function fnUltimoIndice() As Integer
         Dim intTemp As Integer
 
         If Lista.Count < 10 Then
-            intIndex = 10
+            intIndex = 0
             Return 0
             Exit Function
         Else
@@ -309,11 +309,13 @@ Public Class frmCapturaRecipiente
     End Sub
 
     ''' <summary>
-    ''' With KeyPreview on, any character key pressed in the form advances one page.
+    ''' With KeyPreview on, any character key pressed outside the filter boxes advances one page while a later page exists.
     ''' </summary>
     Private Sub frmCapturaRecipiente_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Try
-            sbAvanca()
+            If Not Me.txtCodigo.Focused AndAlso Not Me.txtDesc.Focused AndAlso btnAvanca.Enabled Then
+                sbAvanca()
+            End If
         Catch ex As Exception
             sbMsgErro(ex, Config.Usuario)
         End Try

@@ -238,11 +238,18 @@ Public Class frmGrpEmpresa
             If txtCodigo.Text <> "" Then
                 reg.Descricao = txtDescricao.Text
                 reg.Idgrupocontrato = CInt(txtCodigo.Text)
-                ' Creation time and date are taken from the grid's current row (column 3 is the
-                ' time, column 2 the date), not looked up by code, so the current row has to be
-                ' the record being edited. Their text must parse with CDate.
-                reg.Horainc = Globais.fnConverterHora(CDate(Me.dgvconsulta.CurrentRow.Cells(3).Value.ToString))
-                reg.Datainc = Globais.fnConverterData(CDate(Me.dgvconsulta.CurrentRow.Cells(2).Value.ToString))
+                ' Creation time and date are taken from the grid row whose code matches the one
+                ' being edited (column 3 is the time, column 2 the date). Their text must parse
+                ' with CDate.
+                Dim linha As DataGridViewRow = Me.dgvconsulta.CurrentRow
+                For Each r As DataGridViewRow In Me.dgvconsulta.Rows
+                    If r.Cells(0).Value IsNot Nothing AndAlso r.Cells(0).Value.ToString() = txtCodigo.Text Then
+                        linha = r
+                        Exit For
+                    End If
+                Next
+                reg.Horainc = Globais.fnConverterHora(CDate(linha.Cells(3).Value.ToString))
+                reg.Datainc = Globais.fnConverterData(CDate(linha.Cells(2).Value.ToString))
                 reg.Dataatu = datasistema
                 reg.Horaatu = horasistema
                 reg.Usuarioatu = Configuracao.Config.Usuario
@@ -287,9 +294,6 @@ Public Class frmGrpEmpresa
             End If
 
             sbMontagrid()
-            If Me.dgvconsulta.Rows.Count = 0 Then
-                MostraMsg.sbMsgOk("Não existem registros!", "AVISO")
-            End If
         Catch ex As Exception
             Throw ex
         End Try

@@ -178,6 +178,7 @@ Public Class frmcadastroRegiao
         Try
             ' Columns 0 and 1 are the code and description. Loading a code here switches the next
             ' save to alteration.
+            If dgvconsulta.CurrentRow Is Nothing Then Exit Sub
             txtcodigo.Text = dgvconsulta.CurrentRow.Cells(0).Value.ToString()
             txtdescricao.Text = dgvconsulta.CurrentRow.Cells(1).Value.ToString()
 
@@ -228,6 +229,7 @@ Public Class frmcadastroRegiao
                         ' company and group.
                         objListConsulta = negcadRegiao.fnConsulta(objbascadRegiao)
                         sbMontagrid()
+                        sbLimparCampos()
 
                         MostraMsg.sbMsgOk("Registro excluído com sucesso.", "AVISO")
 
@@ -431,7 +433,7 @@ Public Class frmcadastroRegiao
     Private Sub LimparCtrlMToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LimparCtrlMToolStripMenuItem.Click
         Try
 
-            sbExcluir()
+            sbLimparCampos()
 
         Catch ex As Exception
             MostraMsg.sbMsgErro(ex, Config.Usuario)

@@ -185,7 +185,8 @@ Public Class negDIACOLETA
         End Try
     End Sub
     ''' <summary>
-    ''' Acts only when Config.LockAtivo is false. While a lock is active, later instances
+    ''' Records company and user for this instance, and touches the configuration only when
+    ''' Config.LockAtivo is false. While a lock is active, later instances
     ''' neither clear the configuration nor receive a lock value.
     ''' </summary>
     Public Sub sbLock(p_intEmpresa As Integer, p_strUsuario As String)
@@ -193,6 +194,8 @@ Public Class negDIACOLETA
             ' Reset first so a value from an earlier call never survives a call that finds the
             ' lock already active.
             strLockConfig = ""
+            intEmpresa = p_intEmpresa
+            strUsuario = p_strUsuario
             If (Not Configuracao.Config.LockAtivo) Then
                 Configuracao.Config.sbLimparConfig(p_intEmpresa, p_strUsuario)
                 strLockConfig = Configuracao.Config.fnAtivarLock
@@ -432,8 +435,9 @@ Public Class negDIACOLETA
     ''' </summary>
     Public Sub sbChamarDiaColeta()
         Try
-            Dim x As New frmDiaColeta(intEmpresa, strUsuario)
-            x.ShowDialog()
+            Using x As New frmDiaColeta(intEmpresa, strUsuario)
+                x.ShowDialog()
+            End Using
 
         Catch ex As Exception
             Throw ex
@@ -442,8 +446,9 @@ Public Class negDIACOLETA
     End Sub
     Public Sub sbChamarTelaDiaColeta(ByVal p_Empresa As Integer, ByVal p_Usuario As String)
         Try
-            Dim x As New frmDiaColeta(p_Empresa, p_Usuario)
-            x.ShowDialog()
+            Using x As New frmDiaColeta(p_Empresa, p_Usuario)
+                x.ShowDialog()
+            End Using
 
         Catch ex As Exception
             Throw ex

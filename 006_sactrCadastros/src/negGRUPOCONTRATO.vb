@@ -120,7 +120,7 @@ Public Class negGRUPOCONTRATO
         End Try
     End Sub
     ''' <summary>
-    ''' Company and user are accepted but neither stored nor used. The repository is built
+    ''' Company and user are stored for sbChamarGrpEmpresa. The repository is built
     ''' exactly as in the parameterless constructor.
     ''' </summary>
     Sub New(p_intEmpresa As Integer,
@@ -129,6 +129,8 @@ Public Class negGRUPOCONTRATO
 
             ' Fabricar Repositorio
             intIdConexao = 0
+            intEmpresa = p_intEmpresa
+            strUsuario = p_strUsuario
 
             objRepositorio = facGRUPOCONTRATO.fnConstruir()
         Catch ex As Exception
@@ -374,8 +376,9 @@ Public Class negGRUPOCONTRATO
     ''' </summary>
     Public Sub sbChamarGrpEmpresa()
         Try
-            Dim x As New frmGrpEmpresa(intEmpresa, strUsuario)
-            x.ShowDialog()
+            Using x As New frmGrpEmpresa(intEmpresa, strUsuario)
+                x.ShowDialog()
+            End Using
 
         Catch ex As Exception
             Throw ex
@@ -384,8 +387,9 @@ Public Class negGRUPOCONTRATO
     End Sub
     Public Sub sbChamarTelaGrpEmpresa(ByVal p_Empresa As Integer, ByVal p_Usuario As String)
         Try
-            Dim x As New frmGrpEmpresa(p_Empresa, p_Usuario)
-            x.ShowDialog()
+            Using x As New frmGrpEmpresa(p_Empresa, p_Usuario)
+                x.ShowDialog()
+            End Using
 
         Catch ex As Exception
             Throw ex

@@ -695,6 +695,7 @@ Friend Class repCadastroRecipiente_SqlServer
                 Obj.Dtinc = p_dtsEntrada.Tables(0).Rows(intCont).Item("Dtinc").ToString
                 Obj.Hrinc = p_dtsEntrada.Tables(0).Rows(intCont).Item("Hrinc").ToString
                 Obj.Dtatu = p_dtsEntrada.Tables(0).Rows(intCont).Item("Dtatu").ToString
+                Obj.Hratu = p_dtsEntrada.Tables(0).Rows(intCont).Item("Hratu").ToString
                 Obj.Usuario = p_dtsEntrada.Tables(0).Rows(intCont).Item("Usuario").ToString
                 Obj.Idcontrato = IIf(p_dtsEntrada.Tables(0).Rows(intCont).Item("Idcontrato").ToString <> "", p_dtsEntrada.Tables(0).Rows(intCont).Item("Idcontrato").ToString, 0)
                 Obj.Idcoleta = IIf(p_dtsEntrada.Tables(0).Rows(intCont).Item("Idcoleta").ToString <> "", p_dtsEntrada.Tables(0).Rows(intCont).Item("Idcoleta").ToString, 0)

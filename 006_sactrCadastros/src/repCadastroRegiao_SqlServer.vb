@@ -339,7 +339,7 @@ Friend Class repCadastroRegiao_SqlServer
             Retorno = CInt(dtsHdr.Tables(0).Rows(0).Item("Prox_val").ToString().Trim())
         Catch ex As BancoDados.ExcecaoBancoDados
             If ex.Codigo = BancoDados.ExcecaoBancoDados.enmCodigoExecao.ConsultaVazia Then
-                Retorno = CInt("")
+                Return ""
             Else
                 ' Unlike the query methods, other database errors keep their original
                 ' ExcecaoBancoDados type here.

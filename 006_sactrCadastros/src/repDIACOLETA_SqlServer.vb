@@ -248,7 +248,7 @@ Friend Class repDIACOLETA_SqlServer
             mintProx_Val = CInt(Me.objDados.fnExecutaComando(Me.Comando).Tables(0).Rows(0).Item("Prox_val").ToString.Trim)
         Catch ex As ExcecaoBancoDados
             If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoLocalizado Then
-                mintProx_Val = CInt("")
+                Return ""
             Else
                 Throw ex
             End If

@@ -170,7 +170,7 @@ Friend Class repGRUPOCONTRATO_SqlServer
             p_intRetorno = objDados.fnExecutaComando(Comando).Tables(0).Rows(0).Item("Prox_val").ToString.Trim
         Catch err As ExcecaoBancoDados
             If err.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
-                p_intRetorno = ""
+                Return ""
             Else
                 ' Unlike the list queries, other database errors leave this method as
                 ' ExcecaoBancoDados itself rather than wrapped in a plain Exception.

@@ -150,9 +150,9 @@ Friend Class repColetaItems_SqlServer
 
     ''' <summary>
     ''' Returns True when at least one row has this contract and item code, in any collection or
-    ''' collection place. Every failure returns False, including a not-found code and the
-    ''' ArgumentException fnNumero raises for a non-numeric contract id. Callers cannot tell
-    ''' "absent" from "query failed".
+    ''' collection place. A not-found code returns False. Other database errors and the
+    ''' ArgumentException fnNumero raises for a non-numeric contract id reach the caller, so
+    ''' "absent" stays distinct from "query failed".
     ''' </summary>
     Public Function fnConsultaCodItem(ByVal p_strIdContrato As String, ByVal p_strCoditem As String) As Boolean Implements IColetaItems.fnConsultaCodItem
         Dim Resultado As Boolean = False
@@ -170,8 +170,14 @@ Friend Class repColetaItems_SqlServer
 
             If Retorno.Count > 0 Then Resultado = True
 
+        Catch ex As BancoDados.ExcecaoBancoDados
+            If ex.Codigo = BancoDados.ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
+                Return False
+            Else
+                Throw New Exception(CStr(ex.Codigo) & " - " & ex.Mensagem)
+            End If
         Catch ex As Exception
-            Return False
+            Throw ex
         End Try
         '** 
         Return Resultado

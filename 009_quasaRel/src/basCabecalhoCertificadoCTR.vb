@@ -103,7 +103,6 @@ Public Class basCabecalhoCertificadoCTR
 			' ToString gives True or False, which the reader converts back to the same flag.
 			objXml.Elements("Cabecalho").First.Add(New XElement("Tarja", blnTarja.ToString))
 			objXml.Elements("Cabecalho").First.Add(New XElement("txtNumero", strtxtNumero))
-			objXml.Elements("Cabecalho").First.Add(New XElement("txtNumero", strtxtNumero))
 			objXml.Elements("Cabecalho").First.Add(New XElement("lblEndereco1", strlblEndereco1))
 			objXml.Elements("Cabecalho").First.Add(New XElement("txtEndereco2", strtxtEndereco2))
 			objXml.Elements("Cabecalho").First.Add(New XElement("SubsDataIni", strSubsDataIni))

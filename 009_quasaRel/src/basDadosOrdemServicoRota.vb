@@ -901,6 +901,12 @@ Public Class basDadosOrdemServicoRota
                 ObjetoXML.<Dado>.First.Add(<txReferencia1><%= strtxReferencia1 %></txReferencia1>)
                 ObjetoXML.<Dado>.First.Add(<txContato1><%= strtxContato1 %></txContato1>)
                 ObjetoXML.<Dado>.First.Add(<txTelefone1><%= strtxTelefone1 %></txTelefone1>)
+                ObjetoXML.<Dado>.First.Add(<txTipo><%= strtxTipo %></txTipo>)
+                ObjetoXML.<Dado>.First.Add(<txTipo1><%= strtxTipo1 %></txTipo1>)
+                ObjetoXML.<Dado>.First.Add(<txTipo2><%= strtxTipo2 %></txTipo2>)
+                ObjetoXML.<Dado>.First.Add(<txTipo3><%= strtxTipo3 %></txTipo3>)
+                ObjetoXML.<Dado>.First.Add(<txTipo4><%= strtxTipo4 %></txTipo4>)
+                ObjetoXML.<Dado>.First.Add(<txTipo5><%= strtxTipo5 %></txTipo5>)
 
                 'Para cada Ordem de Servico existe uma OS NCacamba Cliente Local de Coleta Referencia 
                 'Contato 

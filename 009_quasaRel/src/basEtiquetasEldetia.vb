@@ -42,7 +42,7 @@ Public Class basEtiquetasEldetia
                 If p_xmlEntrada.<EtiquetasEldetia>.<Etiquetas>.<Etiqueta>(i).<Quantidade>.Value IsNot Nothing AndAlso fnToDbl(p_xmlEntrada.<EtiquetasEldetia>.<Etiquetas>.<Etiqueta>(i).<Quantidade>.Value) > 0 Then
                     ' CInt rounds to the nearest integer, with halves going to the even number. A
                     ' quantity of 2.6 gives 3 copies and 2.5 gives 2.
-                    For c = 0 To CInt(fnToDbl(p_xmlEntrada.<EtiquetasEldetia>.<Etiquetas>.<Etiqueta>(i).<Quantidade>.Value)) - 1
+                    For c = 0 To Math.Max(1, CInt(fnToDbl(p_xmlEntrada.<EtiquetasEldetia>.<Etiquetas>.<Etiqueta>(i).<Quantidade>.Value))) - 1
                         ' Adding an element that already has a parent copies it, so every copy is
                         ' independent and the input document is left unchanged.
                         objDados.Add(New basDadosEtiquetasEldetia(New XDocument(p_xmlEntrada.<EtiquetasEldetia>.<Etiquetas>.<Etiqueta>(i))))

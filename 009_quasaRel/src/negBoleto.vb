@@ -95,7 +95,7 @@ Partial Class negBoleto
                 If strCaminho.Trim.ToUpper.EndsWith(".PDF") Then
                     ' The extension is removed so a suffix or number can go before it. For
                     ' example, "C:\saida\lote.pdf" becomes the base "C:\saida\lote".
-                    strCaminho = strCaminho.Substring(0, strCaminho.Trim.Length - 4)
+                    strCaminho = strCaminho.Trim.Substring(0, strCaminho.Trim.Length - 4)
                 End If
 
                 For Each objDado As basDadosBoleto In p_objBoleto.Dados

@@ -362,10 +362,10 @@ Friend Class negCartaCobranca
             '- Define a posição vertical de início de impressão do texto infeior
             dblPosicaoBaseTextos = dblPosicaoBaseColunas + 15 + (intQtdLinhasImpresso * CONST_ReferenciaLinha)
             '- Determina quais blocos de texto serão impresso
-            If (p_objCartaCobranca.Dados.Count <= 17) Then
-                ' The thresholds keep the closing text above the rule at y 260. For example, 17
-                ' titles put the text base at 95 + 15 + 17 × 4 = 178, and the full default stack
-                ' then ends near y 243.
+            If (p_objCartaCobranca.Dados.Count <= 13) Then
+                ' The thresholds keep the closing text above the rule at y 260. For example, 13
+                ' titles put the text base at 95 + 15 + 13 × 4 = 162, and the last line of the
+                ' full default stack then starts at y 252.
                 blnTextosInfBloco1 = True
                 blnTextosInfBloco2 = True
                 blnTextosInfBloco3 = True

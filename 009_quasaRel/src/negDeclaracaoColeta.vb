@@ -183,7 +183,7 @@ Public Class negDeclaracaoColeta
 
             Dim objEstrutura As New Impressao.basEstrutura()
 
-            If p_objDeclaracaoColeta.Cabecalho.CaminhoAssinatura.Trim() <> "" Then
+            If p_objDeclaracaoColeta.Cabecalho.CaminhoMarcaDAgua.Trim() <> "" Then
                 objEstrutura.sbAdicionaImagem(p_objDeclaracaoColeta.Cabecalho.CaminhoMarcaDAgua.Trim(),
                                70, 200, 0, 105, 30, False)
             End If

@@ -42,7 +42,7 @@ Public Class negRelatorioCertificadoCTR
         Try
             ' Overwrites any existing file and writes UTF-16 text, so accented descriptions keep
             ' their characters.
-            Dim xtwArquivo As New System.IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
+            Using xtwArquivo As New System.IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
             Dim strLinha As String
             Dim i As Integer
 
@@ -58,6 +58,7 @@ Public Class negRelatorioCertificadoCTR
 
             ' Closing flushes the buffered lines to the file.
             xtwArquivo.Close()
+            End Using
 
         Catch ex As System.Exception
             Throw ex
@@ -209,7 +210,7 @@ Public Class negRelatorioCertificadoCTR
             Dim intNumeroTotalPaginas As Integer = p_objCertificadoCTR.Dados.Count \ CONST_IntQtdLinhas
             Dim intNumLinha As Integer = 0
 
-            If p_objCertificadoCTR.Dados.Count Mod CONST_IntQtdLinhas > 0 Then intNumeroTotalPaginas += 1
+            If p_objCertificadoCTR.Dados.Count Mod CONST_IntQtdLinhas > 0 OrElse intNumeroTotalPaginas = 0 Then intNumeroTotalPaginas += 1
 
             ' The first page is always added before the loop, even with no rows, so the opening
             ' text and columns still print.

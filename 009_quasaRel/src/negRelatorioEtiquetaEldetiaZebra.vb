@@ -53,7 +53,7 @@ Public Class negRelatorioEtiquetaEldetiaZebra
             ' The file is overwritten rather than appended to and is written as UTF-16. Values are
             ' joined as they are, so a value containing the separator character adds an extra
             ' field to that line.
-            Dim writer As New IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
+            Using writer As New IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
 
             Dim strLinha As String
             Dim i As Integer
@@ -97,6 +97,7 @@ Public Class negRelatorioEtiquetaEldetiaZebra
             Next i
 
             writer.Close()
+            End Using
 
         Catch ex As Exception
 

@@ -361,7 +361,7 @@ Public Class negRelatorioEtiquetasEldetia
                 objPagina.sbAdicionaColuna("ENDERECO5", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 41 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("ITEM5", Color.Black, "ARIAL", 9, 12 + (CONST_DESLOCAMENTOX * indColuna), 50 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 52)
                 objPagina.sbAdicionaColuna("TITULO5", Color.Black, "ARIAL", 9, 30 + (CONST_DESLOCAMENTOX * indColuna), 4 + (CONST_DESLOCAMENTOY * indLinha), FontStyle.Regular, 0, 0, _
-                                           Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 0)
+                                           Impressao.basAlinhamento.enmAlinVertical.Baixo, Impressao.basAlinhamento.enmAlinHorizontal.Esquerda, 66.27)
             End If
 
             indColuna = 2

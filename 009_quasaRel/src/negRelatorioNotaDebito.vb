@@ -535,7 +535,7 @@ Public Class negRelatorioNotaDebito
                          0)
                 ' The comma starts at x 70, where the first rule ends. The runs of spaces fall
                 ' over the rules that begin at 74 and 92.
-                .Textos.Last.sbAdicionaValor(",                   de                                     de 2017")
+                .Textos.Last.sbAdicionaValor(",                   de                                     de " & Date.Today.Year.ToString())
 
                 .sbAdicionaTexto(
                          Color.Black,

@@ -154,142 +154,96 @@ Public Class negRelatorioOrdemServicoRota
             ' removal marks exist only on the printed sheet.
             For intIndice = 0 To p_objOrdemServicoRota.Dados.Count - 1
                 strTexto = p_objOrdemServicoRota.Dados.Item(intIndice).txPlaca & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txQuilometragem & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txRota & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txData & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txMotorista & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txOs & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txNCacamba & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txCliente & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txLocalColeta & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txReferencia & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txContato & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txTelefone & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txOs1 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txNCacamba1 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txCliente1 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txLocalColeta1 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txReferencia1 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txContato1 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txTelefone1 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txTelefone2 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txTelefone3 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txTelefone4 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txTelefone5 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txOs2 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txOs3 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txOs4 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txOs5 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txNCacamba2 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txNCacamba3 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txNCacamba4 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txNCacamba5 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txCliente2 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txCliente3 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txCliente4 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txCliente5 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txLocalColeta2 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txLocalColeta3 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txLocalColeta4 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txLocalColeta5 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txReferencia2 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txReferencia3 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txReferencia4 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txReferencia5 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txContato2 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txContato3 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txContato4 & p_chrSeparador
-                streamWrite.WriteLine(strTexto)
 
                 ' Like the header, the last field ends without a separator.
                 strTexto += p_objOrdemServicoRota.Dados.Item(intIndice).txContato5

@@ -80,15 +80,15 @@ Public Class negRelatorioTransporteResiduos
 
                 strLinha = strLinha & p_objTransporteResiduos.Dados(inti).txNumeroCacamba & p_chrSeparador
 
-                strLinha = strLinha & p_objTransporteResiduos.Dados(inti).txMaterial & p_chrSeparador
+                strLinha = strLinha & fnCampoTXT(p_objTransporteResiduos.Dados(inti).txMaterial, p_chrSeparador) & p_chrSeparador
 
                 strLinha = strLinha & p_objTransporteResiduos.Dados(inti).txPeso & p_chrSeparador
 
-                strLinha = strLinha & p_objTransporteResiduos.Dados(inti).txCliente & p_chrSeparador
+                strLinha = strLinha & fnCampoTXT(p_objTransporteResiduos.Dados(inti).txCliente, p_chrSeparador) & p_chrSeparador
 
-                strLinha = strLinha & p_objTransporteResiduos.Dados(inti).txObra & p_chrSeparador
+                strLinha = strLinha & fnCampoTXT(p_objTransporteResiduos.Dados(inti).txObra, p_chrSeparador) & p_chrSeparador
 
-                strLinha = strLinha & p_objTransporteResiduos.Dados(inti).txEndereco & p_chrSeparador
+                strLinha = strLinha & fnCampoTXT(p_objTransporteResiduos.Dados(inti).txEndereco, p_chrSeparador) & p_chrSeparador
 
                 strLinha = strLinha & p_objTransporteResiduos.Dados(inti).txPeriodo & p_chrSeparador
 
@@ -106,6 +106,16 @@ Public Class negRelatorioTransporteResiduos
             Throw ex
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Encloses a text value in double quotes, doubling inner quotes, when it contains the separator.
+    ''' </summary>
+    Private Function fnCampoTXT(p_strValor As String, p_chrSeparador As Char) As String
+        If String.IsNullOrEmpty(p_strValor) OrElse p_strValor.IndexOf(p_chrSeparador) < 0 Then
+            Return p_strValor
+        End If
+        Return """" & p_strValor.Replace("""", """""") & """"
+    End Function
 
     ''' <summary>
     ''' Page setup plus two parts: Estrutura holds fixed drawing repeated on every page, and Dados

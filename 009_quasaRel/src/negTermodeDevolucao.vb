@@ -60,6 +60,7 @@ Public Class negTermodeDevolucao
             Dim intIndice As Integer
 
             objStreamWriter = New System.IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
+            Try
 
             ' The header row uses the field names as written. A reader of the file must match
             ' these names and their order: quantity, description, factor, unit.
@@ -74,7 +75,9 @@ Public Class negTermodeDevolucao
                 objStreamWriter.WriteLine(strTextoLinha)
             Next
 
-            objStreamWriter.Close()
+            Finally
+                objStreamWriter.Close()
+            End Try
         Catch ex As Exception
             Throw ex
 

@@ -120,9 +120,9 @@ Public Class basConsultaEmailNota
     Public Property Enviado() As String
         '--> Este método pertence à proriedade Enviado
         Get
-            ' Blank or whitespace-only status shows as "Não". Trim needs a non-Nothing field,
-            ' which is not the case after loading XML without an Emailenviado element.
-            If strEmailenviado.Trim() = "" Then
+            ' Blank or whitespace-only status shows as "Não". A Nothing field, as after loading
+            ' XML without an Emailenviado element, also shows as "Não".
+            If strEmailenviado Is Nothing OrElse strEmailenviado.Trim() = "" Then
                 Return "Não"
             Else
                 Return strEmailenviado

@@ -56,13 +56,12 @@ Public Class frmMenssagemEmail
 
     Private Sub frmMenssagemEmail_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            listaMensagem = New List(Of basSATBCFG_EMAIL)
             Titulo1.sbAlteraMensagem(1, "Versão: " & FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly().Location).FileVersion)
             Titulo1.sbAlteraMensagem(2, "Operador: " & Configuracao.Config.Usuario)
             Titulo1.Empresa = Configuracao.Config.Empresa
 
             ' Uses Configuracao.Config.Empresa, not the constructor argument.
-            listaMensagem = negMensagemEmail.fnConsultaEmpresa(Configuracao.Config.Empresa)
+            If listaMensagem.Count = 0 Then listaMensagem = negMensagemEmail.fnConsultaEmpresa(Configuracao.Config.Empresa)
 
             ' With no record the fields stay blank and the first save creates one.
             If listaMensagem.Count <> 0 Then

@@ -18,9 +18,10 @@ Public Class negEmailNota
 
     Public Sub sbChamarTelaEmailNota(p_intEmpresa As Integer, p_strUsuario As String)
         Try
-            Dim frmOcorrencia As New frmEmailNota(p_intEmpresa, p_strUsuario)
-            ' Modal: the call blocks until the user closes the screen.
-            frmOcorrencia.ShowDialog()
+            Using frmOcorrencia As New frmEmailNota(p_intEmpresa, p_strUsuario)
+                ' Modal: the call blocks until the user closes the screen.
+                frmOcorrencia.ShowDialog()
+            End Using
 
         Catch ex As Exception
             Throw ex

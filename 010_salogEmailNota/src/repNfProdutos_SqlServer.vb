@@ -182,11 +182,11 @@ Friend Class repNfProdutos_SqlServer
             Comando = Comando.Substring(0, Comando.Length - 1)
             Comando &= " Where"
             Comando &= " Discriminacao = '" & fnEscapaSql(p_NfProdutos.Discriminacao) & "'"
-            ' These numeric columns are compared with quoted text, so the match depends on the
-            ' server converting the strings that fnMontaRetorno produced.
-            Comando &= " And QTDMAT = '" & fnEscapaSql(p_NfProdutos.Qtdmat) & "'"
-            Comando &= " And VALUNIT = '" & fnEscapaSql(p_NfProdutos.Valunit) & "'"
-            Comando &= " And VALTOTAL = '" & fnEscapaSql(p_NfProdutos.Valtotal) & "'"
+            ' These numeric columns are compared with quoted text, written with an invariant
+            ' decimal separator so the server can convert it whatever the process culture.
+            Comando &= " And QTDMAT = '" & fnNumeroSql(p_NfProdutos.Qtdmat) & "'"
+            Comando &= " And VALUNIT = '" & fnNumeroSql(p_NfProdutos.Valunit) & "'"
+            Comando &= " And VALTOTAL = '" & fnNumeroSql(p_NfProdutos.Valtotal) & "'"
 
             objDados.sbExecutaComando(Comando)
             ' Each change is committed as soon as it runs, so updating several items is not
@@ -254,6 +254,18 @@ Friend Class repNfProdutos_SqlServer
     ''' </summary>
     Protected Shared Function fnEscapaSql(ByVal p_Valor As Object) As String
         Return Convert.ToString(p_Valor).Replace("'", "''")
+    End Function
+
+    ''' <summary>
+    ''' Rewrites number text in the current culture with the invariant culture; other text is
+    ''' only escaped.
+    ''' </summary>
+    Private Shared Function fnNumeroSql(ByVal p_Valor As Object) As String
+        Dim decValor As Decimal
+        If Decimal.TryParse(Convert.ToString(p_Valor), Globalization.NumberStyles.Number, Globalization.CultureInfo.CurrentCulture, decValor) Then
+            Return decValor.ToString(Globalization.CultureInfo.InvariantCulture)
+        End If
+        Return fnEscapaSql(p_Valor)
     End Function
 
 #End Region

@@ -84,6 +84,7 @@ Public Class negRelatorioCertificadoResiduos
             ' False means overwrite, not append. Encoding.Unicode is UTF-16 little-endian, and
             ' StreamWriter puts its byte order mark at the start of the file.
             vrsArquivo = New StreamWriter(p_strCaminho, False, Encoding.Unicode)
+            Using vrsArquivo
 
             ' The header names are the item property names, not the upper-case column keys used
             ' for printing.
@@ -101,6 +102,7 @@ Public Class negRelatorioCertificadoResiduos
             Next
             ' Close flushes the buffered lines; until then the file may be empty or cut short.
             vrsArquivo.Close()
+            End Using
 
         Catch ex As Exception
             Throw (ex)

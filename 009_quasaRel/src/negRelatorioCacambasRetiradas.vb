@@ -275,7 +275,7 @@ Public Class negRelatorioCacambasRetiradas
     Friend Sub sbGerarTXT(ByVal p_objCacambasRetiradas As basCacambasRetiradas, ByVal p_strCaminho As String, ByVal p_chrSeparador As Char)
         Try
 
-            Dim stwArquivo As System.IO.StreamWriter = New System.IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
+            Using stwArquivo As New System.IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
             Dim strLinha As String
             Dim intI As Integer
             ' Header names and their order must match the field order in the loop below.
@@ -299,6 +299,7 @@ Public Class negRelatorioCacambasRetiradas
             Next
 
             stwArquivo.Close()
+            End Using
 
         Catch ex As Exception
             Throw ex

@@ -92,6 +92,7 @@ Public Class negRelatorioNotaDebito
             ' False overwrites an existing file instead of appending. Encoding.Unicode writes
             ' UTF-16 little-endian with a byte order mark.
             w_stwArquivo = New IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
+            Using w_stwArquivo
 
             ' Header names follow the property names read in the loop below, in the same order.
             Dim w_strLinha As String = "txEquipamento" & p_chrSeparador &
@@ -112,6 +113,7 @@ Public Class negRelatorioNotaDebito
 
             Next
             w_stwArquivo.Close()
+            End Using
 
         Catch f_exc As Exception
             Throw f_exc

@@ -91,7 +91,7 @@ Public Class negRelatorioOrdemServicoRota
             ' False overwrites any existing file at p_strCaminho instead of appending.
             ' Encoding.Unicode writes UTF-16 little-endian with a byte order mark, so the reading
             ' side must open the file as UTF-16.
-            Dim streamWrite = New IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
+            Using streamWrite As New IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
 
             Dim strTexto As String
 
@@ -251,6 +251,7 @@ Public Class negRelatorioOrdemServicoRota
             Next
             ' Close flushes the buffered text. Until it runs, the file on disk may be incomplete.
             streamWrite.Close()
+            End Using
         Catch excErro As Exception
             Throw excErro
         End Try

@@ -73,7 +73,7 @@ Public Class negRelatorioRelatorioDeOs
         Try
             ' False overwrites any existing file. Encoding.Unicode writes UTF-16 little-endian
             ' with a byte-order mark, which the reading program has to accept.
-            Dim objArquivoSaida As New System.IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
+            Using objArquivoSaida As New System.IO.StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
 
             ' The header names the fields in the same order as each data row below. Keep both
             ' lists in step when adding or moving a field.
@@ -108,6 +108,7 @@ Public Class negRelatorioRelatorioDeOs
             Next i
 
             objArquivoSaida.Close()
+            End Using
 
         Catch ex As Exception
             Throw ex

@@ -64,6 +64,7 @@ Public Class negRelatorioTransporteResiduos
             ' False overwrites any existing file; Encoding.Unicode writes UTF-16 with a byte order
             ' mark, which a reader expecting ANSI or UTF-8 will not read as plain text.
             objSW = New StreamWriter(p_strCaminho, False, System.Text.Encoding.Unicode)
+            Using objSW
 
             strLinha = "txData" & p_chrSeparador & "txNumeroCacamba" & _
                        p_chrSeparador & "txMaterial" & p_chrSeparador & _
@@ -101,6 +102,7 @@ Public Class negRelatorioTransporteResiduos
 
             Next
             objSW.Close()
+            End Using
 
         Catch ex As Exception
             Throw ex

@@ -12,10 +12,10 @@ Public Class frmMenu
             Dim strUsuario As String = Config.Usuario
             Return New List(Of Tuple(Of String, String, Action)) From {
                 New Tuple(Of String, String, Action)("Cadastros", "Grupo de contratos", Sub() Call New sa_ctr_Cadastros.negGRUPOCONTRATO(intEmpresa, strUsuario).sbChamarTelaGrpEmpresa(intEmpresa, strUsuario)),
-                New Tuple(Of String, String, Action)("Cadastros", "Tipo de contrato", Sub() Call New sa_ctr_Cadastros.frmCadastroTipoContrato().ShowDialog()),
-                New Tuple(Of String, String, Action)("Cadastros", "Turnos de pesagem", Sub() Call New sa_ctr_Cadastros.frmTurnosPesagem(intEmpresa, strUsuario).ShowDialog()),
-                New Tuple(Of String, String, Action)("Cadastros", "Regiões", Sub() Call New sa_ctr_Cadastros.frmcadastroRegiao(intEmpresa, strUsuario).ShowDialog()),
-                New Tuple(Of String, String, Action)("Cadastros", "Recipientes", Sub() Call New sa_ctr_Cadastros.frmCadRecipiente(intEmpresa, strUsuario).ShowDialog()),
+                New Tuple(Of String, String, Action)("Cadastros", "Tipo de contrato", Sub() sbAbrir(New sa_ctr_Cadastros.frmCadastroTipoContrato())),
+                New Tuple(Of String, String, Action)("Cadastros", "Turnos de pesagem", Sub() sbAbrir(New sa_ctr_Cadastros.frmTurnosPesagem(intEmpresa, strUsuario))),
+                New Tuple(Of String, String, Action)("Cadastros", "Regiões", Sub() sbAbrir(New sa_ctr_Cadastros.frmcadastroRegiao(intEmpresa, strUsuario))),
+                New Tuple(Of String, String, Action)("Cadastros", "Recipientes", Sub() sbAbrir(New sa_ctr_Cadastros.frmCadRecipiente(intEmpresa, strUsuario))),
                 New Tuple(Of String, String, Action)("Cadastros", "Dias de coleta", Sub() Call New sa_ctr_Cadastros.negDIACOLETA(intEmpresa, strUsuario).sbChamarTelaDiaColeta(intEmpresa, strUsuario)),
                 New Tuple(Of String, String, Action)("Cadastros", "Captura de recipiente", Sub() Call New sa_ctr_Cadastros.negCadastroRecipiente(intEmpresa, strUsuario).sbCapturarRecipiente()),
                 New Tuple(Of String, String, Action)("Contratos", "Consulta de contratos", Sub() adatbCtr_Geral.Camadas.Negocio.NegChamar.sbChamaTelaConsulta(Config.IN_EmpresaOrigem, intEmpresa)),
@@ -26,6 +26,13 @@ Public Class frmMenu
             }
         End Get
     End Property
+
+    ''' <summary>Opens a screen modally and disposes it once it closes.</summary>
+    Private Shared Sub sbAbrir(p_frmTela As Form)
+        Using p_frmTela
+            p_frmTela.ShowDialog()
+        End Using
+    End Sub
 
     Public Sub New()
         Text = "ERP - Empresa " & Config.Empresa & " - Operador: " & Config.Usuario

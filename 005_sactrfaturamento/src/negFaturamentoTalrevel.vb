@@ -155,9 +155,9 @@ Public Class negFaturamentoTalrevel
     ''' </summary>
     Public Sub sbChamarTelaFaturamento(p_Empresa As Integer, p_Usuario As String)
         Try
-            Dim frm As frmFaturamentoTalrevel
-            frm = New frmFaturamentoTalrevel(p_Empresa, p_Usuario)
-            frm.ShowDialog()
+            Using frm As New frmFaturamentoTalrevel(p_Empresa, p_Usuario)
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             Throw ex
         End Try
@@ -167,9 +167,9 @@ Public Class negFaturamentoTalrevel
     ''' </summary>
     Public Sub sbChamarConfiguracaoInicial(p_Empresa As Integer, p_Usuario As String)
         Try
-            Dim frm As frmConfigInicialFaturamentoTalrevel
-            frm = New frmConfigInicialFaturamentoTalrevel(p_Empresa, p_Usuario)
-            frm.ShowDialog()
+            Using frm As New frmConfigInicialFaturamentoTalrevel(p_Empresa, p_Usuario)
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
             Throw ex
         End Try

@@ -91,9 +91,10 @@ Public Class negCadastroRecipiente
     ''' </summary>
     Public Function sbCapturarRecipiente() As basCadastroRecipienteExtendido
         Try
-            Dim x As New frmCapturaRecipiente
-            x.ShowDialog()
-            Return x.objCapturado
+            Using x As New frmCapturaRecipiente
+                x.ShowDialog()
+                Return x.objCapturado
+            End Using
         Catch ex As Exception
             Throw ex
         End Try

@@ -45,8 +45,9 @@ Public Class frmCadColeta
     Private Sub btnEndereco_Click(sender As Object, e As EventArgs) Handles btnEndereco.Click
         Try
             ' The point picked in the grid (it holds the contract and the point) receives the address.
-            Dim fEndereco As New frmOutroEndereco(intEmpresa, Configuracao.Config.Usuario, objColetaSelecionada)
-            fEndereco.ShowDialog()
+            Using fEndereco As New frmOutroEndereco(intEmpresa, Configuracao.Config.Usuario, objColetaSelecionada)
+                fEndereco.ShowDialog()
+            End Using
         Catch ex As Exception
             sa_glo_Componentes.MostraMsg.sbMsgErro(ex, Configuracao.Config.Usuario)
         End Try
@@ -739,8 +740,9 @@ Public Class frmCadColeta
             ' A point must have been chosen by double-clicking the grid first.
             If Not IsNothing(objColetaSelecionada) Then
                 ' Passes the origin company, the company, the contract and the selected point.
-                Dim fItemsdaColeta As New frmItemsdaColeta(Configuracao.Config.IN_EmpresaOrigem, intEmpresa, objContrato, objColetaSelecionada)
-                fItemsdaColeta.ShowDialog()
+                Using fItemsdaColeta As New frmItemsdaColeta(Configuracao.Config.IN_EmpresaOrigem, intEmpresa, objContrato, objColetaSelecionada)
+                    fItemsdaColeta.ShowDialog()
+                End Using
             Else
                 sa_glo_Componentes.MostraMsg.sbMsgOk("Nenhuma Coleta Selecionada", "AVISO", sa_glo_Componentes.ImagemMsg.Exclamação)
 

@@ -608,8 +608,9 @@ Public Class frmEmailNota
         Try
 
             ' The dialog is modal, so the reload below sees whatever was saved there.
-            Dim objTelaMensagem As New frmMenssagemEmail(CStr(Config.Empresa))
-            objTelaMensagem.ShowDialog()
+            Using objTelaMensagem As New frmMenssagemEmail(CStr(Config.Empresa))
+                objTelaMensagem.ShowDialog()
+            End Using
             Dim listaEmail As New List(Of basSATBCFG_EMAIL)
             listaEmail = negMensagemEmail.fnConsultaTodos
 

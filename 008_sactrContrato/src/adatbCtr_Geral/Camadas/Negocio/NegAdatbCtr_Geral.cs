@@ -312,8 +312,10 @@ namespace adatbCtr_Geral.Camadas.Negocio
         {
             try
             {
-                var frmFormulario = new frmConsultaContrato(GRPEmpresa, Empresa);
-                frmFormulario.ShowDialog();
+                using (var frmFormulario = new frmConsultaContrato(GRPEmpresa, Empresa))
+                {
+                    frmFormulario.ShowDialog();
+                }
             }
             catch (Exception except)
             {
@@ -329,8 +331,10 @@ namespace adatbCtr_Geral.Camadas.Negocio
         {
             try
             {
-                var frmFormulario = new frmManutencaoContrato(Empresa, Usuario);
-                frmFormulario.ShowDialog();
+                using (var frmFormulario = new frmManutencaoContrato(Empresa, Usuario))
+                {
+                    frmFormulario.ShowDialog();
+                }
             }
             catch (Exception except)
             {

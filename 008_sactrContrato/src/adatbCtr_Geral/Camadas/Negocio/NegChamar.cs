@@ -12,8 +12,10 @@ namespace adatbCtr_Geral.Camadas.Negocio
         {
             try
             {
-                var tela = new frmConsultaContrato(GRPEmpresa, Empresa);
-                tela.ShowDialog();
+                using (var tela = new frmConsultaContrato(GRPEmpresa, Empresa))
+                {
+                    tela.ShowDialog();
+                }
             }
             catch (Exception e)
             {

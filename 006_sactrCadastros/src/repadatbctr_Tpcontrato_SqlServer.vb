@@ -228,13 +228,13 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
             Comando &= " 0, "
             Comando &= " 0, "
             Comando &= "'IDTPCONTRATO'"
-            ' Reads Prox_val from the first row of the first table only. An empty result raises an
-            ' exception. A value that is not numeric makes CInt throw. The Integer is then
+            ' Reads Prox_val from the first row of the first table only. A record not found gives
+            ' an empty string. A value that is not numeric makes CInt throw. The Integer is then
             ' returned as a String.
             fnHDR = CInt(objDados.fnExecutaComando(Comando).Tables(0).Rows(0).Item("Prox_val").ToString.Trim)
         Catch ex As ExcecaoBancoDados
             If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then
-                fnHDR = CInt("")
+                Return ""
             Else
                 Throw ex
             End If

@@ -103,8 +103,8 @@ Public Class Frmgrpempresa
                 obj.Dataatu = dataHJ
                 obj.Horainc = dataHHmmss
                 obj.Datainc = dataHJ
-                obj.Usuarioatu = "admin"
-                obj.Usuarioinc = "admin"
+                obj.Usuarioatu = Configuracao.Config.Usuario
+                obj.Usuarioinc = Configuracao.Config.Usuario
                 cadcontrato.sbPersistir(obj)
                 MostraMsg.sbMsgOk("Registro salvo!", "AVISO")
                 dgvconsulta.Rows.Clear()
@@ -152,8 +152,8 @@ Public Class Frmgrpempresa
     End Sub
     Protected Overrides Function ProcessCmdKey(ByRef e As Message, ByVal keydata As Keys) As Boolean
 
-        ' Ctrl+P and Ctrl+M end with no Return, so the function returns False and the key is still
-        ' passed on after the action runs.
+        ' Every shortcut handled here returns True, so the key is not passed on after the action
+        ' runs.
         Try
             Select Case keydata
                 Case Keys.S + Keys.Control
@@ -167,10 +167,11 @@ Public Class Frmgrpempresa
                     Return True
                 Case Keys.P + Keys.Control
                     Me.SbConsultar()
-
+                    Return True
                 Case Keys.M + Keys.Control
                     Me.txtCodigo.Text = ""
                     Me.txtDescricao.Text = ""
+                    Return True
                 Case Else
                     Return False
             End Select

@@ -162,14 +162,14 @@ Public Class frmcadastro
                 cad.Hrinc = hrincsel
                 cad.Dtatu = dtatu
                 cad.Hratu = hratu
-                cad.Usuario = "LOGADO"
+                cad.Usuario = Configuracao.Config.Usuario
 
                 cadcontrato.sbAlterar(cad)
             Else
                 'SALVAR
                 cad.Descricao = txtdescriçao.Text
                 cad.Codigo = cadcontrato.fnHDR
-                cad.Usuario = "LOGADO"
+                cad.Usuario = Configuracao.Config.Usuario
                 cad.Dtinc = dtatu
                 cad.Hrinc = hratu
                 cad.Dtatu = dtatu

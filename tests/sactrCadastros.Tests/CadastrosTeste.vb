@@ -90,6 +90,14 @@ Public Class CadastrosTeste
             sbTexto(frm, "txtdescricao", s) : sbClicar(frm, "btnconsultar")
             Assert.Equal({"REGIAO B " & s, "REGIAO C " & s}, fnColuna(frm, "dgvconsulta", 1).OrderBy(Function(x) x))
             sbDuploClique(frm, "dgvconsulta", 1, "REGIAO B " & s) : sbClicar(frm, "btnExcluir")
+            ' The deleted region's code does not stay behind for a later alteration.
+            Assert.Equal("", fnCtl(Of TextBox)(frm, "txtcodigo").Text)
+            sbTexto(frm, "txtdescricao", s) : sbClicar(frm, "btnconsultar")
+            Assert.Equal({"REGIAO C " & s}, fnColuna(frm, "dgvconsulta", 1))
+            ' Limpar (Ctrl+M) in the title menu only clears the fields.
+            sbDuploClique(frm, "dgvconsulta", 1, "REGIAO C " & s)
+            CType(frm.GetType.GetProperty("LimparCtrlMToolStripMenuItem", Membro).GetValue(frm), ToolStripMenuItem).PerformClick()
+            Assert.Equal("", fnCtl(Of TextBox)(frm, "txtcodigo").Text)
             sbTexto(frm, "txtdescricao", s) : sbClicar(frm, "btnconsultar")
             Assert.Equal({"REGIAO C " & s}, fnColuna(frm, "dgvconsulta", 1))
             sbSemErro(objMsg)

@@ -18,10 +18,11 @@ Public Class SqlServer
     ''' </summary>
     Private Const CNS_TIMEOUTCOMANDO As Integer = 31536000 '365 dias em segundos
     ''' <summary>
-    ''' This is shared by all instances. Every fnAbreConexao call overwrites it, so the last
-    ''' caller decides whether the default-timeout overloads use the configured timeout.
+    ''' This is held per instance. Every fnAbreConexao call sets it on the instance it returns, so
+    ''' the last caller of that instance decides whether the default-timeout overloads use the
+    ''' configured timeout.
     ''' </summary>
-    Private Shared blnConexaoDireta As Boolean = False
+    Private blnConexaoDireta As Boolean = False
     ''' <summary>
     ''' See the retry loops: the check is "&gt; CNS_TENTATIVAS", so 4 attempts are made.
     ''' </summary>
@@ -83,29 +84,31 @@ Public Class SqlServer
     ''' </summary>
     Public Shared Function fnAbreConexao(ByVal p_ObjBancoDados As BancoDados.Dados, ByVal p_blnGravaLog As Boolean) As SqlServer
         Try
-            blnConexaoDireta = p_ObjBancoDados.ConexaoDireta
-            Dim _conn As SqlServer = Nothing
-            'Verifica se Ja existe uma Conexao valida
-            If objConexao.Count = 0 Then
-                'so cria uma nova lista se nao achar nenhuma conn
-                objConexao.Add(New SqlServer(p_ObjBancoDados.Servidor, p_ObjBancoDados.Banco, p_ObjBancoDados.Usuario, p_ObjBancoDados.Senha, p_ObjBancoDados.IdConexao))
-                _conn = objConexao.Last
-            Else
-                'Verifica se não tente encontrar conexao nas thread que morreram
-                sbLimparConexoes()
-                ' User and password are not part of the key. A cached entry for the same
-                ' server, database, IdConexao and thread is returned even if it was opened
-                ' with other credentials.
-                _conn = objConexao.Find(Function(conn) conn.Servidor = p_ObjBancoDados.Servidor _
-                                            And conn.Banco = p_ObjBancoDados.Banco _
-                                            And conn.IdConexao = p_ObjBancoDados.IdConexao _
-                                            And conn.Idthread = System.Threading.Thread.CurrentThread.ManagedThreadId)
-                If _conn Is Nothing Then
+            SyncLock objConexao
+                Dim _conn As SqlServer = Nothing
+                'Verifica se Ja existe uma Conexao valida
+                If objConexao.Count = 0 Then
+                    'so cria uma nova lista se nao achar nenhuma conn
                     objConexao.Add(New SqlServer(p_ObjBancoDados.Servidor, p_ObjBancoDados.Banco, p_ObjBancoDados.Usuario, p_ObjBancoDados.Senha, p_ObjBancoDados.IdConexao))
                     _conn = objConexao.Last
+                Else
+                    'Verifica se não tente encontrar conexao nas thread que morreram
+                    sbLimparConexoes()
+                    ' User and password are not part of the key. A cached entry for the same
+                    ' server, database, IdConexao and thread is returned even if it was opened
+                    ' with other credentials.
+                    _conn = objConexao.Find(Function(conn) conn.Servidor = p_ObjBancoDados.Servidor _
+                                                And conn.Banco = p_ObjBancoDados.Banco _
+                                                And conn.IdConexao = p_ObjBancoDados.IdConexao _
+                                                And conn.Idthread = System.Threading.Thread.CurrentThread.ManagedThreadId)
+                    If _conn Is Nothing Then
+                        objConexao.Add(New SqlServer(p_ObjBancoDados.Servidor, p_ObjBancoDados.Banco, p_ObjBancoDados.Usuario, p_ObjBancoDados.Senha, p_ObjBancoDados.IdConexao))
+                        _conn = objConexao.Last
+                    End If
                 End If
-            End If
-            Return _conn
+                _conn.blnConexaoDireta = p_ObjBancoDados.ConexaoDireta
+                Return _conn
+            End SyncLock
         Catch ex As SqlException
             Throw New ExcecaoBancoDados(ex)
         Catch ex As Exception
@@ -116,17 +119,23 @@ Public Class SqlServer
     Private Sub fnAbreBanco() Implements Iconexao.fnAbreBanco
         Try
             Dim sConexao As String
-            ' A previous connection is closed only if it is still Open. Errors from Close are
-            ' ignored so that reopening goes ahead even when the old link is dead.
+            ' A previous connection is closed only if it is still Open, then it is disposed. Errors
+            ' from Close and Dispose are ignored so that reopening goes ahead even when the old link
+            ' is dead.
             If objSqlConexao IsNot Nothing Then
                 If objSqlConexao.State = ConnectionState.Open Then
                     Try
                         objSqlConexao.Close()
-                        objSqlConexao = Nothing
                     Catch ex As Exception
                         'aqui e somente uma tentativa, portanto a exeção deve acontecer, haja visto que o banco provavelmente morreu              
                     End Try
                 End If
+                Try
+                    objSqlConexao.Dispose()
+                Catch ex As Exception
+
+                End Try
+                objSqlConexao = Nothing
             End If
             ' SQL Server takes "host,port" (or a named instance) as the Data Source itself; "host:port" becomes "host,port".
             Dim _fonte As String = Servidor
@@ -204,6 +213,7 @@ Public Class SqlServer
 
                 ' A new command is built on every attempt, so parameters are added again each
                 ' pass. The field keeps only the last command.
+                If objSqlComando IsNot Nothing Then objSqlComando.Dispose()
                 objSqlComando = New SqlCommand(p_sSql, objSqlConexao)
                 ' This is set even when p_bUtilizaTransacao is False. If an earlier call left
                 ' a transaction open, this command still runs inside it.
@@ -262,7 +272,7 @@ Public Class SqlServer
                         Throw objErroBancoDados
                     End If
                 Catch ex As Exception
-                    If iNumeroTentativas > CNS_TENTATIVAS Then
+                    If iNumeroTentativas > CNS_TENTATIVAS OrElse bBeginTransaction Then
                         Throw ex
                     Else
                         Threading.Thread.Sleep(CNS_TEMPOTENTATIVAS)
@@ -311,6 +321,7 @@ Public Class SqlServer
                     bBeginTransaction = True
                 End If
 
+                If objSqlComando IsNot Nothing Then objSqlComando.Dispose()
                 objSqlComando = New SqlCommand(p_sSql, objSqlConexao)
                 objSqlComando.Transaction = objSqlTransacao
                 objSqlComando.CommandTimeout = p_iTimeOut
@@ -355,7 +366,7 @@ Public Class SqlServer
                         Throw objErroBancoDados
                     End If
                 Catch ex As Exception
-                    If iNumeroTentativas > CNS_TENTATIVAS Then
+                    If iNumeroTentativas > CNS_TENTATIVAS OrElse bBeginTransaction Then
                         Throw ex
                     Else
                         Threading.Thread.Sleep(CNS_TEMPOTENTATIVAS)
@@ -421,7 +432,7 @@ Public Class SqlServer
             ' This local shadows the field, so queries leave the field objSqlComando as the
             ' last non-query command.
             Dim objSqlComando As SqlCommand
-            ' The same DataSet is filled on every attempt.
+            ' The same DataSet is cleared and filled on every attempt.
             Dim objDataSet As New DataSet
             Dim iNumeroTentativas As Integer = 0
             Dim blnForcaReconexao As Boolean = False
@@ -465,7 +476,12 @@ Public Class SqlServer
 
                 Try
                     iNumeroTentativas += 1
+                    If objSqlDataAdapter IsNot Nothing Then
+                        objSqlDataAdapter.SelectCommand.Dispose()
+                        objSqlDataAdapter.Dispose()
+                    End If
                     objSqlDataAdapter = New SqlDataAdapter(objSqlComando)
+                    objDataSet.Clear()
                     objSqlDataAdapter.Fill(objDataSet)
                     ' Only the first table is checked. An empty result is raised as
                     ' Inexistente and is not retried, so callers must treat that code as "no
@@ -497,7 +513,7 @@ Public Class SqlServer
                         Throw objErroBancoDados
                     End If
                 Catch ex As Exception
-                    If iNumeroTentativas > CNS_TENTATIVAS Then
+                    If iNumeroTentativas > CNS_TENTATIVAS OrElse bBeginTransaction Then
                         Throw ex
                     Else
                         Threading.Thread.Sleep(CNS_TEMPOTENTATIVAS)
@@ -512,6 +528,12 @@ Public Class SqlServer
             Throw ex
         Catch ex As Exception
             Throw New ExcecaoBancoDados(ex)
+        Finally
+            If objSqlDataAdapter IsNot Nothing Then
+                objSqlDataAdapter.SelectCommand.Dispose()
+                objSqlDataAdapter.Dispose()
+                objSqlDataAdapter = Nothing
+            End If
         End Try
     End Function
 
@@ -681,18 +703,21 @@ Public Class SqlServer
         End Try
     End Sub
     ''' <summary>
-    ''' Entries are removed for every thread that matches server, database, user and IdConexao.
+    ''' Entries are removed that match server, database, user, IdConexao and creating thread.
     ''' Only this instance's SqlConnection is closed here.
     ''' </summary>
     Public Sub sbFechaBanco() Implements BancoDados.Iconexao.sbFechaBanco
         Try
-            'limpar todas as threads que nao existem mais
-            sbLimparConexoes()
-            'Fechando a conexao com os dados atributos e tambem com a propria thread
-            objConexao.RemoveAll(Function(Conn) Conn.Servidor = Servidor _
-                                 And Conn.Banco = Banco _
-                                 And Conn.Usuario = Usuario _
-                                 And Conn.IdConexao = IdConexao)
+            SyncLock objConexao
+                'limpar todas as threads que nao existem mais
+                sbLimparConexoes()
+                'Fechando a conexao com os dados atributos e tambem com a propria thread
+                objConexao.RemoveAll(Function(Conn) Conn.Servidor = Servidor _
+                                     And Conn.Banco = Banco _
+                                     And Conn.Usuario = Usuario _
+                                     And Conn.IdConexao = IdConexao _
+                                     And Conn.intIdThread = intIdThread)
+            End SyncLock
             'fechando a conexao
             If objSqlConexao IsNot Nothing Then
                 objSqlConexao.Close()
@@ -710,58 +735,64 @@ Public Class SqlServer
     ''' </summary>
     Public Shared Function fnUltimaConexao() As Integer
         Try
-            Dim intConn As Integer
-            'Verifica se Ja existe uma Conexao valida
-            sbLimparConexoes()
-            If objConexao.Count > 0 Then
-                objConexao.Sort(Function(con1 As SqlServer, con2 As SqlServer)
-                                    Try
-                                        Return con1.IdConexao.CompareTo(con2.IdConexao)
-                                    Catch ex As Exception
-                                        Throw ex
-                                    End Try
-                                End Function)
-                intConn = objConexao.Last.IdConexao
-            Else
-                intConn = 0
-            End If
-            Return intConn
+            SyncLock objConexao
+                Dim intConn As Integer
+                'Verifica se Ja existe uma Conexao valida
+                sbLimparConexoes()
+                If objConexao.Count > 0 Then
+                    objConexao.Sort(Function(con1 As SqlServer, con2 As SqlServer)
+                                        Try
+                                            Return con1.IdConexao.CompareTo(con2.IdConexao)
+                                        Catch ex As Exception
+                                            Throw ex
+                                        End Try
+                                    End Function)
+                    intConn = objConexao.Last.IdConexao
+                Else
+                    intConn = 0
+                End If
+                Return intConn
+            End SyncLock
         Catch ex As Exception
             Return 0
         End Try
     End Function
     ''' <summary>
-    ''' Returns the first id that does not match its sorted position, otherwise the highest id
+    ''' Returns the first gap in the sorted ids, counting from 1, otherwise the highest id
     ''' plus 1. For ids 1, 2, 4 it returns 3, for 1, 2, 3 it returns 4, and for an empty list it
     ''' returns 1. Errors also return 1.
     ''' </summary>
     Public Shared Function fnPrimeiroIdLivre() As Integer
         Try
-            Dim intConn As Integer
-            'Verifica se Ja existe uma Conexao valida
-            sbLimparConexoes()
-            If objConexao.Count > 0 Then
-                objConexao.Sort(Function(con1 As SqlServer, con2 As SqlServer)
-                                    Try
-                                        Return con1.IdConexao.CompareTo(con2.IdConexao)
-                                    Catch ex As Exception
-                                        Throw ex
-                                    End Try
-                                End Function)
-                Dim bNaoAchou As Boolean = True
-                For Conn As Integer = 0 To objConexao.Count - 1
-                    ' Entries with IdConexao 0 never count as a gap.
-                    If (Conn + 1 <> objConexao(Conn).IdConexao) And objConexao(Conn).IdConexao <> 0 Then
-                        intConn = Conn + 1
-                        bNaoAchou = False
-                        Exit For
-                    End If
-                Next
-                If bNaoAchou Then intConn = objConexao.Last.IdConexao + 1
-            Else
-                intConn = 1
-            End If
-            Return intConn
+            SyncLock objConexao
+                Dim intConn As Integer
+                'Verifica se Ja existe uma Conexao valida
+                sbLimparConexoes()
+                If objConexao.Count > 0 Then
+                    objConexao.Sort(Function(con1 As SqlServer, con2 As SqlServer)
+                                        Try
+                                            Return con1.IdConexao.CompareTo(con2.IdConexao)
+                                        Catch ex As Exception
+                                            Throw ex
+                                        End Try
+                                    End Function)
+                    Dim bNaoAchou As Boolean = True
+                    Dim intEsperado As Integer = 1
+                    For Conn As Integer = 0 To objConexao.Count - 1
+                        ' Entries with IdConexao 0 never count as a gap.
+                        If objConexao(Conn).IdConexao > intEsperado Then
+                            intConn = intEsperado
+                            bNaoAchou = False
+                            Exit For
+                        End If
+                        intEsperado = Math.Max(intEsperado, objConexao(Conn).IdConexao + 1)
+                    Next
+                    If bNaoAchou Then intConn = objConexao.Last.IdConexao + 1
+                Else
+                    intConn = 1
+                End If
+                Return intConn
+            End SyncLock
         Catch ex As Exception
             Return 1
         End Try

@@ -186,6 +186,11 @@ Public Class CadastrosTeste
                 Assert.Equal(10, fnColuna(f, "grdCaptura", 0).Count)
                 sbClicar(f, "btnAvanca")
                 Assert.Equal({"000111"}, fnColuna(f, "grdCaptura", 0))
+                ' Page Up and Page Down page back and forth like the arrow buttons.
+                GetType(Control).GetMethod("OnKeyDown", Membro).Invoke(f, {New KeyEventArgs(Keys.PageUp)})
+                Assert.Equal(10, fnColuna(f, "grdCaptura", 0).Count)
+                GetType(Control).GetMethod("OnKeyDown", Membro).Invoke(f, {New KeyEventArgs(Keys.PageDown)})
+                Assert.Equal({"000111"}, fnColuna(f, "grdCaptura", 0))
                 sbTexto(f, "txtDesc", "CONTAINER") : sbClicar(f, "btnPesquisar")
                 Assert.Equal({"000105", "000106", "000107", "000108", "000109"}, fnColuna(f, "grdCaptura", 0))
                 fnLinha(f, "grdCaptura", 0, "000105") : sbClicar(f, "btnCapturar")

@@ -157,6 +157,29 @@ Public Class ImpressaoServerTests
         Assert.Contains("Construtora Alfa S.A.", fnTextoPdf(strPdf))
     End Sub
 
+    ''' <summary>Uma marca d'água configurada sem assinatura entra na página, como uma imagem a mais.</summary>
+    <Fact>
+    Public Sub GerarPDF_DeclaracaoComMarcaDAguaESemAssinatura()
+        Directory.CreateDirectory(strPasta)
+        Dim strMarca = Path.Combine(strPasta, "marca.png")
+        Using bmpMarca As New Drawing.Bitmap(60, 20)
+            bmpMarca.SetPixel(1, 1, Drawing.Color.Red)
+            bmpMarca.Save(strMarca, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim fnImagens = Function(p_strEntrada As String) As Integer
+                            Dim strPdf = Path.Combine(strPasta, "declaracao.pdf")
+                            Assert.Contains("<SITUACAO>00</SITUACAO>", New ImpressaoServer().fnGerarPDF("DECLARACAO_COLETA", p_strEntrada, strPdf))
+                            Using objPdf = PdfSharp.Pdf.IO.PdfReader.Open(strPdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+                                Return objPdf.Pages(0).Resources.Elements.GetDictionary("/XObject").Elements.Count
+                            End Using
+                        End Function
+
+        Dim intSemMarca = fnImagens(fnEntrada("DeclaracaoColeta"))
+        Dim intComMarca = fnImagens(fnEntrada("DeclaracaoColeta").Replace("<CaminhoMarcaDAgua />", "<CaminhoMarcaDAgua>" & strMarca & "</CaminhoMarcaDAgua>"))
+
+        Assert.Equal(intSemMarca + 1, intComMarca)
+    End Sub
+
     <Fact>
     Public Sub RelatorioDesconhecido_DevolveErro99()
         Dim strRetorno = New ImpressaoServer().fnGerarPDF("RELATORIO_X", "<x/>", Path.Combine(strPasta, "x.pdf"))

@@ -180,6 +180,29 @@ Public Class ImpressaoServerTests
         Assert.Equal(intSemMarca + 1, intComMarca)
     End Sub
 
+    ''' <summary>A linha de local e data da nota de débito traz o ano corrente.</summary>
+    <Fact>
+    Public Sub GerarPDF_NotaDebitoDataComOAnoCorrente()
+        Directory.CreateDirectory(strPasta)
+        Dim strPdf = Path.Combine(strPasta, "nota-debito-ano.pdf")
+
+        Assert.Contains("<SITUACAO>00</SITUACAO>", New ImpressaoServer().fnGerarPDF("NOTA_DEBITO", fnEntrada("NotaDebito"), strPdf))
+
+        Assert.Matches("de +" & Date.Today.Year, fnTextoPdf(strPdf))
+    End Sub
+
+    ''' <summary>Uma quantidade positiva abaixo de meia etiqueta ainda imprime uma etiqueta.</summary>
+    <Fact>
+    Public Sub GerarPDF_EtiquetaComQuantidadeFracionadaSai()
+        Directory.CreateDirectory(strPasta)
+        Dim strPdf = Path.Combine(strPasta, "etiqueta-fracao.pdf")
+        Dim strEntrada = fnEntrada("EtiquetasEldetia").Replace("<Quantidade>2</Quantidade>", "<Quantidade>0.4</Quantidade>")
+
+        Assert.Contains("<SITUACAO>00</SITUACAO>", New ImpressaoServer().fnGerarPDF("ETIQUETA_ELDETIA", strEntrada, strPdf))
+
+        Assert.Contains("7780012330200", fnTextoPdf(strPdf))
+    End Sub
+
     <Fact>
     Public Sub RelatorioDesconhecido_DevolveErro99()
         Dim strRetorno = New ImpressaoServer().fnGerarPDF("RELATORIO_X", "<x/>", Path.Combine(strPasta, "x.pdf"))

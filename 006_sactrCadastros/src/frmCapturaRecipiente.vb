@@ -168,7 +168,7 @@ Public Class frmCapturaRecipiente
             Dim objTemp As basCadastroRecipienteExtendido
             Dim i As Integer = intInicio
             ' One past the last page's start index. With 23 items this is 30.
-            Dim objFim As Object = fnUltimoIndice() + 10
+            Dim intFim As Integer = fnUltimoIndice() + 10
 
             ' Stops at the end of the list, so the last page can be short. Starting at 20 of 23
             ' items shows three rows.
@@ -195,7 +195,7 @@ Public Class frmCapturaRecipiente
             End If
 
             ' Forward buttons turn off once the page start reaches the last page's start.
-            If intIndex >= objFim - 10 Then
+            If intIndex >= intFim - 10 Then
                 btnAvanca.Enabled = False
                 btnFinal.Enabled = False
             Else

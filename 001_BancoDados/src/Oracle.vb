@@ -809,22 +809,14 @@ Public Class Oracle
                                         End Try
                                     End Function)
 
-                    Dim bNaoAchou As Boolean = True
                     Dim iEsperado As Integer = 1
                     For i As Integer = 0 To objConexao.Count - 1
-                        ' Entries with IdConexao 0 are skipped when looking for a gap.
-                        If objConexao(i).IdConexao <> 0 Then
-                            If objConexao(i).IdConexao > iEsperado Then
-                                iLivre = iEsperado
-                                bNaoAchou = False
-                                Exit For
-                            End If
-                            iEsperado = Math.Max(iEsperado, objConexao(i).IdConexao + 1)
-                        End If
+                        ' Entries with IdConexao 0 never count as a gap.
+                        If objConexao(i).IdConexao > iEsperado Then Exit For
+                        iEsperado = Math.Max(iEsperado, objConexao(i).IdConexao + 1)
                     Next
-                    If bNaoAchou Then
-                        iLivre = objConexao.Last.IdConexao + 1
-                    End If
+                    ' Without a gap this ends one past the highest id.
+                    iLivre = iEsperado
                 Else
                     iLivre = 1
                 End If

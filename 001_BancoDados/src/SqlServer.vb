@@ -776,18 +776,14 @@ Public Class SqlServer
                                             Throw ex
                                         End Try
                                     End Function)
-                    Dim bNaoAchou As Boolean = True
                     Dim intEsperado As Integer = 1
                     For Conn As Integer = 0 To objConexao.Count - 1
                         ' Entries with IdConexao 0 never count as a gap.
-                        If objConexao(Conn).IdConexao > intEsperado Then
-                            intConn = intEsperado
-                            bNaoAchou = False
-                            Exit For
-                        End If
+                        If objConexao(Conn).IdConexao > intEsperado Then Exit For
                         intEsperado = Math.Max(intEsperado, objConexao(Conn).IdConexao + 1)
                     Next
-                    If bNaoAchou Then intConn = objConexao.Last.IdConexao + 1
+                    ' Without a gap this ends one past the highest id.
+                    intConn = intEsperado
                 Else
                     intConn = 1
                 End If

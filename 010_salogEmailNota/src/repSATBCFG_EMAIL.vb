@@ -224,11 +224,10 @@ Friend Class repSATBCFG_EMAIL_SqlServer
     Public Overridable Sub sbAlterar(ByVal p_SATBCFG_EMAIL As basSATBCFG_EMAIL) Implements ISATBCFG_EMAIL.sbAlterar
         Try
             Comando = "Update SATBCFG_EMAIL SET"
-            ' Single quotes in the text are doubled so the value stays inside its SQL string
-            ' literal.
-            Comando &= " ASSUNTO = '" & Replace(p_SATBCFG_EMAIL.Assunto, "'", "''") & "',"
-            Comando &= " CORPOEMAIL = '" & Replace(p_SATBCFG_EMAIL.Corpoemail, "'", "''") & "',"
-            Comando &= " ASSINATURA = '" & Replace(p_SATBCFG_EMAIL.Assinatura, "'", "''") & "',"
+            ' The texts go as parameters, so quotes and backslashes in them are stored as typed.
+            Comando &= " ASSUNTO = @ASSUNTO,"
+            Comando &= " CORPOEMAIL = @CORPOEMAIL,"
+            Comando &= " ASSINATURA = @ASSINATURA,"
             Comando &= " TIPO = " & p_SATBCFG_EMAIL.Tipo & ","
 
             ' Cut the trailing comma left by the last SET item, so every column line can end with
@@ -242,7 +241,7 @@ Friend Class repSATBCFG_EMAIL_SqlServer
             Comando &= " And IDCONFIG = " & p_SATBCFG_EMAIL.Idconfig
 
 
-            objDados.sbExecutaComando(Comando)
+            objDados.sbExecutaComando(Comando, New Dictionary(Of String, Object) From {{"@ASSUNTO", p_SATBCFG_EMAIL.Assunto}, {"@CORPOEMAIL", p_SATBCFG_EMAIL.Corpoemail}, {"@ASSINATURA", p_SATBCFG_EMAIL.Assinatura}})
             ' Every insert or update is committed at once, as its own unit.
             objDados.sbFazCommit()
 
@@ -273,16 +272,16 @@ Friend Class repSATBCFG_EMAIL_SqlServer
             Comando &= " Values ("
             Comando &= "" & p_SATBCFG_EMAIL.Empresa & ","
             Comando &= "" & p_SATBCFG_EMAIL.Idconfig & ","
-            Comando &= "'" & Replace(p_SATBCFG_EMAIL.Assunto, "'", "''") & "',"
-            Comando &= "'" & Replace(p_SATBCFG_EMAIL.Corpoemail, "'", "''") & "',"
-            Comando &= "'" & Replace(p_SATBCFG_EMAIL.Assinatura, "'", "''") & "',"
+            Comando &= "@ASSUNTO,"
+            Comando &= "@CORPOEMAIL,"
+            Comando &= "@ASSINATURA,"
             Comando &= "" & p_SATBCFG_EMAIL.Tipo & ","
 
             ' Same trim for the values list. Values must stay in the same order as the columns
             ' above.
             Comando = Comando.Substring(0, Comando.Length - 1) & ")"
 
-            objDados.sbExecutaComando(Comando)
+            objDados.sbExecutaComando(Comando, New Dictionary(Of String, Object) From {{"@ASSUNTO", p_SATBCFG_EMAIL.Assunto}, {"@CORPOEMAIL", p_SATBCFG_EMAIL.Corpoemail}, {"@ASSINATURA", p_SATBCFG_EMAIL.Assinatura}})
             objDados.sbFazCommit()
 
         Catch e As BancoDados.ExcecaoBancoDados

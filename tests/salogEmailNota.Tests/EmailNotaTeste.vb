@@ -162,14 +162,14 @@ Public Class EmailNotaTeste
             frm.Show()
             Assert.Equal("", frm.txtAssunto.Text)
             frm.txtAssunto.Text = "NFS-e de marco"
-            frm.rtbMensagem.Text = "Segue a nota de marco."
+            frm.rtbMensagem.Text = "Segue a nota de marco, salva em C:\notas."
             frm.txtAssinatura.Text = "Equipe Financeira"
             Assert.Equal({"Mensagem salva com sucesso!"}, Ambiente.fnMensagensNaTela(AddressOf frm.sbSalvarMensagem))
         End Using
         Using frm As New frmMenssagemEmail("1")
             frm.Show()
             Assert.Equal("NFS-e de marco", frm.txtAssunto.Text)
-            Assert.Equal("Segue a nota de marco.", frm.rtbMensagem.Text)
+            Assert.Equal("Segue a nota de marco, salva em C:\notas.", frm.rtbMensagem.Text)
             frm.rtbMensagem.Text = "Segue a nota de marco com o boleto."
             Assert.Equal({"Mensagem salva com sucesso!"}, Ambiente.fnMensagensNaTela(AddressOf frm.sbSalvarMensagem))
         End Using

@@ -832,14 +832,16 @@ Public Class Oracle
     ''' </summary>
     Public Shared Function fnVerificaConexao(p_intIdConexao As Integer) As Boolean
         Try
-            sbLimparConexoes()
-            fnVerificaConexao = False
-            If objConexao.Count > 0 Then
-                Dim conex As List(Of Oracle) = objConexao.FindAll(Function(con1) con1.IdConexao = p_intIdConexao)
-                If conex.Count > 0 Then
-                    fnVerificaConexao = True
+            SyncLock objConexao
+                sbLimparConexoes()
+                fnVerificaConexao = False
+                If objConexao.Count > 0 Then
+                    Dim conex As List(Of Oracle) = objConexao.FindAll(Function(con1) con1.IdConexao = p_intIdConexao)
+                    If conex.Count > 0 Then
+                        fnVerificaConexao = True
+                    End If
                 End If
-            End If
+            End SyncLock
         Catch ex As Exception
             Return False
         End Try
@@ -851,12 +853,14 @@ Public Class Oracle
     ''' </summary>
     Public Shared Function fnRetornaConexao(p_intIdConexao As Integer) As Oracle
         Try
-            sbLimparConexoes()
-            Dim objRetorno As Oracle = Nothing
-            If objConexao.Count > 0 Then
-                objRetorno = objConexao.Find(Function(con1) con1.IdConexao = p_intIdConexao)
-            End If
-            Return objRetorno
+            SyncLock objConexao
+                sbLimparConexoes()
+                Dim objRetorno As Oracle = Nothing
+                If objConexao.Count > 0 Then
+                    objRetorno = objConexao.Find(Function(con1) con1.IdConexao = p_intIdConexao)
+                End If
+                Return objRetorno
+            End SyncLock
         Catch ex As Exception
             Return Nothing
         End Try
@@ -883,28 +887,30 @@ Public Class Oracle
     ''' </summary>
     Public Shared Sub sbLimpaSubConexoes(p_strIdConexao As String, p_blnAutoFechar As Boolean)
         Try
-            If objConexao IsNot Nothing Then
-                If Not p_blnAutoFechar Then
-                    ' Entries are only taken out of the list here. Their connections are not
-                    ' closed by this method.
-                    objConexao.RemoveAll(Function(Conn As Oracle)
-                                             ' Ids shorter than the prefix are skipped so that
-                                             ' Substring is never asked for more characters than
-                                             ' the text has.
-                                             If Not Conn.IdConexao.ToString.Trim.Length < p_strIdConexao.Trim.Length Then
-                                                 Return Conn.IdConexao.ToString.Trim.Substring(0, p_strIdConexao.Length).Trim = p_strIdConexao.Trim And Not Conn.IdConexao.ToString.Trim = p_strIdConexao.Trim
-                                             End If
-                                             Return False
-                                         End Function)
-                Else
-                    objConexao.RemoveAll(Function(Conn As Oracle)
-                                             If Not Conn.IdConexao.ToString.Trim.Length < p_strIdConexao.Trim.Length Then
-                                                 Return Conn.IdConexao.ToString.Trim.Substring(0, p_strIdConexao.Length).Trim = p_strIdConexao.Trim
-                                             End If
-                                             Return False
-                                         End Function)
+            SyncLock objConexao
+                If objConexao IsNot Nothing Then
+                    If Not p_blnAutoFechar Then
+                        ' Entries are only taken out of the list here. Their connections are not
+                        ' closed by this method.
+                        objConexao.RemoveAll(Function(Conn As Oracle)
+                                                 ' Ids shorter than the prefix are skipped so that
+                                                 ' Substring is never asked for more characters than
+                                                 ' the text has.
+                                                 If Not Conn.IdConexao.ToString.Trim.Length < p_strIdConexao.Trim.Length Then
+                                                     Return Conn.IdConexao.ToString.Trim.Substring(0, p_strIdConexao.Length).Trim = p_strIdConexao.Trim And Not Conn.IdConexao.ToString.Trim = p_strIdConexao.Trim
+                                                 End If
+                                                 Return False
+                                             End Function)
+                    Else
+                        objConexao.RemoveAll(Function(Conn As Oracle)
+                                                 If Not Conn.IdConexao.ToString.Trim.Length < p_strIdConexao.Trim.Length Then
+                                                     Return Conn.IdConexao.ToString.Trim.Substring(0, p_strIdConexao.Length).Trim = p_strIdConexao.Trim
+                                                 End If
+                                                 Return False
+                                             End Function)
+                    End If
                 End If
-            End If
+            End SyncLock
         Catch ex As Exception
             Throw ex
         End Try
@@ -944,7 +950,7 @@ Public Class Oracle
     Private objSqlComando As OracleCommand
     Private objSqlTransacao As OracleTransaction
     ''' <summary>
-    ''' Shared by all threads and instances. fnAbreConexao takes this list as its lock object.
+    ''' Shared by all threads and instances. Every shared member that reads or changes it takes this list as its lock object.
     ''' </summary>
     Private Shared objConexao As New List(Of Oracle)
 End Class

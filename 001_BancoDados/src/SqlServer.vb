@@ -798,14 +798,16 @@ Public Class SqlServer
     ''' </summary>
     Public Shared Function fnVerificaConexao(ByVal p_intIdConexao As Integer) As Boolean
         Try
-            Dim _Existe As Boolean = False
-            'Verifica se Ja existe uma Conexao valida
-            sbLimparConexoes()
-            If objConexao.Count > 0 Then
-                Dim cn As List(Of SqlServer) = objConexao.FindAll(Function(con1 As SqlServer) con1.IdConexao = p_intIdConexao)
-                If cn.Count > 0 Then _Existe = True
-            End If
-            Return _Existe
+            SyncLock objConexao
+                Dim _Existe As Boolean = False
+                'Verifica se Ja existe uma Conexao valida
+                sbLimparConexoes()
+                If objConexao.Count > 0 Then
+                    Dim cn As List(Of SqlServer) = objConexao.FindAll(Function(con1 As SqlServer) con1.IdConexao = p_intIdConexao)
+                    If cn.Count > 0 Then _Existe = True
+                End If
+                Return _Existe
+            End SyncLock
         Catch ex As Exception
             Return False
         End Try
@@ -816,13 +818,15 @@ Public Class SqlServer
     ''' </summary>
     Public Shared Function fnRetornaConexao(ByVal p_intIdConexao As Integer) As SqlServer
         Try
-            'Verifica se Ja existe uma Conexao valida
-            sbLimparConexoes()
-            Dim conn As SqlServer = Nothing
-            If objConexao.Count > 0 Then
-                conn = objConexao.Find(Function(con1 As SqlServer) con1.IdConexao = p_intIdConexao)
-            End If
-            Return conn
+            SyncLock objConexao
+                'Verifica se Ja existe uma Conexao valida
+                sbLimparConexoes()
+                Dim conn As SqlServer = Nothing
+                If objConexao.Count > 0 Then
+                    conn = objConexao.Find(Function(con1 As SqlServer) con1.IdConexao = p_intIdConexao)
+                End If
+                Return conn
+            End SyncLock
         Catch ex As Exception
             Return Nothing
         End Try
@@ -845,20 +849,22 @@ Public Class SqlServer
     ''' </summary>
     Public Shared Sub sbLimpaSubConexoes(ByVal p_strIdConexao As String, ByVal p_blnAutoFechar As Boolean)
         Try
-            If objConexao IsNot Nothing Then
-                If p_blnAutoFechar = False Then
-                    objConexao.RemoveAll(Function(Conn) _
-                                          Conn.IdConexao.ToString.Trim.Length >= p_strIdConexao.Trim.Length AndAlso _
-                                          Conn.IdConexao.ToString.Trim.Substring(0, p_strIdConexao.Length).Trim() = p_strIdConexao.Trim() And _
-                                          Conn.IdConexao.ToString.Trim() <> p_strIdConexao.Trim())
-                Else
-                    'Fecha todas as subholding sem excessao pois é um comando diferente
-                    objConexao.RemoveAll(Function(Conn) _
-                                          Conn.IdConexao.ToString.Trim.Length >= p_strIdConexao.Trim.Length AndAlso _
-                                          Conn.IdConexao.ToString.Trim.Substring(0, p_strIdConexao.Length).Trim() = p_strIdConexao.Trim())
-                End If
+            SyncLock objConexao
+                If objConexao IsNot Nothing Then
+                    If p_blnAutoFechar = False Then
+                        objConexao.RemoveAll(Function(Conn) _
+                                              Conn.IdConexao.ToString.Trim.Length >= p_strIdConexao.Trim.Length AndAlso _
+                                              Conn.IdConexao.ToString.Trim.Substring(0, p_strIdConexao.Length).Trim() = p_strIdConexao.Trim() And _
+                                              Conn.IdConexao.ToString.Trim() <> p_strIdConexao.Trim())
+                    Else
+                        'Fecha todas as subholding sem excessao pois é um comando diferente
+                        objConexao.RemoveAll(Function(Conn) _
+                                              Conn.IdConexao.ToString.Trim.Length >= p_strIdConexao.Trim.Length AndAlso _
+                                              Conn.IdConexao.ToString.Trim.Substring(0, p_strIdConexao.Length).Trim() = p_strIdConexao.Trim())
+                    End If
 
-            End If
+                End If
+            End SyncLock
         Catch ex As Exception
             Throw ex
         End Try

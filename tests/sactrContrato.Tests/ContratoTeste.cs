@@ -96,10 +96,10 @@ namespace sactrContrato.Tests
                     fnCtl<DateTimePicker>(frm, "dtCanc").Value = new DateTime(2031, 3, 10);
                     fnCtl<DateTimePicker>(frm, "dtCanc").Checked = true;
                     sbTexto(frm, "txtMotCanc", "RESCISAO " + s);
-                    sbTexto(frm, "txtValContrato", "2000,25");
+                    sbTexto(frm, "txtValContrato", "12345678,91");
                     sbClicar(frm, "btnAlterar");
                 }, () => new NegAdatbCtr_Geral(1, "ADMIN").sbChamaTelaManutencao(1, "ADMIN"));
-                Assert.Equal(new[] { "1", "1101", "2000.25", "20310310", "RESCISAO " + s, "1", "1" },
+                Assert.Equal(new[] { "1", "1101", "12345678.91", "20310310", "RESCISAO " + s, "1", "1" },
                     new[] { "STATUS", "CODCADUNIFORCLI", "CONCAT(VALCONTRATO)", "DTCANC", "MOTCANC", "IDGRUPOCONTRATO", "TPCONTRATO" }.Select(c => fnCampo(c, "adatbCtr_Geral", ids[0])));
 
                 sbModal("frmConsultaContrato", frm =>
@@ -139,6 +139,19 @@ namespace sactrContrato.Tests
                 msg.SemErro();
             }
         }
+        /// <summary>The insert and update written as SQL text keep fractional amounts under pt-BR.</summary>
+        [Fact]
+        public void ContratoEmTexto_GravaValoresFracionados()
+        {
+            NegAdatbCtr_Geral neg = new NegAdatbCtr_Geral(1, "ADMIN");
+            AdatbCtr_Geral obj = new AdatbCtr_Geral { GRPEMPRESA = 1, EMPRESA = 1, CODCADFORCLI = 101, IDENTIFICADOR = fnSufixo(), STATUS = "0", VALCONTRATO = 1500.5f, PERCREAJUSTE = 2.5f };
+            obj.IDCONTRATO = int.Parse(neg.SASPGLO_HDR("IDCONTRATO"));
+            neg.InserirContrato(obj);
+            obj.VALORFAT = 250.75f;
+            neg.AlterarContrato(obj);
+            Assert.Equal("1500.5|2.5|250.75", fnValor("SELECT CONCAT_WS('|', VALCONTRATO, PERCREAJUSTE, VALORFAT) FROM adatbCtr_Geral WHERE IDCONTRATO = " + obj.IDCONTRATO));
+        }
+
         [Fact]
         public void Itens_IncluiDoisAlteraUmExcluiUm()
         {

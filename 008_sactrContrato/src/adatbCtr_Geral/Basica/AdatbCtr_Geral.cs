@@ -152,11 +152,8 @@ namespace adatbCtr_Geral.Basica
         [Coluna("TIPO_VARIACAO"), JsonProperty("TIPO_VARIACAO")]
         public virtual Int32 TIPO_VARIACAO { get; set; }
 
-        /// <summary>
-        /// Single holds about 7 significant digits: a value of 12345678.91 comes back as 12345679.
-        /// </summary>
         [Coluna("VALCONTRATO"), JsonProperty("VALCONTRATO")]
-        public virtual Single VALCONTRATO { get; set; }
+        public virtual Double VALCONTRATO { get; set; }
 
         [Coluna("OBJETO"), JsonProperty("OBJETO")]
         public virtual String OBJETO { get; set; }
@@ -199,7 +196,7 @@ namespace adatbCtr_Geral.Basica
         public virtual Single PERC_REAJUSTE_APL { get; set; }
 
         [Coluna("VALCONTRATOANT"), JsonProperty("VALCONTRATOANT")]
-        public virtual Single VALCONTRATOANT { get; set; }
+        public virtual Double VALCONTRATOANT { get; set; }
 
         [Coluna("DTPRXREAJUSTE"), JsonProperty("DTPRXREAJUSTE")]
         public virtual String DTPRXREAJUSTE { get; set; }
@@ -229,7 +226,7 @@ namespace adatbCtr_Geral.Basica
         public virtual String TPVALORFAT { get; set; }
 
         [Coluna("VALORFAT"), JsonProperty("VALORFAT")]
-        public virtual Single VALORFAT { get; set; }
+        public virtual Double VALORFAT { get; set; }
 
         [Coluna("TPFORCLI"), JsonProperty("TPFORCLI")]
         public virtual String TPFORCLI { get; set; }
@@ -277,7 +274,7 @@ namespace adatbCtr_Geral.Basica
         public virtual Int32 IDGRUPOCONTRATO { get; set; }
 
         /// <summary>
-        /// Integer, unlike the Single money fields, so any fractional part is not kept here.
+        /// Integer, unlike the other money fields, so any fractional part is not kept here.
         /// </summary>
         [Coluna("FATURAMENTOMINIMO"), JsonProperty("FATURAMENTOMINIMO")]
         public virtual Int32 FATURAMENTOMINIMO { get; set; }

@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Data;
 using System.Data.SqlClient;
+using System.Globalization;
 using BancoDados;
 using sa_ctr_Contrato.Basica;
 using sa_cad_Cliente.Basica;
@@ -688,10 +689,8 @@ namespace adatbCtr_Geral.Camadas.Repositorio
 
                 Comando = "UPDATE AdatbCtr_Geral ";
                 Comando = Comando + " SET IDENTIFICADOR = '" + fnTrataAspas(entrada.IDENTIFICADOR) + "'" ;
-                // Numeric fields are formatted with the current culture. For example, a float of
-                // 1.5 becomes "1,5" under a comma-decimal culture, which the SQL parser reads as
-                // an extra value, breaking the statement.
-                Comando = Comando + " , IDENTIFICADOR_NUM = " + entrada.IDENTIFICADOR_NUM ;
+                // Fractional fields are written with a decimal point whatever the current culture.
+                Comando = Comando + " , IDENTIFICADOR_NUM = " + entrada.IDENTIFICADOR_NUM.ToString(CultureInfo.InvariantCulture) ;
                 Comando = Comando + " , TPCONTRATO = " + entrada.TPCONTRATO ;
                 Comando = Comando + " , TPFORCLI = '" + fnTrataAspas(entrada.TPFORCLI) + "' ";
                 Comando = Comando + " , STATUS = '" + fnTrataAspas(entrada.STATUS) + "'" ;
@@ -704,14 +703,14 @@ namespace adatbCtr_Geral.Camadas.Repositorio
                 // same fields unquoted.
                 Comando = Comando + " , IDGRUPOCONTRATO = '" + entrada.IDGRUPOCONTRATO + "'" ;
                 Comando = Comando + " , IDREAJUSTE = '" + entrada.IDREAJUSTE + "'" ;
-                Comando = Comando + " , PERCREAJUSTE = " + entrada.PERCREAJUSTE ;
+                Comando = Comando + " , PERCREAJUSTE = " + entrada.PERCREAJUSTE.ToString(CultureInfo.InvariantCulture) ;
                 Comando = Comando + " , DTANTREAJUSTE = '" + fnTrataAspas(entrada.DTANTREAJUSTE) + "'" ;
                 Comando = Comando + " , DT_REAL_REAJUSTE = '" + fnTrataAspas(entrada.DT_REAL_REAJUSTE) + "'" ;
                 Comando = Comando + " , DTPRXREAJUSTE = '" + fnTrataAspas(entrada.DTPRXREAJUSTE) + "'" ;
                 Comando = Comando + " , DTPROREAJUSTE = '" + fnTrataAspas(entrada.DTPROREAJUSTE) + "'" ;
-                Comando = Comando + " , VALCONTRATO = " + entrada.VALCONTRATO ;
+                Comando = Comando + " , VALCONTRATO = " + entrada.VALCONTRATO.ToString(CultureInfo.InvariantCulture) ;
                 Comando = Comando + " , TPVALORFAT = '" + fnTrataAspas(entrada.TPVALORFAT) + "'" ;
-                Comando = Comando + " , VALORFAT = " + entrada.VALORFAT ;
+                Comando = Comando + " , VALORFAT = " + entrada.VALORFAT.ToString(CultureInfo.InvariantCulture) ;
                 Comando = Comando + " , DTATU = '" + fnTrataAspas(entrada.DTATU) + "'" ;
                 Comando = Comando + " , HRATU = '" + fnTrataAspas(entrada.HRATU) + "'" ;
                 Comando = Comando + " , DTPRXEMISFAT = '" + fnTrataAspas(entrada.DTPRXEMISFAT) + "'" ;
@@ -892,10 +891,10 @@ namespace adatbCtr_Geral.Camadas.Repositorio
                 Comando = Comando + entrada.IDCONTRATO + ",";
                 Comando = Comando + entrada.TPCONTRATO + ",";
                 Comando = Comando + "'" + fnTrataAspas(entrada.IDENTIFICADOR) + "',";
-                Comando = Comando + entrada.IDENTIFICADOR_NUM + ",";
+                Comando = Comando + entrada.IDENTIFICADOR_NUM.ToString(CultureInfo.InvariantCulture) + ",";
                 Comando = Comando + entrada.FATURAMENTO_ESPECIAL + ",";
                 Comando = Comando + entrada.TIPO_VARIACAO + ",";
-                Comando = Comando + entrada.VALCONTRATO + ",";
+                Comando = Comando + entrada.VALCONTRATO.ToString(CultureInfo.InvariantCulture) + ",";
                 Comando = Comando + "'" + fnTrataAspas(entrada.OBJETO) + "',";
                 Comando = Comando + "'" + fnTrataAspas(entrada.DTINICIO) + "',";
                 Comando = Comando + "'" + fnTrataAspas(entrada.DTPUBLICA) + "',";
@@ -904,11 +903,11 @@ namespace adatbCtr_Geral.Camadas.Repositorio
                 Comando = Comando + "'" + fnTrataAspas(entrada.DTCANC) + "',";
                 Comando = Comando + "'" + fnTrataAspas(entrada.MOTCANC) + "',";
                 Comando = Comando + entrada.IDREAJUSTE + ",";
-                Comando = Comando + entrada.PERCREAJUSTE + ",";
+                Comando = Comando + entrada.PERCREAJUSTE.ToString(CultureInfo.InvariantCulture) + ",";
                 Comando = Comando + "'" + fnTrataAspas(entrada.DTANTREAJUSTE) + "',";
                 Comando = Comando + "'" + fnTrataAspas(entrada.DT_REAL_REAJUSTE) + "',";
-                Comando = Comando + entrada.PERC_REAJUSTE_APL + ",";
-                Comando = Comando + entrada.VALCONTRATOANT + ",";
+                Comando = Comando + entrada.PERC_REAJUSTE_APL.ToString(CultureInfo.InvariantCulture) + ",";
+                Comando = Comando + entrada.VALCONTRATOANT.ToString(CultureInfo.InvariantCulture) + ",";
                 Comando = Comando + "'" + fnTrataAspas(entrada.DTPRXREAJUSTE) + "',";
                 Comando = Comando + "'" + fnTrataAspas(entrada.DTPROREAJUSTE) + "',";
                 Comando = Comando + "'" + fnTrataAspas(entrada.TPPERIODO) + "',";
@@ -920,7 +919,7 @@ namespace adatbCtr_Geral.Camadas.Repositorio
                 Comando = Comando + "'" + fnTrataAspas(entrada.TPVENCFAT) + "',";
                 Comando = Comando + "'" + fnTrataAspas(entrada.DTVENCFAT) + "',";
                 Comando = Comando + "'" + fnTrataAspas(entrada.TPVALORFAT) + "',";
-                Comando = Comando + entrada.VALORFAT + ",";
+                Comando = Comando + entrada.VALORFAT.ToString(CultureInfo.InvariantCulture) + ",";
                 Comando = Comando + "'" + fnTrataAspas(entrada.TPFORCLI) + "',";
                 Comando = Comando + entrada.CODCADFORCLI + ",";
                 Comando = Comando + entrada.CODCADUNIFORCLI + ",";
@@ -1019,9 +1018,7 @@ namespace adatbCtr_Geral.Camadas.Repositorio
                     Item.IDENTIFICADOR_NUM = item["IDENTIFICADOR_NUM"].ToString() == "" ? 0 : double.Parse(item["IDENTIFICADOR_NUM"].ToString());
                     Item.FATURAMENTO_ESPECIAL = item["FATURAMENTO_ESPECIAL"].ToString() == "" ? 0 : int.Parse(item["FATURAMENTO_ESPECIAL"].ToString());
                     Item.TIPO_VARIACAO = item["TIPO_VARIACAO"].ToString() == "" ? 0 : int.Parse(item["TIPO_VARIACAO"].ToString());
-                    // VALCONTRATO and the other amounts are parsed as float, which holds about 7
-                    // significant digits. For example, 12345678.91 reads back as 12345679.
-                    Item.VALCONTRATO = item["VALCONTRATO"].ToString() == "" ? 0 : float.Parse(item["VALCONTRATO"].ToString());
+                    Item.VALCONTRATO = item["VALCONTRATO"].ToString() == "" ? 0 : double.Parse(item["VALCONTRATO"].ToString());
                     Item.OBJETO = item["OBJETO"].ToString();
                     Item.DTINICIO = item["DTINICIO"].ToString();
                     Item.DTPUBLICA = item["DTPUBLICA"].ToString();
@@ -1034,7 +1031,7 @@ namespace adatbCtr_Geral.Camadas.Repositorio
                     Item.DTANTREAJUSTE = item["DTANTREAJUSTE"].ToString();
                     Item.DT_REAL_REAJUSTE = item["DT_REAL_REAJUSTE"].ToString();
                     Item.PERC_REAJUSTE_APL = item["PERC_REAJUSTE_APL"].ToString() == "" ? 0 : float.Parse(item["PERC_REAJUSTE_APL"].ToString());
-                    Item.VALCONTRATOANT = item["VALCONTRATOANT"].ToString() == "" ? 0 : float.Parse(item["VALCONTRATOANT"].ToString());
+                    Item.VALCONTRATOANT = item["VALCONTRATOANT"].ToString() == "" ? 0 : double.Parse(item["VALCONTRATOANT"].ToString());
                     Item.DTPRXREAJUSTE = item["DTPRXREAJUSTE"].ToString();
                     Item.DTPROREAJUSTE = item["DTPROREAJUSTE"].ToString();
                     Item.TPPERIODO = item["TPPERIODO"].ToString();
@@ -1044,7 +1041,7 @@ namespace adatbCtr_Geral.Camadas.Repositorio
                     Item.TPVENCFAT = item["TPVENCFAT"].ToString();
                     Item.DTVENCFAT = item["DTVENCFAT"].ToString();
                     Item.TPVALORFAT = item["TPVALORFAT"].ToString();
-                    Item.VALORFAT = item["VALORFAT"].ToString() == "" ? 0 : float.Parse(item["VALORFAT"].ToString());
+                    Item.VALORFAT = item["VALORFAT"].ToString() == "" ? 0 : double.Parse(item["VALORFAT"].ToString());
                     Item.TPFORCLI = item["TPFORCLI"].ToString();
                     Item.CODCADFORCLI = item["CODCADFORCLI"].ToString() == "" ? 0 : int.Parse(item["CODCADFORCLI"].ToString());
                     Item.CODCADUNIFORCLI = item["CODCADUNIFORCLI"].ToString() == "" ? 0 : int.Parse(item["CODCADUNIFORCLI"].ToString());

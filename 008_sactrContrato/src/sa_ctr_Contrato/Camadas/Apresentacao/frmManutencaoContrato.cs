@@ -165,9 +165,9 @@ namespace sa_ctr_Contrato.Camadas.Apresentacao
             return int.TryParse(texto.Trim(), out valor) ? valor : 0;
         }
 
-        private static float fnValor(string texto)
+        private static double fnValor(string texto)
         {
-            return texto.Trim() == "" ? 0 : float.Parse(texto);
+            return texto.Trim() == "" ? 0 : double.Parse(texto);
         }
 
         private static DateTime fnParaData(string data)

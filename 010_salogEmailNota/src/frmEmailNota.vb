@@ -322,7 +322,8 @@ Public Class frmEmailNota
             End If
         Catch ex As Exception
             Throw ex
-
+        Finally
+            MostraMsg.sbFinalizaMsgAguarde()
         End Try
     End Sub
 
@@ -482,8 +483,8 @@ Public Class frmEmailNota
             End If
 
             ' objEmailArq holds the last record's two files: First is the slip, Last is the
-            ' invoice. Only those two are deleted, and the wait message is closed only in this
-            ' branch.
+            ' invoice. Only those two are deleted. The wait message is closed here before the
+            ' success message, and on every other way out below.
             If blnEnviado Then
                 File.Delete(objEmailArq.First.Replace("\"c, Path.DirectorySeparatorChar))
                 File.Delete(objEmailArq.Last.Replace("\"c, Path.DirectorySeparatorChar))
@@ -492,6 +493,8 @@ Public Class frmEmailNota
             End If
         Catch ex As Exception
             Throw ex
+        Finally
+            MostraMsg.sbFinalizaMsgAguarde()
         End Try
     End Sub
 

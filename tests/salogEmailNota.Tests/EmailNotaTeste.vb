@@ -92,6 +92,10 @@ Public Class EmailNotaTeste
             frm.dtpDataFinal.Value = New Date(2024, 3, 11)
             Assert.Empty(fnTecla(frm, Keys.Control Or Keys.P))
             Assert.Equal({"Cliente Beta Comercio S.A."}, fnClientes(frm))
+            ' An initial date after the final one is refused, and the wait message goes with it.
+            frm.dtpDataInicial.Value = New Date(2024, 3, 12)
+            Assert.Equal({"Data Invalida!"}, fnTecla(frm, Keys.Control Or Keys.P))
+            Assert.DoesNotContain("frmAguarde", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name))
             frm.chkDt.Checked = False
             ' Right arrow in the client code opens the client capture; its first client (Alfa, 101) is captured.
             Using objTimer As New Timer With {.Interval = 50}

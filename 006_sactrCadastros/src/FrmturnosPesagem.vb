@@ -212,6 +212,7 @@ Public Class frmTurnosPesagem
     Private Sub dvgConsulta_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dvgConsulta.CellDoubleClick
         Try
             ' Cells 2 and 3 hold the start and end times, so the end time comes from index 3.
+            If dvgConsulta.CurrentRow Is Nothing Then Exit Sub
             txtCodigo.Text = dvgConsulta.CurrentRow.Cells(0).Value.ToString
             txtDescricao.Text = dvgConsulta.CurrentRow.Cells(1).Value.ToString
             txtHoraFinal.Text = dvgConsulta.CurrentRow.Cells(3).Value.ToString

@@ -225,6 +225,7 @@ Public Class frmCadRecipiente
         Try
             ' Switches to update mode: sbIncluir now refuses and sbAlterar and Ctrl+S save over
             ' the existing record. sbLimpaCampos is what switches back.
+            If dvgConsulta.CurrentRow Is Nothing Then Exit Sub
             blnRegistroNovo = False
             txtCodigo.Text = dvgConsulta.CurrentRow.Cells(0).Value.ToString()
             txtDescricao.Text = dvgConsulta.CurrentRow.Cells(1).Value.ToString()

@@ -106,6 +106,7 @@ Public Class frmCadastroTipoContrato
     Private Sub dvgconsulta_CellDoubleClick_1(sender As Object, e As DataGridViewCellEventArgs) Handles dvgconsulta.CellDoubleClick
         Try
             ' Cells 0 and 1 are the code and the description.
+            If dvgconsulta.CurrentRow Is Nothing Then Exit Sub
             Me.txtCodigo.Text = dvgconsulta.CurrentRow.Cells(0).Value.ToString
             Me.txtDescricao.Text = dvgconsulta.CurrentRow.Cells(1).Value.ToString
         Catch ex As Exception

@@ -97,6 +97,7 @@ Public Class frmDiaColeta
     End Sub
 
     Private Sub dvgConsulta_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dvgConsulta.CellDoubleClick
+        If dvgConsulta.CurrentRow Is Nothing Then Exit Sub
         txtCodigo.Text = dvgConsulta.CurrentRow.Cells(0).Value.ToString
         txtDescricao.Text = dvgConsulta.CurrentRow.Cells(1).Value.ToString
         txtQtdColetas.Text = dvgConsulta.CurrentRow.Cells(2).Value.ToString

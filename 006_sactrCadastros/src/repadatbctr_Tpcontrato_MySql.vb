@@ -89,6 +89,7 @@ Friend Class repadatbctr_Tpcontrato_MySql
             Comando += " TIPO_CONTRATO" & vbCrLf
             Comando += " From" & vbCrLf
             Comando += " adatbctr_Tpcontrato" & vbCrLf
+            Comando += " WHERE GRPEMPRESA = " & Configuracao.Config.IN_EmpresaOrigem & vbCrLf
             ' MySQL has no TOP, so the row cap becomes LIMIT with offset 0. A limit of 50
             ' gives "LIMIT 0, 50", the first 50 rows.
             Comando += " LIMIT 0, " & p_intLimite

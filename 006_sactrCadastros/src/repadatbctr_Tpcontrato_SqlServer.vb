@@ -137,6 +137,7 @@ Friend Class repadatbctr_Tpcontrato_SqlServer
             Comando &= " TIPO_CONTRATO" & vbNewLine
             Comando &= " From" & vbNewLine
             Comando &= " adatbctr_Tpcontrato"
+            Comando &= " WHERE GRPEMPRESA = " & Configuracao.Config.IN_EmpresaOrigem
             Retorno = fnMontaRetorno(objDados.fnExecutaComando(Comando))
         Catch ex As ExcecaoBancoDados
             If ex.Codigo = ExcecaoBancoDados.enmCodigoExecao.RegistroNaoEncontrado Then

@@ -615,8 +615,8 @@ Public Class frmItemsdaColeta
 
     ''' <summary>
     ''' Removal targets objItemContratoSelecionado, which only a double-click on the contract grid
-    ''' sets and sbLimparCampos never clears. The item removed is the last one double-clicked, not
-    ''' whatever is typed in txtCodigo.
+    ''' sets and sbLimparCampos clears. The item removed is the one double-clicked, not whatever
+    ''' is typed in txtCodigo.
     ''' </summary>
     Private Sub sbRemoverItem()
         Try
@@ -741,9 +741,10 @@ Public Class frmItemsdaColeta
             txtQtdColetada.Text = ""
             txtQtdMinima.Text = "0"
             txtValorTotal.Text = ""
-            ' Resets to insert mode. Status and the ReadOnly flags set by sbValidatingTxtCodigo
-            ' are not reset here.
+            ' Resets to insert mode with no item picked. Status and the ReadOnly flags set by
+            ' sbValidatingTxtCodigo are not reset here.
             blnRegistroNovo = True
+            objItemContratoSelecionado = Nothing
             txtDescricao.Enabled = True
             txtCodigo.Enabled = True
             txtPrecoUnitario.Enabled = True

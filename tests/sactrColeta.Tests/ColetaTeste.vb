@@ -84,6 +84,9 @@ Public Class ColetaTeste
             Assert.Equal({"000101|3|1.5|12", "000102|2|0|12"}, fnLinhas(strItens.Replace("VALINCINERACAO", "REPLACE(VALINCINERACAO, ',', '.')"), id))
             sbDuploClique(frm, "grdContratoItens", 0, "000102") : sbClicar(frm, "btnExcluir")
             Assert.Contains("Não foi possível excluir o produto devido a uma movimentação existente.", objMsg.Textos)
+            ' Limpar drops the double-clicked item, so Excluir then deletes nothing.
+            sbDuploClique(frm, "grdContratoItens", 0, "000101") : sbClicar(frm, "btnLimpar") : sbClicar(frm, "btnExcluir")
+            Assert.Equal("Nenhum Item Selecionado", objMsg.Textos.Last)
             sbDuploClique(frm, "grdContratoItens", 0, "000101") : sbClicar(frm, "btnExcluir")
             Assert.Equal({"000102|2|0|12"}, fnLinhas(strItens, id))
             Assert.Equal({"000102"}, fnColuna(frm, "grdColetaItens", 0))

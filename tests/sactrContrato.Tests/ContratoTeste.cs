@@ -139,15 +139,16 @@ namespace sactrContrato.Tests
                 msg.SemErro();
             }
         }
+
         /// <summary>The insert and update written as SQL text keep fractional amounts under pt-BR.</summary>
         [Fact]
         public void ContratoEmTexto_GravaValoresFracionados()
         {
             NegAdatbCtr_Geral neg = new NegAdatbCtr_Geral(1, "ADMIN");
-            AdatbCtr_Geral obj = new AdatbCtr_Geral { GRPEMPRESA = 1, EMPRESA = 1, CODCADFORCLI = 101, IDENTIFICADOR = fnSufixo(), STATUS = "0", VALCONTRATO = 1500.5f, PERCREAJUSTE = 2.5f };
+            AdatbCtr_Geral obj = new AdatbCtr_Geral { GRPEMPRESA = 1, EMPRESA = 1, CODCADFORCLI = 101, IDENTIFICADOR = fnSufixo(), STATUS = "0", VALCONTRATO = 1500.5, PERCREAJUSTE = 2.5f };
             obj.IDCONTRATO = int.Parse(neg.SASPGLO_HDR("IDCONTRATO"));
             neg.InserirContrato(obj);
-            obj.VALORFAT = 250.75f;
+            obj.VALORFAT = 250.75;
             neg.AlterarContrato(obj);
             Assert.Equal("1500.5|2.5|250.75", fnValor("SELECT CONCAT_WS('|', VALCONTRATO, PERCREAJUSTE, VALORFAT) FROM adatbCtr_Geral WHERE IDCONTRATO = " + obj.IDCONTRATO));
         }
